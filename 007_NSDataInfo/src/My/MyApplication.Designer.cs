@@ -1,0 +1,15 @@
+using System.Diagnostics;
+using System.CodeDom.Compiler;
+using System.ComponentModel;
+using Microsoft.VisualBasic.ApplicationServices;
+
+namespace NS_DataInfo.My
+{
+    [GeneratedCode("MyTemplate", "8.0.0.0")]
+    [EditorBrowsable(EditorBrowsableState.Never)]
+    class MyApplication : ApplicationBase
+    {
+        [DebuggerNonUserCode]
+        public MyApplication() { }
+    }
+}
