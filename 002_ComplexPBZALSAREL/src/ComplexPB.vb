@@ -9,6 +9,19 @@ Public Class ComplexPB
         Percent = 1
         NumValue = 2
         None = 3
+        ' The same styles under the names RealCurve, HisCurve and the program's forms use.
+        View = NumValue
+        View_Percent = Percent
+        View_Vertical = None
+        Absolute = NumValue
+        Relative = Percent
+        Percentage = None
+        TTValid = Percent
+        TTNone = NumValue
+        TTInValid = None
+        TimePercent = Percent
+        TimeValue = NumValue
+        OnlyTime = None
     End Enum
 
     Enum TTCoordTipsStyle
@@ -16,28 +29,43 @@ Public Class ComplexPB
         YCoordTip = 2
         XYCoordTips = 3
         None = 4
+        Cursor_Change = YCoordTip
+        Bottom = YCoordTip
     End Enum
 
     Enum TTDateViewStyle
         ShortDate = 1
         LongDate = 2
+        Date_Time = LongDate
+        [Date] = LongDate
     End Enum
 
     Enum TTDecimalDigits
         OneDigit = 1
         TwoDigits = 2
         None = 3
+        Digits2 = TwoDigits
+        Two = TwoDigits
     End Enum
 
     Enum TTDrawCoord
         Descartes = 1
         None = 2
+        ' Names the callers use: the forms' "Display Time's Label" box gives TTNone/TimeDash when checked.
+        No = None
+        X_Decade = None
+        TTNone = Descartes
+        TTAuto = None
+        TimeDash = Descartes
+        ValueDash = None
     End Enum
 
     Enum TTCoordStyle
         XCoord = 1
         YCoord = 2
         XYCoords = 3
+        Dashed = XYCoords
+        BothDraw = XYCoords
     End Enum
 
     ''' <summary>
@@ -49,6 +77,9 @@ Public Class ComplexPB
         MaxBottom = 2
         MaxRight = 3
         MaxTop = 4
+        ' RealCurve's and HisCurve's names: their tips show only in the layout with the value scale rising upwards.
+        Right_Down = MaxTop
+        RIGHT = MaxTop
     End Enum
 #End Region
 #Region "Properties"
