@@ -17,7 +17,7 @@ Public Class ComplexPB
         Relative = Percent
         Percentage = None
         TTValid = Percent
-        TTNone = NumValue
+        TTNone = None
         TTInValid = None
         TimePercent = Percent
         TimeValue = NumValue
