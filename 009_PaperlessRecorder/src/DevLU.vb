@@ -46,7 +46,9 @@ Public Class DevLU
     ''' <summary>
     ''' Milliseconds since system start; sys_Sleep measures its wait against it.
     ''' </summary>
-    Public Declare Function timeGetTime Lib "winmm.dll" Alias "timeGetTime" () As Long
+    Public Shared Function timeGetTime() As Long
+        Return Environment.TickCount And &HFFFFFFFFL
+    End Function
     Private m_Model As EnumDev = EnumDev.Unknown
     Private m_Board() As EnumBoard
     ''' <summary>
@@ -58,6 +60,13 @@ Public Class DevLU
     Dim m_nId As Byte = 0
     Dim m_nSubAddr As Integer = 1
     Dim m_bIsNetComm As Boolean = False
+    ''' <summary>
+    ''' Channel and start time last sent by SetHisParam, and the next free slot of the records
+    ''' GetHisData gathers for them.
+    ''' </summary>
+    Dim m_hisChan As Integer
+    Dim m_hisTime As DateTime
+    Dim m_hisNext As Integer
     ''' <summary>
     ''' Leaves both transports unset. A New overload or setID must supply the transport that
     ''' IsNetComm selects.
@@ -72,6 +81,12 @@ Public Class DevLU
     Public Sub New(ByRef net As NS_NetComm.NetComm, ByVal id As Integer)
         m_nId = id
         netDev = net
+    End Sub
+    Public Sub New(ByRef net As NS_NetComm.NetComm)
+        Me.New(net, 0)
+    End Sub
+    Public Sub New(ByRef com As ComDev, ByRef net As NS_NetComm.NetComm)
+        Me.New(com, net, 0)
     End Sub
     Public Sub New(ByRef com As ComDev, ByRef net As NS_NetComm.NetComm, ByVal id As Integer)
         m_nId = id
@@ -490,6 +505,9 @@ Public Class DevLU
         Dim retbool As Boolean = False
         Dim ser As Int32
 
+        m_hisChan = chan
+        m_hisTime = dt
+        m_hisNext = 0
         myPacket(0) = m_nSubAddr And &HFF
         myPacket(1) = 16 And &HFF
         myPacket(2) = &HFE And &HFF
@@ -535,6 +553,29 @@ Public Class DevLU
 
         End If
         Return retbool
+    End Function
+    ''' <summary>
+    ''' Reads block index (0 to 2) of the records SetHisParam asked for, through ReadHisData group
+    ''' index + 1 for the same channel and start time. Block 0 brings count, interval and the first
+    ''' record's time; each block's values follow the ones before in his.data, as far as it holds.
+    ''' </summary>
+    Public Function GetHisData(ByRef his As StrHisData, ByVal index As Integer) As Boolean
+        Dim vals() As Single = Nothing
+        Dim cnt, intl As Byte
+        Dim t As DateTime = m_hisTime
+        If Not ReadHisData(index + 1, m_hisChan, t, vals, cnt, intl) Then Return False
+        his.chan = m_hisChan
+        If index = 0 Then
+            his.dt = t
+            his.count = cnt
+            his.intl = intl
+        End If
+        For Each v As Single In vals
+            If m_hisNext > UBound(his.data) Then Exit For
+            his.data(m_hisNext) = v
+            m_hisNext += 1
+        Next
+        Return True
     End Function
     Public Function Read3200ChansAlarm(ByVal Startchan As Integer, ByVal ChanCounter As Integer, ByRef m_Alarm As Byte()) As Boolean
         ' This overload returns each alarm byte raw, without decoding it.
@@ -2078,6 +2119,48 @@ Public Class DevLU
         success = True
         Return success
 
+    End Function
+    ''' <summary>
+    ''' Reads back the clock that SetTime_BC writes: three registers from 0x10 holding BCD year,
+    ''' month, day, hour, minute and second. time is changed only when the reply is a valid date.
+    ''' </summary>
+    Public Function ReadTime(ByRef time As Date) As Boolean
+        Dim myPacket(512) As Byte
+        Dim crcBuf() As Byte = New Byte(2) {}
+        Dim retbool As Boolean = False
+        Dim ser As Int32
+        myPacket(0) = m_nSubAddr
+        myPacket(1) = 3
+        myPacket(2) = &H0
+        myPacket(3) = &H10
+        myPacket(4) = &H0
+        myPacket(5) = &H3
+        If m_bIsNetComm Then
+            If netDev.TcpSend(myPacket, 6, False) Then
+                sys_Sleep()
+                ser = netDev.TcpRecv(myPacket)
+            End If
+            ser += 2
+        Else
+            crcBuf = CRC16(myPacket, 0, 6)
+            myPacket(6) = crcBuf(0)
+            myPacket(7) = crcBuf(1)
+            m_comDev.Send(myPacket, 8)
+            sys_Sleep()
+            myPacket = m_comDev.Recv(ser)
+        End If
+
+        If ser >= 11 Then
+            If backCRC16(myPacket, 0, 11) = False Then Exit Function
+            Try
+                ' Each BCD byte written in hex reads as its decimal value: 0x45 gives 45.
+                time = New Date(2000 + CInt(Hex(myPacket(3))), CInt(Hex(myPacket(4))), CInt(Hex(myPacket(5))), _
+                                CInt(Hex(myPacket(6))), CInt(Hex(myPacket(7))), CInt(Hex(myPacket(8))))
+                retbool = True
+            Catch ex As Exception
+            End Try
+        End If
+        Return retbool
     End Function
     '读数据
     Public Function Read50TPFD(ByVal StartNode As Integer, ByVal NodeCounter As Integer, ByRef data() As Single) As Boolean

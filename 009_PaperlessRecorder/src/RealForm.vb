@@ -1,6 +1,6 @@
-Imports HisCurve
-Imports CentralView
-Imports NetComm.DevLU
+Imports NS_HisCurve
+Imports CentralView_ZALSAREL
+Imports Paperless_Recorder.DevLU
 
 ''' <summary>
 ''' Live screen for one Device. DataPanel holds a data card per channel. CurvePanel shows trend

@@ -1,6 +1,6 @@
 Option Explicit On
-Imports myNetComm
-Imports myDevs
+Imports NS_NetComm
+Imports myDevs = Paperless_Recorder
 
 Public Class TcpThreadCls
     Public s2eIndex As Integer = 0

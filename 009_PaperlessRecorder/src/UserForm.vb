@@ -1,4 +1,4 @@
-Imports DataInfo
+Imports NS_DataInfo
 
 Public Class UserForm
     Dim strcom As String = "Select name as 姓名,power0 as 超级权限,power1 as 高级权限,power2 as 一般权限 From userinfo where name <>'admin'and name <> '" + Sys.loginName + "'"

@@ -1,7 +1,6 @@
 Imports NS_ProcResolver
-Imports NS_Devices
 Imports NS_CurveInfo
-Imports NS_RealCurve
+Imports NS_RealCurveScreen
 Imports NS_DBEngine
 
 

@@ -1,7 +1,5 @@
 Imports System.Threading
-Imports HelperClass
 Imports System.Collections.Generic
-Imports Paperless
 Imports System.Windows.Forms
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
