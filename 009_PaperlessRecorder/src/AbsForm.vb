@@ -104,7 +104,7 @@ Public Class AbsForm
             MsgBox(m_strResetRang)
         Else
             Me.IsOk = True
-            Me.Hide()
+            Me.DialogResult = DialogResult.OK
         End If
     End Sub
 
@@ -114,7 +114,7 @@ Public Class AbsForm
     Private Sub Btn2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn2.Click
         '取消
         Me.IsOk = False
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
 
     End Sub
 

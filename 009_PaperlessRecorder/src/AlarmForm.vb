@@ -494,7 +494,7 @@ Public Class AlarmForm
         ch.Left = oddOrELve * ch.Width + (oddOrELve + 1) * 2
         ch.Top = ColMul * ch.Height + (ColMul + 1) * 2
 
-        AddHandler ch.CheckStateChanged, AddressOf ch_ValueChanged
+        AddHandler ch.CheckedChanged, AddressOf ch_ValueChanged
 
         ChannelsPanel.Controls.Add(ch) '将通道选择按键添加至Panel
     End Sub
@@ -582,7 +582,7 @@ Public Class AlarmForm
         QueryAlarm()
 
 
-        DataGrid.DataSource = ""
+        DataGrid.DataSource = Nothing
         If m_SaveAsTable Is Nothing Then
         Else
             DataGrid.DataSource = m_SaveAsTable
@@ -777,7 +777,7 @@ Public Class AlarmForm
         For i = 0 To ChannelsPanel.Controls.Count - 1
             Dim chk As CheckBox = CType(ChannelsPanel.Controls.Item(i), CheckBox)
 
-            ' Each box whose state actually changes raises CheckStateChanged, which adds or
+            ' Each box whose state actually changes raises CheckedChanged, which adds or
             ' removes its PanelInfo entry. Boxes already in that state raise nothing.
             chk.Checked = bCheck
         Next

@@ -57,6 +57,182 @@ Partial Public Class ChanPara3200Frm
         m_strErr = Sys.SysGetNodeValue(cPara3200Frm, ChanPara3200FrmErr, "失败")
     End Sub
 
+    ''' <summary>
+    ''' Grid row i (1 to 10) shows value i-1 of a channel's head record: headControl(i) for the pair's
+    ''' first channel, headControl(i + 10) for its second. groupControl(k) holds register k-1 of the
+    ''' pair's 47-register block, as val(k) does, in the order a1-a5 ... h1-h6.
+    ''' </summary>
+    Private Sub ChanPara3200Frm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        headControl = New Control() {Nothing, ComboBox3, TextBox1, ComboBox1, ComboBox4, NumericUpDown1, ComboBox5, TextBox2, ComboBox2, NumericUpDown2, NumericUpDown3, _
+            ComboBox10, TextBox4, ComboBox9, ComboBox8, NumericUpDown4, ComboBox7, TextBox3, ComboBox6, NumericUpDown6, NumericUpDown5}
+        groupControl = New Control() {Nothing, a1, a2, a3, a4, a5, b1, b2, b3, b4, b5, c1, c2, c3, c4, c5, d1, d2, d3, d4, d5, _
+            e1, e2, e3, e4, e5, e6, e7, e8, f1, f2, f3, f4, f5, f6, f7, f8, g1, g2, g3, g4, g5, h1, h2, h3, h4, h5, h6}
+        ComboBox8.Items.AddRange(New ArrayList(ComboBox4.Items).ToArray)
+        ComboBox7.Items.AddRange(New ArrayList(ComboBox5.Items).ToArray)
+        Dim rows() As String = {"Channel", "Name", "Board", "Sn", "Interval", "Unit", "Unit text", "poi", "Upper", "Lower"}
+        For i As Integer = 0 To 9
+            DataGrid.Rows.Add(i + 1, rows(i))
+            For Each c As Control In New Control() {headControl(i + 1), headControl(i + 11)}
+                If TypeOf c Is NumericUpDown Then CType(c, NumericUpDown).Minimum = Int16.MinValue : CType(c, NumericUpDown).Maximum = Int16.MaxValue
+            Next
+        Next
+        CmbDevs.Items.Clear()
+        If Sys.App_Devs IsNot Nothing Then
+            For Each d As Device In Sys.App_Devs
+                CmbDevs.Items.Add(d.Model.ToString + "-" + d.ID.ToString)
+            Next
+        End If
+        NameChannel.Text = ""
+        AddHandler Me.Resize, AddressOf ChanPara3200Frm_Resize
+        AddHandler DataGrid.Paint, AddressOf DataGrid_Paint
+        AddHandler DataGrid.ClientSizeChanged, AddressOf DataGrid_ClientSizeChanged
+    End Sub
+
+    ''' <summary>
+    ''' The list is in the same order as newChanPara's, so an old model (below 9) hands the same index
+    ''' back to its first page.
+    ''' </summary>
+    Private Sub CmbDevs_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbDevs.SelectedIndexChanged
+        m_DevLU = Nothing
+        CmbChanList.Items.Clear()
+        If CmbDevs.SelectedItem Is Nothing Then Exit Sub
+        With Sys.App_Devs(CmbDevs.SelectedIndex)
+            If .Model < 9 Then
+                m_otherFrm.TabControl1.SelectTab(0)
+                m_otherFrm.CmbDevs.SelectedIndex = CmbDevs.SelectedIndex
+                Exit Sub
+            End If
+            If .m_IP = "" Then
+                m_DevLU = New DevLU(.GetCom(), .ID)
+                isNetComm = False
+            Else
+                isNetComm = True
+                Sys.App_netComm.DisConnetcion()
+                Sys.App_netComm.Port = .m_Port
+                Sys.App_netComm.IPAddr = .m_IP
+                m_DevLU = New DevLU(Sys.App_netComm, .ID)
+            End If
+            m_DevLU.IsNetComm = isNetComm
+            m_DevLU.SubAddr = .ID
+            Dim n As Integer = 16
+            Select Case .Model
+                Case DevLU.EnumDev.LU1300
+                    n = 32
+                Case DevLU.EnumDev.LU5200, DevLU.EnumDev.LU5000V2
+                    n = 64
+            End Select
+            For i As Integer = 1 To n - 1 Step 2
+                CmbChanList.Items.Add("CHAN" & i.ToString("00") & "+CHAN" & (i + 1).ToString("00"))
+            Next
+        End With
+    End Sub
+
+    Private Sub CmbChanList_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbChanList.SelectedIndexChanged
+        NameChannel.Text = CmbChanList.Text
+        For Each c As Control In headControl.Concat(groupControl)
+            If TypeOf c Is NumericUpDown Then
+                CType(c, NumericUpDown).Value = 0
+            ElseIf c IsNot Nothing Then
+                If TypeOf c Is ComboBox Then CType(c, ComboBox).SelectedIndex = -1
+                c.Text = ""
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A list holds its value as the item index, a number box as raw / 10^DecimalPlaces (kept within
+    ''' its limits), anything else as text.
+    ''' </summary>
+    Private Sub ShowValue(ByVal c As Control, ByVal v As Int16)
+        If TypeOf c Is NumericUpDown Then
+            With CType(c, NumericUpDown)
+                .Value = Math.Min(.Maximum, Math.Max(.Minimum, CDec(v / 10 ^ .DecimalPlaces)))
+            End With
+        ElseIf TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDownList Then
+            CType(c, ComboBox).SelectedIndex = IIf(v >= 0 And v < CType(c, ComboBox).Items.Count, v, -1)
+        Else
+            c.Text = v.ToString
+        End If
+    End Sub
+
+    Private Function GetValue(ByVal c As Control) As Int16
+        If TypeOf c Is NumericUpDown Then Return CShort(CType(c, NumericUpDown).Value * 10 ^ CType(c, NumericUpDown).DecimalPlaces)
+        If TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDownList Then Return CType(c, ComboBox).SelectedIndex
+        Return CShort(Val(c.Text))
+    End Function
+
+    Private Sub BtnRead_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRead.Click
+        If CmbChanList.SelectedIndex < 0 Or m_DevLU Is Nothing Then Exit Sub
+        If isNetComm AndAlso Not App_netComm.Connection Then Exit Sub
+        Dim pair As Integer = CmbChanList.SelectedIndex
+        Dim head() As Int16 = Nothing, val() As Int16 = Nothing
+        Dim names() As String = Nothing, units() As String = Nothing
+
+        ProgressForm.ProgressBar1.Maximum = 12
+        ProgressForm.ProgressBar1.Value = 0
+        ProgressForm.Show()
+        ProgressForm.Timer1.Enabled = True
+        Dim ok As Boolean = m_DevLU.Read3200ChansParam(pair, head, names, units)
+        If ok Then
+            If App_Devs(CmbDevs.SelectedIndex).Model = DevLU.EnumDev.LU5200 Or App_Devs(CmbDevs.SelectedIndex).Model = DevLU.EnumDev.LU5000V2 Then
+                ok = m_DevLU.Read5200ChansParam(pair, val)
+            Else
+                ok = m_DevLU.Read3200ChansParam(pair, val)
+            End If
+        End If
+        ProgressForm.Close()
+        If Not ok Then MsgBox(m_strErr) : Exit Sub
+
+        For i As Integer = 1 To 20
+            ShowValue(headControl(i), head(i - 1))
+        Next
+        headControl(2).Text = names(0) : headControl(7).Text = units(0)
+        headControl(12).Text = names(1) : headControl(17).Text = units(1)
+        For i As Integer = 1 To 47
+            ShowValue(groupControl(i), val(i))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Sends the block and the two 24-register heads back as Read3200ChansParam takes them apart:
+    ''' rows 0, 2, 3, 5 and 7 in a register's high byte, rows 4, 8 and 9 as whole registers, name and
+    ''' unit as big-endian UTF-16 padded with NULs.
+    ''' </summary>
+    Private Sub Btn2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn2.Click
+        If loginPower <> userPower.super Then MsgBox(m_ErrPower) : Exit Sub
+        If CmbChanList.SelectedIndex < 0 Or m_DevLU Is Nothing Then Exit Sub
+        If isNetComm AndAlso Not App_netComm.Connection Then Exit Sub
+        Dim pair As Integer = CmbChanList.SelectedIndex
+        Dim blk(93) As Byte, heads(95) As Byte, v As Int16
+        For i As Integer = 1 To 47
+            v = GetValue(groupControl(i))
+            blk(2 * i - 2) = (v >> 8) And &HFF : blk(2 * i - 1) = v And &HFF
+        Next
+        Dim reg() As Integer = {0, 1, 11, 12, 13, 14, 15, 20, 21, 22}
+        For i As Integer = 0 To 19
+            Dim c As Control = headControl(i + 1)
+            Dim p As Integer = (i \ 10) * 48 + reg(i Mod 10) * 2
+            If TypeOf c Is TextBox Then
+                Encoding.BigEndianUnicode.GetBytes(c.Text.PadRight(CType(c, TextBox).MaxLength, Chr(0))).CopyTo(heads, p)
+            ElseIf "02357".Contains((i Mod 10).ToString) Then
+                heads(p) = GetValue(c) And &HFF
+            Else
+                v = GetValue(c)
+                heads(p) = (v >> 8) And &HFF : heads(p + 1) = v And &HFF
+            End If
+        Next
+
+        ProgressForm.ProgressBar1.Maximum = 10
+        ProgressForm.ProgressBar1.Value = 0
+        ProgressForm.Show()
+        ProgressForm.Timer1.Enabled = True
+        Dim start As Integer = 1155
+        If App_Devs(CmbDevs.SelectedIndex).Model = DevLU.EnumDev.LU5200 Or App_Devs(CmbDevs.SelectedIndex).Model = DevLU.EnumDev.LU5000V2 Then start = 2307
+        Dim ok As Boolean = m_DevLU.Set3200ChanParam(start + 78 * pair, blk, 47) AndAlso m_DevLU.Set3200ChanParam(768 + 48 * pair, heads, 48)
+        ProgressForm.Close()
+        MsgBox(IIf(ok, m_strOK, m_strErr))
+    End Sub
+
     Private Sub BtnCopyChannel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCopyChannel.Click
         If loginPower <> userPower.super Then MsgBox(m_ErrPower) : Exit Sub
         If isNetComm AndAlso Not App_netComm.Connection Then Exit Sub

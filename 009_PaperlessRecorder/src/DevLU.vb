@@ -869,6 +869,8 @@ Public Class DevLU
                 val(tempCount) = unitval
                 retSpot += 2
             Next
+            ' The signal type is the high byte of its register, as ReadN3200ChansParam reads it.
+            val(3) = myPacket(retSpot - 4)
             val(5) = myPacket(retSpot)
             retSpot += 2
             myunit = New Byte(9) {}
@@ -925,6 +927,7 @@ Public Class DevLU
                 val(tempCount + 10) = unitval
                 retSpot += 2
             Next
+            val(13) = myPacket(retSpot - 4)
             val(15) = myPacket(retSpot)
 
             retSpot += 2

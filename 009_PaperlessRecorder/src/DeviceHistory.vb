@@ -1414,6 +1414,7 @@ Public Class DeviceHistory
             CmdStr &= " from " & CmbDev.Text & " where "
         End If
         If SupperSearch.SelectedItem = SupperSearch.Items.Item(0) Then
+            CmdStr &= "("
             With SupperSearch.Items
                 For i = 1 To .Count - 1
                     If SearchCondition.SelectedIndex = 0 Then
@@ -1434,11 +1435,11 @@ Public Class DeviceHistory
                 CmdStr &= SupperSearch.Text.Replace("CHAN", "PV") & SearchCondition.Text & Value1.Text & " and "
             End If
         End If
-        ' The trailing "or " becomes "and " so the RecordTime clause can follow. In single-channel
-        ' mode the text already ends in " and ".
+        ' The trailing "or " closes the parenthesised channel conditions and becomes ") and ", so the
+        ' RecordTime clause applies to all of them. In single-channel mode the text already ends in " and ".
         If CmdStr.Substring(CmdStr.Length - 3, 3) = "or " Then
             CmdStr = CmdStr.Substring(0, CmdStr.Length - 3)
-            CmdStr &= "and "
+            CmdStr &= ") and "
         End If
         CmdStr &= "RecordTime between #" & StartDT.Value & "# and #" & EndDT.Value & "# order by RecordTime"
 

@@ -349,6 +349,7 @@ Public Class DeviceReal
             ' A new ThreadMgrCls is made on every start; stopping closes the current one.
             Me.threadMgr = New ThreadMgrCls
             Me.threadMgr.ThreadStart()
+            MainWindow.ReadAlmTimer.Enabled = True
 
         Else
             Me.threadMgr.ThreadClose()

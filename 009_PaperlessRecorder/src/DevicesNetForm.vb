@@ -37,8 +37,8 @@ Public Class DevicesNetForm
                     m_serDevs(i).appCom.Close()
                 End If
             Next
-            sysGetComDevs(m_serDevs, True)
             sysGetNetDevs(m_s2eDevs, True)
+            sysGetComDevs(m_serDevs, True)
             ' Polling runs only when at least one device is listed.
             If DataGrid.Rows.Count > 0 Then
                 Dim ff As New PollingForm()
@@ -58,6 +58,9 @@ Public Class DevicesNetForm
                 MsgBox(m_strNeedRestart)
                 IsAutoCloseForm = True
                 Application.Restart()
+                ' Under Mono, Restart called from this modal dialog starts the new process but leaves
+                ' this one's outer message loop running, so the old process ends here.
+                End
             Else
                 Me.Close()
             End If

@@ -538,6 +538,7 @@ Public Class MainWindow
     Private Sub MainWindow_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         GetPara()
         My.Forms.DevicesNetForm.Tag = ""
+        sys_init()
         Language()
         AddForms()
         Me.NotifyIcon1.Visible = True
@@ -665,8 +666,8 @@ Public Class MainWindow
         ' device 0.
         Static lngSN As Integer = -1
 
-        ' With no devices the timer stops itself and does not restart here. Something else must
-        ' re-enable it.
+        ' With no devices the timer stops itself and does not restart here; DeviceReal's EnPlay
+        ' re-enables it when reading starts.
         If App_Devs Is Nothing Then Me.ReadAlmTimer.Enabled = False : Exit Sub
         If App_Devs.Length = 0 Then Me.ReadAlmTimer.Enabled = False : Exit Sub
         ' While reading is paused, the labels keep whatever the last tick wrote.
@@ -881,7 +882,7 @@ Public Class MainWindow
     End Sub
 
     Private Sub tsmDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmDel.Click
-        SendKeys.Send("^X")
+        SendKeys.Send("{DEL}")
     End Sub
 
     Private Sub tsmAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmAbout.Click

@@ -993,7 +993,7 @@ Public Class RealForm
                 m_TurnCounter = m_Dev.ChannelLength \ 8
             End If
             m_StartNum = 0
-            m_EndNum = 7
+            m_EndNum = Math.Min(7, m_Dev.ChannelLength - 1)
 
             RealCurve1.SelShowCurve(m_StartNum, m_EndNum)
 

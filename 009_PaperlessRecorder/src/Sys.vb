@@ -1370,11 +1370,11 @@ Module Sys
             Exit Sub
         End If
 
-        ' The loop leaves LinkStr as the text after the last backslash, the file name with its
-        ' extension.
+        ' The loop leaves LinkStr as the text after the last backslash or slash, the file name with
+        ' its extension.
         i = 0
         Do While i <> -1
-            i = execlName.IndexOf("\", i + 1)
+            i = execlName.IndexOfAny("\/".ToCharArray(), i + 1)
             If i <> -1 Then LinkStr = execlName.Substring(i + 1, execlName.Length - i - 1)
         Loop
 

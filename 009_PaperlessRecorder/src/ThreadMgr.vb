@@ -454,6 +454,8 @@ Public Class ThreadMgrCls
             Dim obj As TcpThreadCls = New TcpThreadCls
             obj.s2eIndex = i
             Dim th As New Threading.Thread(New Threading.ThreadStart(AddressOf obj.GetTcpData))
+            ' Background, so the program still ends where Mono raises no FormClosed for DeviceReal (ThreadClose).
+            th.IsBackground = True
             th.Start()
             threadID(idx) = th
             idx += 1
@@ -464,6 +466,7 @@ Public Class ThreadMgrCls
             Dim obj As TcpThreadCls = New TcpThreadCls
             obj.comIndex = i
             Dim th As New Threading.Thread(New Threading.ThreadStart(AddressOf obj.GetSerialData))
+            th.IsBackground = True
             th.Start()
             threadID(idx) = th
             idx += 1

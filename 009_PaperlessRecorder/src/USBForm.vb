@@ -174,7 +174,7 @@ Public Class USBForm
         ' Byte 1 is used directly as the device address, not as an ASCII digit.
         ptr = bData(1)
         CreateDevAlmTable(usb_DB, CByte(ptr), DevLU.EnumDev.LU5000, isNotExist)
-        tbName = "[Alm- " + DevLU.EnumDev.LU5000.ToString + "-" + ptr.ToString & "]"
+        tbName = "[Alm-" + DevLU.EnumDev.LU5000.ToString + "-" + ptr.ToString & "]"
         ptr = 4
         ProgressBar1.Maximum = UBound(bData) - 48
         ' Each pass consumes 51 bytes in the body plus 1 from Next, so records are 52 bytes apart,
@@ -976,6 +976,7 @@ Public Class USBForm
             Case 0 '5000
                 Select Case cmbReadType.SelectedIndex
                     Case 0
+                        SplitFiles5000Alm(fileName)
                     Case 1 '5000 Date and para
                         SplitFiles5000Data(fileName)
                         SplitFiles5000Para(fileName)

@@ -478,7 +478,7 @@ L:
         Dim Data() As Single = New Single() {}
         Dim value() As Single = New Single() {}
 
-        If m_DevLU.ReadHisData(1, NumChannel, HisTime, Data, Length, datatype) = False Then
+        If m_DevLU.ReadHisData(1, NumChannel - 1, HisTime, Data, Length, datatype) = False Then
             Timer1.Enabled = True
             Exit Sub
         End If
@@ -540,7 +540,7 @@ L:
                 Application.DoEvents()
 
                 ReDim Data(-1)
-                m_DevLU.ReadHisData(i, NumChannel, HisTime, Data, Length, datatype)
+                m_DevLU.ReadHisData(i, NumChannel - 1, HisTime, Data, Length, datatype)
 
                 If status50 Then
                     ReDim Preserve value(UBound(value) + Data.Length \ 2)

@@ -189,6 +189,12 @@ Partial Public Class newChanPara
 
             SqlAndSetCopyPara(chname, CmbBoard.Text)
             ChangeLabsTxt(CmbBoard.Text)
+            ' The decimal places go first, so the range check on each value below uses this
+            ' channel's places.
+            SetComboxSelectIndex(CmbPointOut, .Item(19))
+            SetComboxSelectIndex(CmbPointAlm, .Item(20))
+            ShowInputType(.Item(27).ToString)   'INFO,4个合起 
+            SetComboxSelectIndex(CmbPoint, .Item(28))
             numLowMv.Value = .Item(5)
             numUpMv.Value = .Item(6)
             numSetValue.Value = .Item(7)
@@ -203,17 +209,13 @@ Partial Public Class newChanPara
             numAlm2.Value = .Item(16)
             numAlm3.Value = .Item(17)
             SetComboxSelectIndex(CmbFluxKp, .Item(18))
-            SetComboxSelectIndex(CmbPointOut, .Item(19))
-            SetComboxSelectIndex(CmbPointAlm, .Item(20))
             FluxK.Value = .Item(21).ToString
             Cut.Value = .Item(22).ToString
             numUpDisp.Value = .Item(23)
             numLowDisp.Value = .Item(24)
             SetComboxSelectIndex(CmbCpMode, .Item(25))
             ShowAlmType(.Item(26))
-            ShowInputType(.Item(27).ToString)   'INFO,4个合起 
 
-            SetComboxSelectIndex(CmbPoint, .Item(28))
             numDFilter.Value = .Item(29)
             SetComboxSelectIndex(CmbCtrModel, .Item(30))
             SetComboxSelectIndex(CmbPalm, .Item(31))
@@ -483,9 +485,9 @@ Partial Public Class newChanPara
         End If
 
 
-        ' Output current limits are always whole numbers, whatever the point setting.
-        numOutIHigh.DecimalPlaces = 0
-        numOutILow.DecimalPlaces = 0
+        ' The device scales the output current limits by the same point (DevLU.ByteToParam).
+        numOutIHigh.DecimalPlaces = value
+        numOutILow.DecimalPlaces = value
     End Sub
 
     Private Sub CmbPoint_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbPoint.SelectedIndexChanged

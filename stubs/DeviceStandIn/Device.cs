@@ -165,6 +165,10 @@ namespace DeviceStandIn
             {
                 bool clock = addr < Clock + 3 && addr + vals.Length > Clock;
                 if (clock) { DateTime n = Now; for (int i = 0; i < 3; i++) Regs[Clock + i] = Read(Clock + i, n); }
+                // Old models: the low byte of a channel record's first register is the board fitted; a write keeps it.
+                for (int i = 0; i < vals.Length; i++)
+                    if (!IsNew && addr + i >= 0x300 && addr + i < OldRecord(Channels) && (addr + i) % 32 == 0)
+                        vals[i] = (ushort)(vals[i] & 0xFF00 | Regs[addr + i] & 0xFF);
                 Array.Copy(vals, 0, Regs, addr, vals.Length);
                 if (!clock) return;
                 try
@@ -201,6 +205,11 @@ namespace DeviceStandIn
                     int intl = Math.Max(1, Math.Min(255, IsNew ? Regs[Head(ch) + 13] : Regs[OldRecord(ch) + 1] & 0xFF));
                     double blockLen = 252.0 * intl;
                     DateTime start = Epoch2000.AddSeconds(Math.Floor((t - Epoch2000).TotalSeconds / blockLen) * blockLen);
+                    // After an outage request written at HisParam (channel, time as bytes, interval, count),
+                    // that channel's samples for that time start there, at the interval asked.
+                    if (Regs[HisParam] == ch && Regs[HisParam + 1] == ((t.Year - 2000) << 8 | t.Month)
+                        && Regs[HisParam + 2] == (t.Day << 8 | t.Hour) && Regs[HisParam + 3] == (t.Minute << 8 | t.Second))
+                    { intl = Math.Max(1, (int)Regs[HisParam + 4]); start = t; }
                     int first = group <= 1 ? 0 : 60 + 64 * (group - 2), n = group <= 1 ? 60 : 64, at = group <= 1 ? 13 : 5;
                     r = new byte[at + 2 * n];
                     if (group <= 1)

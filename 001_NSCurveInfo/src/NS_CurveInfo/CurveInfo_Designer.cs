@@ -313,6 +313,8 @@ namespace NS_CurveInfo
             // 
             LblValue.AutoSize = true;
             LblValue.BorderStyle = BorderStyle.FixedSingle;
+            // Mono sizes this bordered AutoSize label by GDI text height and then draws no text in it; GDI+ text fits.
+            LblValue.UseCompatibleTextRendering = true;
             LblValue.Location = new System.Drawing.Point(4, 47);
             LblValue.Name = "LblValue";
             LblValue.Size = new System.Drawing.Size(2, 14);

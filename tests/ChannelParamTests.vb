@@ -1,0 +1,200 @@
+Imports System.IO
+Imports System.Reflection
+Imports Paperless_Recorder
+Imports Xunit
+
+' The channel-parameter view (newChanPara, and ChanPara3200Frm on its second page) against the device stand-in:
+' read, write one group, the 3200 form's round trip, and the rules they rest on (decimal point, super user).
+Public Class ChannelParamTests
+    Implements IDisposable
+
+    Private Server As DeviceStandIn.Server
+    Private Form As newChanPara
+    Private Answers As MessageAnswers
+
+    ''' <summary>
+    ''' The stand-in's devices as the device dialog and polling leave them (SysFile.xml, a parameter row a channel),
+    ''' and the view open on them as MainWindow opens it.
+    ''' </summary>
+    Private Sub Open(ByVal ParamArray specs() As String)
+        Answers = New MessageAnswers
+        Server = New DeviceStandIn.Server(0, specs)
+        Server.Start()
+        Dim folder As String = NewProgramFolder()
+        SysLanguage.App_LngRes.Disconnect()
+        SysLanguage.App_LngRes.XmlFile = Path.Combine(folder, "Zhcn.xml")
+        SysLanguage.App_LngRes.Connction()
+        Sys.App_DB.CreateDB()
+        Sys.App_DB.Connect("")
+        Dim ok As Boolean
+        Dim s2e As New Sys.StructS2eDev With {.IpAddr = "127.0.0.1", .Port = Server.Port.ToString}
+        s2e.App_Devs = Server.Devices.Select(Function(d) New Device With {.ID = d.Unit, .Model = CType([Enum].Parse(GetType(DevLU.EnumDev), d.Model), DevLU.EnumDev)}).ToArray()
+        For Each dev As Device In s2e.App_Devs
+            Sys.CreateDevParaTable(Sys.App_DB, dev.ID, dev.Model, ok)
+            For ch As Integer = 0 To Server.Device(dev.ID).Channels - 1
+                Dim para As New DevLU.StructParam With {.P0_CHANID = ch, .P1_ControlBoard = DevLU.EnumBoard.LU901, .P3_RecordInterval = 1, .Pt_PositAndNeg = 1, .p7_SettingValue = 50}
+                Sys.SaveParaToDbFile(dev, para, 0, 0, 0, 0, 0, 0, 0, "")
+            Next
+        Next
+        Sys.sysSetNetDevs(New Sys.StructS2eDev() {s2e})
+        Sys.sysGetNetDevs(Sys.m_s2eDevs, True)
+        Sys.sysGetComDevs(Sys.m_serDevs, True)
+        Sys.GetPara()
+        Sys.loginPower = Sys.userPower.super
+        Form = New newChanPara
+        Form.Show()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Form IsNot Nothing Then Form.Dispose()
+        If Answers IsNot Nothing Then Answers.Dispose()
+        If Server IsNot Nothing Then Server.Dispose()
+        Sys.loginPower = Sys.userPower.General
+    End Sub
+
+    ''' <summary>
+    ''' An old-model channel chosen as the user chooses it: the view opens on the 3200 form, whose device list hands
+    ''' an old model over to the first page; then the channel's button.
+    ''' </summary>
+    Private Sub ChooseOld(ByVal dev As Integer, ByVal chan As String)
+        Frm3200.CmbDevs.SelectedIndex = dev
+        Assert.Equal(0, Form.TabControl1.SelectedIndex)
+        Assert.Equal(dev, Form.CmbDevs.SelectedIndex)
+        CType(Form.chPanel.Controls(chan), RadioButton).Checked = True
+    End Sub
+
+    Private Function Regs(ByVal unit As Integer, ByVal start As Integer, ByVal count As Integer) As UShort()
+        Return Enumerable.Range(start, count).Select(Function(a) Server.Device(unit).Read(a)).ToArray()
+    End Function
+
+    Private ReadOnly Property Frm3200 As ChanPara3200Frm
+        Get
+            Return CType(Form.TabPage2.Controls(0), ChanPara3200Frm)
+        End Get
+    End Property
+
+    <Fact>
+    Public Sub OldModel_Read_FillsTheParaTableAndTheFormWithTheDevicesChannelValues()
+        Open("1:LU3000")
+        ChooseOld(0, "CHAN03")
+        ' The stored row shows with its decimal point, whatever places the boxes had before.
+        Assert.Equal(50D, Form.numSetValue.Value)
+        Dim rec As Integer = Server.Device(1).OldRecord(2)
+        Server.Device(1).Write(rec + 4, 777)                 ' CHAN03's set value, one decimal: 77.7
+
+        Form.Btn1.PerformClick()
+
+        Dim ok As Boolean
+        Dim row As DataRow = Sys.App_DB.SQL("select Board,SN,RecordInterval,Unit,LowMV,UpMV,SetValue,Hy,LowOutI,UpOutI,AlmDev,AlmLow,AlmUp,DisUp,AlmType,PointPlace,TagStr from [Para-LU3000-1] where CHAN=""CHAN03""", ok).Tables(0).Rows(0)
+        Assert.Equal({"LU901", "15", "2", "0", "0", "100", "77.7", "0.5", "4", "20", "50", "10", "90", "100", "6", "1", "CH03"}, row.ItemArray.Select(Function(o) o.ToString).ToArray())
+        ' The form shows them with the channel's decimal point.
+        Assert.Equal({77.7D, 0.5D, 4D, 20D, 90D}, {Form.numSetValue.Value, Form.numHy.Value, Form.numOutILow.Value, Form.numOutIHigh.Value, Form.numAlm3.Value})
+        Assert.Equal("0.1", Form.CmbPoint.Text)
+    End Sub
+
+    <Fact>
+    Public Sub OldModel_WriteOneGroup_ChangesExactlyThatGroupsRegisters_ScaledByTheDecimalPoint()
+        Open("1:LU3000")
+        ChooseOld(0, "CHAN03")
+        Form.Btn1.PerformClick()
+        Dim rec As Integer = Server.Device(1).OldRecord(2)
+        Dim before() As UShort = Regs(1, rec, 26)
+
+        Form.numOutIHigh.Value = 18.5D                        ' group 6: output current low and high
+        Form.cmbGropindex.SelectedIndex = 5
+        Form.Btn2.PerformClick()
+
+        Dim expected() As UShort = CType(before.Clone, UShort())
+        expected(11) = 185
+        Assert.Equal(expected, Regs(1, rec, 26))
+        Assert.Empty(Answers.Messages)
+        Form.Btn1.PerformClick()
+        Assert.Equal(18.5D, Form.numOutIHigh.Value)
+    End Sub
+
+    <Fact>
+    Public Sub Form3200_ReadThenWriteOfOnePair_SendsBackWhatItShows_AndReadsBackTheChanges()
+        Open("1:LU3000", "2:LU3200")
+        Dim dev As DeviceStandIn.Device = Server.Device(2)
+        Dim block As Integer = dev.PairBlock(2), heads As Integer = dev.Head(2)
+        ' Alarm outputs (a3, b3) the form's lists hold.
+        dev.Write(block + 2, 1)
+        dev.Write(block + 7, 2)
+        Dim f As ChanPara3200Frm = Frm3200
+        ChooseOld(0, "CHAN01")
+        ' A new model chosen on the first page hands back to the 3200 form.
+        Form.CmbDevs.SelectedIndex = 1
+        Assert.Equal(1, Form.TabControl1.SelectedIndex)
+        Assert.Equal(1, f.CmbDevs.SelectedIndex)
+        Assert.Equal(8, f.CmbChanList.Items.Count)
+        f.CmbChanList.SelectedIndex = 1
+        Assert.Equal("CHAN03+CHAN04", f.NameChannel.Text)
+
+        f.BtnRead.PerformClick()
+        Assert.Equal({"CH03", "CH04", "℃", "%", "0-10V", "1000"}, {f.TextBox1.Text, f.TextBox4.Text, f.TextBox2.Text, f.TextBox3.Text, f.ComboBox4.Text, f.NumericUpDown2.Value.ToString})
+        Assert.Equal(1, f.a3.SelectedIndex)
+        Dim blockBefore() As UShort = Regs(2, block, 47)
+
+        f.TextBox1.Text = "T03X"
+        f.NumericUpDown2.Value = 1500
+        f.e3.Value = 1.234D                                   ' e3 is register 22 of the block
+        f.Btn2.PerformClick()
+
+        Assert.Equal({"成功"}, Answers.Messages)
+        Dim expected() As UShort = CType(blockBefore.Clone, UShort())
+        expected(22) = 1234
+        Assert.Equal(expected, Regs(2, block, 47))
+        Assert.Equal({&H54US, &H30US, &H33US, &H58US, 0US}, Regs(2, heads + 1, 5))
+        Assert.Equal(1500US, dev.Read(heads + 21))
+
+        f.CmbChanList.SelectedIndex = 0
+        f.CmbChanList.SelectedIndex = 1
+        Assert.Equal("", f.TextBox1.Text)
+        f.BtnRead.PerformClick()
+        Assert.Equal({"T03X", "CH04", "℃", "0-10V", "4", "2", "1"}, {f.TextBox1.Text, f.TextBox4.Text, f.TextBox2.Text, f.ComboBox4.Text, f.ComboBox1.Text, f.NumericUpDown1.Value.ToString, f.ComboBox2.Text})
+        Assert.Equal({1500D, 1.234D}, {f.NumericUpDown2.Value, f.e3.Value})
+    End Sub
+
+    <Fact>
+    Public Sub Write_ByAUserWhoIsNotSuper_IsRefusedOnBothForms_AndSendsNothing()
+        Open("1:LU3000", "2:LU3200")
+        ChooseOld(0, "CHAN03")
+        Dim rec As Integer = Server.Device(1).OldRecord(2)
+        Dim before() As UShort = Regs(1, rec, 26)
+        Sys.loginPower = Sys.userPower.advanced
+
+        Form.cmbGropindex.SelectedIndex = 0
+        Form.Btn2.PerformClick()
+        Form.CmbDevs.SelectedIndex = 1
+        Frm3200.CmbChanList.SelectedIndex = 1
+        Frm3200.Btn2.PerformClick()
+
+        Assert.Equal({Sys.m_ErrPower, Sys.m_ErrPower}, Answers.Messages)
+        Assert.Equal(before, Regs(1, rec, 26))
+        Assert.Equal(&H101US, Server.Device(2).Read(Server.Device(2).Head(2)))
+    End Sub
+
+    ''' <summary>Answers each message box the code shows (OK) and keeps its text.</summary>
+    Private Class MessageAnswers
+        Implements IDisposable
+        Private ReadOnly m_Timer As New System.Windows.Forms.Timer With {.Interval = 100}
+        Public ReadOnly Messages As New List(Of String)
+
+        Public Sub New()
+            AddHandler m_Timer.Tick, AddressOf Answer
+            m_Timer.Start()
+        End Sub
+
+        Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
+            For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                If Not f.Visible OrElse f.GetType.Name <> "MessageBoxForm" Then Continue For
+                Messages.Add(CStr(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                f.Controls.OfType(Of Button).First().PerformClick()
+            Next
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            m_Timer.Dispose()
+        End Sub
+    End Class
+End Class

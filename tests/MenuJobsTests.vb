@@ -1,0 +1,424 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Text
+Imports NS_DBEngine
+Imports NS_ProcResolver
+Imports Paperless_Recorder
+Imports Xunit
+
+' The main window's other menu jobs, each through its form: users, data files, language, device clock, upload, USB import.
+Public Class MenuJobsTests
+
+    ''' <summary>
+    ''' A program folder (TestFolders) with the shipped SysData.mdb open as AppSysDB and the shipped language files,
+    ''' Zhcn.xml in use.
+    ''' </summary>
+    Private Function ProgramFolder() As String
+        Dim folder As String = NewProgramFolder()
+        Dim shipped As String = Path.GetDirectoryName(New Uri(GetType(MenuJobsTests).Assembly.CodeBase).LocalPath)
+        File.Copy(Path.Combine(shipped, "SysData.mdb"), Path.Combine(folder, "SysData.mdb"))
+        Directory.CreateDirectory(Path.Combine(folder, "Language"))
+        For Each f As String In {"Zhcn.xml", "English.xml"}
+            File.Copy(Path.Combine(shipped, "Language", f), Path.Combine(folder, "Language", f))
+        Next
+        SysLanguage.LngFile = Path.Combine(folder, "Language") & Path.DirectorySeparatorChar
+        SysLanguage.App_LngRes.Disconnect()
+        SysLanguage.App_LngRes.XmlFile = SysLanguage.LngFile & "Zhcn.xml"
+        SysLanguage.App_LngRes.Connction()
+        Sys.AppSysDB.Disconnect()
+        Sys.AppSysDB.SetPath(folder)
+        Sys.AppSysDB.SetFileName("SysData.mdb")
+        Sys.AppSysDB.Connect("")
+        Return folder
+    End Function
+
+    Private Shared Function User(ByVal Name As String) As String
+        Dim ok As Boolean
+        Dim rows As DataRowCollection = Sys.AppSysDB.SQL("select name,ps,power0,power1,power2 from userinfo where name='" & Name & "'", ok).Tables(0).Rows
+        Return If(rows.Count = 0, "", String.Join("|", rows(0).ItemArray))
+    End Function
+
+    Private Shared Function UserOfRecord() As String
+        Dim ok As Boolean
+        Return Sys.AppSysDB.SQL("select UserName from SystemData", ok).Tables(0).Rows(0)(0).ToString
+    End Function
+
+    Private Shared Function NetDevice(ByVal Server As DeviceStandIn.Server, ByVal ID As Byte, ByVal Model As DevLU.EnumDev) As Device
+        Return New Device With {.ID = ID, .Model = Model, .m_IP = "127.0.0.1", .m_Port = Server.Port}
+    End Function
+
+    Private Shared Sub PumpUntil(ByVal Done As Func(Of Boolean), ByVal Seconds As Integer)
+        Dim limit As Date = Now.AddSeconds(Seconds)
+        While Not Done() AndAlso Now < limit
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+        Assert.True(Done(), "timed out")
+    End Sub
+
+    Private Shared Sub Near(ByVal Expected As Date, ByVal Actual As Date)
+        Assert.InRange((Actual - Expected).TotalSeconds, -3, 3)
+    End Sub
+
+    <Fact>
+    Public Sub ChangeUser_RefusesAWrongPassword_LogsInWithTheRightOneAndRecordsTheUser_ModifyChangesThePassword()
+        ProgramFolder()
+        Sys.loginName = ""
+        Using ans As New Answers, form As New LoginForm
+            form.Show()
+            form.ComboBox1.Text = "Admin"
+            form.PasswordTextBox.Text = "wrong"
+            form.OK.PerformClick()
+            Assert.Equal({"密码错误！"}, ans.Messages)
+            Assert.Equal(userPower.General, Sys.loginPower)
+            Assert.Equal("", UserOfRecord())
+            Assert.True(form.Visible)
+
+            form.PasswordTextBox.Text = "admin"
+            form.OK.PerformClick()
+            Assert.Equal(userPower.super, Sys.loginPower)
+            Assert.Equal("Admin", UserOfRecord())
+            Assert.False(form.Visible)
+        End Using
+
+        Sys.loginName = ""
+        Sys.loginPower = userPower.General
+        Using ans As New Answers, form As New LoginForm
+            form.Show()
+            form.btnSet.PerformClick()
+            form.oldPassword.Text = "admin"
+            form.modPassword1.Text = "new"
+            form.modPassword2.Text = "other"
+            form.btnModify.PerformClick()
+            Assert.Equal("Admin|admin|True|False|False", User("Admin"))
+            form.modPassword2.Text = "new"
+            form.btnModify.PerformClick()
+            Assert.Equal("Admin|new|True|False|False", User("Admin"))
+            ' Modify leaves the new password in the login box.
+            form.OK.PerformClick()
+            Assert.Equal("Admin", Sys.loginName)
+            Assert.Equal(userPower.super, Sys.loginPower)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UserManage_AddsUpdatesAndDeletesAUserWithItsPower_AndIsForTheSuperUserOnly()
+        ProgramFolder()
+        Using ans As New Answers, form As New UserForm
+            form.Show()
+            form.btnAdd.PerformClick()
+            form.txtUserName.Text = "op1"
+            form.txtPwd.Text = "op"
+            form.txtPwd2.Text = "op"
+            form.btnAdd.PerformClick()
+            Assert.Equal("op1|op|False|False|True", User("op1"))
+            Assert.Equal(1, CType(form.DataGrid.DataSource, DataTable).Rows.Count)
+
+            form.Opt2.Checked = True
+            form.btnUpdate.PerformClick()
+            Assert.Equal("op1|op|False|True|False", User("op1"))
+
+            ans.Reply = DialogResult.No
+            form.btnDel.PerformClick()
+            Assert.NotEqual("", User("op1"))
+            ans.Reply = DialogResult.Yes
+            form.btnDel.PerformClick()
+            Assert.Equal("", User("op1"))
+            Assert.Equal(0, CType(form.DataGrid.DataSource, DataTable).Rows.Count)
+        End Using
+
+        Sys.loginPower = userPower.advanced
+        Using ans As New Answers, main As New MainWindow
+            main.tsmUserManage.PerformClick()
+            Assert.Equal({Sys.m_ErrPower}, ans.Messages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DataFileOverTheLimit_IsArchived_TheNewOneKeepsTheConfiguredDevicesParameters_FileCleanupListsDeletesAndSetsTheLimit()
+        Dim folder As String = ProgramFolder()
+        ' CheckDataFileLen and ClearFileForm work on Data beside the program.
+        Dim data As String = Path.Combine(Application.StartupPath, "Data")
+        Dim archives As Func(Of String()) = Function() Directory.GetFiles(data, "??????????????-??????????????.mdb")
+        Directory.CreateDirectory(data)
+        Array.ForEach(archives(), AddressOf File.Delete)
+        File.Delete(Path.Combine(data, "now.mdb"))
+        Sys.App_DB.Disconnect()
+        Sys.App_DB.SetPath(Application.StartupPath & "\Data")
+        Sys.App_DB.CreateDB()
+        Sys.App_DB.Connect("")
+        Try
+            Dim ok As Boolean
+            For Each dev As Device In {New Device With {.Model = DevLU.EnumDev.LU3000, .ID = 1}, New Device With {.Model = DevLU.EnumDev.LU3200, .ID = 2}}
+                Dim name As String = dev.Model.ToString & "-" & dev.ID.ToString
+                Sys.CreateDevParaTable(Sys.App_DB, dev.ID, dev.Model, ok)
+                Sys.CreateDevValueTable(Sys.App_DB, dev.ID, dev.Model, ok, False)
+                Sys.CreateDevAlmTable(Sys.App_DB, dev.ID, dev.Model, ok)
+                Sys.SaveParaToDbFile(dev, New DevLU.StructParam, 0, 0, 0, 0, 0, 0, 0, "T")
+                Sys.App_DB.SQL("insert into [" & name & "](RecordTime,PV01) values('" & Now.ToString & "',1)", ok)
+                Sys.App_DB.SQL("insert into [Alm-" & name & "](RecordTime,PV01) values('" & Now.ToString & "','H')", ok)
+                Assert.True(ok)
+            Next
+            Sys.App_Devs = {New Device With {.Model = DevLU.EnumDev.LU3000, .ID = 1}}
+            Sys.cFileLen = 1
+
+            Sys.CheckDataFileLen()
+            Assert.Empty(archives())
+
+            Sys.App_DB.SQL("insert into [Alm-LU3200-2](RecordTime,PV02) values('" & Now.ToString & "','" & New String("x"c, 1100000) & "')", ok)
+            Sys.CheckDataFileLen()
+            Dim archive As String = Assert.Single(archives())
+            Dim old As New DBEngine(data, Path.GetFileName(archive))
+            old.Connect("")
+            Assert.Equal(2, old.SQL("select * from [Alm-LU3200-2]", ok).Tables(0).Rows.Count)
+            Assert.Equal(1, old.SQL("select * from [LU3000-1]", ok).Tables(0).Rows.Count)
+            old.Disconnect()
+            Assert.Equal({"Alm-LU3000-1", "LU3000-1", "Para-LU3000-1"}, CType(Sys.OptDBS(Path.Combine(data, "now.mdb")), String()).OrderBy(Function(s) s).ToArray())
+            Assert.Equal(1, Sys.App_DB.SQL("select * from [Para-LU3000-1]", ok).Tables(0).Rows.Count)
+            Assert.Equal(0, Sys.App_DB.SQL("select * from [LU3000-1]", ok).Tables(0).Rows.Count)
+            Assert.Equal(0, Sys.App_DB.SQL("select * from [Alm-LU3000-1]", ok).Tables(0).Rows.Count)
+            Assert.True(Sys.App_DB.DBSize < 1024 * 1024)
+
+            Using ans As New Answers, form As New ClearFileForm
+                form.Show()
+                Assert.Equal({Path.GetFileNameWithoutExtension(archive)}, form.ListBox1.Items.Cast(Of String).ToArray())
+                form.ListBox1.SelectedIndex = 0
+                form.Btn1.PerformClick()
+                Assert.Empty(archives())
+                Assert.Empty(form.ListBox1.Items)
+
+                form.FileLens.Value = 50
+                form.Btn3.PerformClick()
+                Assert.Equal(50, Sys.cFileLen)
+                Assert.Equal("50", New ProcResolver(Path.Combine(folder, "SysFile.xml")).GetNodeValue(Sys.SysPart, Sys.SysLimitFileLens))
+            End Using
+        Finally
+            Sys.App_DB.Disconnect()
+            Array.ForEach(archives(), AddressOf File.Delete)
+            File.Delete(Path.Combine(data, "now.mdb"))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EnglishMenu_RelabelsTheOpenFormsFromEnglishXml_WhichHoldsEveryKeyTheyRead_AndChineseRelabelsThemBack()
+        Dim folder As String = ProgramFolder()
+        Dim english As String = Path.Combine(folder, "Language", "English.xml")
+        Dim shipped() As Byte = File.ReadAllBytes(english)
+        Sys.UpLoadFilePath = Path.Combine(folder, "UpLoadDataFile")
+        Using main As New MainWindow
+            main.tsmEnglish.PerformClick()
+            Assert.Equal("File", main.tsmFile.Text)
+            Assert.Equal("Change User", main.tsmChangUser.Text)
+            Assert.Equal("Alarm History", Paperless_Recorder.My.MyProject.Forms.AlarmForm.LblTitle.Text)
+            Assert.Equal("English", New ProcResolver(Path.Combine(folder, "SysFile.xml")).GetNodeValue(Sys.SysPart, Sys.SysLng))
+            ' The dialogs of these jobs read their captions when they open.
+            Dim usb As New USBForm
+            usb.usb_DB.SetPath(Path.Combine(folder, "USB"))
+            For Each f As Form In {New LoginForm, New UserForm, New ClearFileForm, New SysTimeForm, New UpLoadForm, usb, New About}
+                f.Show()
+                f.Dispose()
+            Next
+            ' Nothing was missing from English.xml, so nothing was appended to it.
+            Assert.Equal(shipped, File.ReadAllBytes(english))
+
+            main.tsmZhcn.PerformClick()
+            Assert.Equal("文件", main.tsmFile.Text)
+            Assert.Equal("历史报警", Paperless_Recorder.My.MyProject.Forms.AlarmForm.LblTitle.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeviceClock_ReadShowsTheChosenDevicesClock_ClockSetsEveryDeviceToThePcTime_AndTheCountdownRuns()
+        ProgramFolder()
+        Using server As New DeviceStandIn.Server(0, "1:LU3000", "2:LU3200"), ans As New Answers, form As New SysTimeForm
+            server.Start()
+            server.Device(1).ClockOffset = TimeSpan.FromDays(-3)
+            server.Device(2).ClockOffset = TimeSpan.FromHours(5)
+            Sys.App_Devs = {NetDevice(server, 1, DevLU.EnumDev.LU3000), NetDevice(server, 2, DevLU.EnumDev.LU3200)}
+            form.Show()
+            Assert.Equal({"LU3000-1", "LU3200-2"}, form.cmbModel.Items.Cast(Of String).ToArray())
+
+            form.BtnRead.PerformClick()
+            Assert.Equal({"设备时间读取成功!"}, ans.Messages)
+            Near(Now.AddDays(-3), form.DT.Value)
+
+            form.BtnClock.PerformClick()
+            Near(Now, server.Device(1).Now)
+            Near(Now, server.Device(2).Now)
+            form.cmbModel.SelectedIndex = 1
+            form.BtnRead.PerformClick()
+            Near(Now, form.DT.Value)
+
+            server.Stop()
+            form.BtnRead.PerformClick()
+            Assert.Equal("读取设备时间失败!", ans.Messages.Last)
+
+            ' The PC clock and the countdown to closing the program.
+            PumpUntil(Function() form.Label1.Text <> "", 3)
+            Near(Now, CDate(form.Label1.Text))
+            form.TxtLimite.Value = 2
+            form.CheckBox1.Checked = True
+            Assert.Contains(form.Label3.Text, {"00:02:00", "00:01:59"})
+            PumpUntil(Function() form.Label3.Text < "00:01:59", 3)
+            form.CheckBox1.Checked = False
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Upload_StoresTheDevicesHistoryOfTheChosenSpanInUpLoadDataFileNowMdb()
+        Dim folder As String = ProgramFolder()
+        Using server As New DeviceStandIn.Server(0, "1:LU3000")
+            server.Start()
+            Dim dev As Device = NetDevice(server, 1, DevLU.EnumDev.LU3000)
+            dev.AddChannels(1)
+            dev.SetChannel(0, New Device.ChannelType With {.ch = 1, .Board = DevLU.EnumBoard.LU901, .RecordInterval = 2})
+            Sys.App_Devs = {dev}
+            ' The upload file as MainWindow.CreateDirAndFile makes it before it opens the form.
+            Sys.UpLoadFilePath = Path.Combine(folder, "UpLoadDataFile")
+            Dim ok As Boolean
+            Dim up As New DBEngine(Sys.UpLoadFilePath, "now.mdb")
+            up.CreateDB()
+            up.Connect("")
+            Sys.CreateDevValueTable(up, 1, DevLU.EnumDev.LU3000, ok, False)
+            up.Disconnect()
+
+            ' A minute inside one of the device's blocks of 252 records, 2 s apart, ten minutes back.
+            Dim epoch As New Date(2000, 1, 1)
+            Dim block As Date = epoch.AddSeconds(Math.Floor((Now.AddMinutes(-10) - epoch).TotalSeconds / 504) * 504)
+            Using form As New UpLoadForm
+                form.IsCoverData = True
+                form.Show()
+                form.CmbID.SelectedIndex = 0
+                form.StartDT.Value = block.AddSeconds(20)
+                form.EndDT.Value = block.AddSeconds(80)
+                form.btn1.PerformClick()
+                PumpUntil(Function() form.btn2.Enabled, 60)
+            End Using
+
+            up.Connect("")
+            Dim rows As DataRowCollection = up.SQL("select RecordTime,PV01 from [LU3000-1] order by RecordTime", ok).Tables(0).Rows
+            up.Disconnect()
+            Assert.Equal(31, rows.Count)
+            For i As Integer = 0 To 30
+                Dim t As Date = block.AddSeconds(20 + 2 * i)
+                Assert.Equal(t, CDate(rows(i)(0)))
+                Assert.InRange(CDbl(rows(i)(1)) - server.Device(1).Value(0, t), -0.06, 0.06)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UsbImport_OfAnLU5000DataFileAndAlarmFile_FillsTheirTablesInUsbNowMdb()
+        Dim folder As String = ProgramFolder()
+        ' Data file: 32 channel records (28 bytes from 4: upper, lower, decimals, unit, type), "#End", address 007 and
+        ' 32 channels at 900, then from 32*40+13 records of a byte, seconds since 1970 and 32 singles.
+        Dim t0 As New Date(2024, 1, 5, 12, 0, 0)
+        Dim dataFile(1293 + 133 * 3 - 1) As Byte
+        For ch As Integer = 0 To 31
+            BitConverter.GetBytes(1000).CopyTo(dataFile, 4 + 28 * ch)
+            BitConverter.GetBytes(-50).CopyTo(dataFile, 8 + 28 * ch)
+            dataFile(12 + 28 * ch) = 1
+            Encoding.ASCII.GetBytes("PT100").CopyTo(dataFile, 24 + 28 * ch)
+        Next
+        Encoding.ASCII.GetBytes("#End00732").CopyTo(dataFile, 900)
+        For k As Integer = 0 To 2
+            BitConverter.GetBytes(CUInt((t0.AddMinutes(k) - New Date(1970, 1, 1)).TotalSeconds)).CopyTo(dataFile, 1294 + 133 * k)
+            For ch As Integer = 0 To 31
+                BitConverter.GetBytes(CSng(k * 100 + ch + 0.5)).CopyTo(dataFile, 1298 + 133 * k + 4 * ch)
+            Next
+        Next
+        ' Alarm file: the address at 1, then 52-byte records from 4: channel, start and end time, value.
+        Dim almFile(4 + 52 * 2 - 1) As Byte
+        almFile(1) = 7
+        For k As Integer = 0 To 1
+            For Each part As KeyValuePair(Of Integer, String) In {New KeyValuePair(Of Integer, String)(0, {"03", "11"}(k)),
+                    New KeyValuePair(Of Integer, String)(4, {"20240105 12:30:45", "20240105 13:00:00"}(k)),
+                    New KeyValuePair(Of Integer, String)(24, "20240105 14:00:00"),
+                    New KeyValuePair(Of Integer, String)(43, {"12.5", "99.0"}(k))}
+                Encoding.ASCII.GetBytes(part.Value).CopyTo(almFile, 4 + 52 * k + part.Key)
+            Next
+        Next
+        File.WriteAllBytes(Path.Combine(folder, "LU5000.his"), dataFile)
+        File.WriteAllBytes(Path.Combine(folder, "LU5000.alm"), almFile)
+
+        Using ans As New Answers, form As New USBForm
+            form.usb_DB.SetPath(Path.Combine(folder, "USB"))
+            form.cmbYBType.SelectedIndex = 0
+            form.Show()
+            form.btnDown.PerformClick()
+            ans.FileName = Path.Combine(folder, "LU5000.his")
+            form.btnBrower.PerformClick()
+            form.btnDown.PerformClick()
+            PumpUntil(Function() form.txtFileName.Text = "" AndAlso form.BtnClose.Enabled, 30)
+
+            form.btnUp.PerformClick()
+            form.btnUp.PerformClick()
+            form.cmbReadType.SelectedIndex = 0
+            form.btnDown.PerformClick()
+            ans.FileName = Path.Combine(folder, "LU5000.alm")
+            form.btnBrower.PerformClick()
+            form.btnDown.PerformClick()
+            PumpUntil(Function() form.txtFileName.Text = "" AndAlso form.BtnClose.Enabled, 30)
+        End Using
+
+        Dim ok As Boolean
+        Dim usb As New DBEngine(Path.Combine(folder, "USB"), "now.mdb")
+        usb.Connect("")
+        Try
+            Dim values As DataRowCollection = usb.SQL("select * from [LU5000-7] order by RecordTime", ok).Tables(0).Rows
+            Assert.Equal(3, values.Count)
+            Assert.Equal(t0.AddMinutes(2), CDate(values(2)("RecordTime")))
+            Assert.Equal(231.5F, CSng(values(2)("PV32")))
+            Assert.Equal(-19999.0F, CSng(values(2)("PV33")))
+            Dim para As DataRowCollection = usb.SQL("select CHAN,Board,DisUp,DisLow,PointPlace from [Para-LU5000-7] order by CHAN", ok).Tables(0).Rows
+            Assert.Equal(32, para.Count)
+            Assert.Equal("CHAN01|LU901|1000|-50|1", String.Join("|", para(0).ItemArray))
+            Dim alarms As DataRowCollection = usb.SQL("select RecordTime,PV03,PV11 from [Alm-LU5000-7] order by RecordTime", ok).Tables(0).Rows
+            Assert.Equal(2, alarms.Count)
+            Assert.Equal(New Date(2024, 1, 5, 12, 30, 45), CDate(alarms(0)(0)))
+            Assert.Equal("12.5", alarms(0)(1))
+            Assert.Equal("99.0", alarms(1)(2))
+        Finally
+            usb.Disconnect()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' While it lives, answers the modal boxes the program opens (Mono draws them as its own forms): a message box
+    ''' gets Reply and its text is kept; a file dialog gets FileName typed into its name box and accepted.
+    ''' </summary>
+    Private Class Answers
+        Implements IDisposable
+        Private ReadOnly m_Timer As New Timer With {.Interval = 50}
+        Public Reply As DialogResult = DialogResult.OK
+        Public FileName As String = ""
+        Public ReadOnly Messages As New List(Of String)
+
+        Public Sub New()
+            AddHandler m_Timer.Tick, AddressOf Answer
+            m_Timer.Start()
+        End Sub
+
+        Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
+            For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                If Not f.Visible Then Continue For
+                Select Case f.GetType.Name
+                    Case "MessageBoxForm"
+                        Messages.Add(CStr(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                        f.DialogResult = Reply
+                    Case "DialogForm"
+                        All(f).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
+                        f.AcceptButton.PerformClick()
+                End Select
+            Next
+        End Sub
+
+        Private Shared Function All(ByVal c As Control) As IEnumerable(Of Control)
+            Return c.Controls.Cast(Of Control).SelectMany(Function(k) {k}.Concat(All(k)))
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            m_Timer.Dispose()
+        End Sub
+    End Class
+End Class

@@ -1,0 +1,145 @@
+Imports System.IO
+Imports Paperless_Recorder
+Imports Xunit
+
+' Real-time reading (DeviceReal, ThreadMgr, RealForm) against the device stand-in.
+Public Class RealTimeTests
+    Implements IDisposable
+
+    Private Server As DeviceStandIn.Server
+    Private Real As DeviceReal
+
+    ''' <summary>
+    ''' The stand-in's devices as the device dialog and polling leave them: SysFile.xml's NetComm section
+    ''' (sysSetNetDevs), their tables in now.mdb with one parameter row a channel (alarm type 1 as A1's), then
+    ''' loaded as WelcomeForm and MainWindow load them.
+    ''' </summary>
+    Private Sub SetUpDevices(ByVal ParamArray specs() As String)
+        Server = New DeviceStandIn.Server(0, specs)
+        Server.Start()
+        Dim folder As String = NewProgramFolder()
+        SysLanguage.App_LngRes.Disconnect()
+        SysLanguage.App_LngRes.XmlFile = Path.Combine(folder, "English.xml")
+        SysLanguage.App_LngRes.Connction()
+        Sys.App_DB.CreateDB()
+        Sys.App_DB.Connect("")
+        Dim ok As Boolean
+        Dim s2e As New Sys.StructS2eDev With {.IpAddr = "127.0.0.1", .Port = Server.Port.ToString}
+        s2e.App_Devs = Server.Devices.Select(Function(d) New Device With {.ID = d.Unit, .Model = CType([Enum].Parse(GetType(DevLU.EnumDev), d.Model), DevLU.EnumDev)}).ToArray()
+        For Each dev As Device In s2e.App_Devs
+            Sys.CreateDevParaTable(Sys.App_DB, dev.ID, dev.Model, ok)
+            Sys.CreateDevValueTable(Sys.App_DB, dev.ID, dev.Model, ok, True)
+            Sys.CreateDevAlmTable(Sys.App_DB, dev.ID, dev.Model, ok)
+            For ch As Integer = 0 To Server.Device(dev.ID).Channels - 1
+                Dim para As New DevLU.StructParam With {.P0_CHANID = ch, .P1_ControlBoard = DevLU.EnumBoard.LU901, .Po_ShowUpRang = 100, .P9_PID1 = 1}
+                Sys.SaveParaToDbFile(dev, para, 0, 0, 0, 0, 0, 0, 0, "")
+            Next
+        Next
+        Sys.sysSetNetDevs(New Sys.StructS2eDev() {s2e})
+        Sys.sysGetNetDevs(Sys.m_s2eDevs, True)
+        Sys.sysGetComDevs(Sys.m_serDevs, True)
+        Sys.GetPara()
+    End Sub
+
+    Private Sub Play()
+        Real = Paperless_Recorder.My.MyProject.Forms.DeviceReal
+        Real.Show()
+        Real.BtnPlay.PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Pumps the form's timers until the table has a row that fits, and returns the newest such row.
+    ''' </summary>
+    Private Function NewestRow(ByVal table As String, ByVal where As String) As DataRow
+        Dim ok As Boolean
+        Dim untilTime As Date = Now.AddSeconds(40)
+        Do
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+            Dim ds As DataSet = Sys.App_DB.SQL("select top 1 * from [" & table & "] where " & where & " order by RecordTime desc", ok)
+            If ok AndAlso ds.Tables(0).Rows.Count > 0 Then Return ds.Tables(0).Rows(0)
+        Loop While Now < untilTime
+        Throw New TimeoutException("no row in " & table & " where " & where)
+    End Function
+
+    Private Function RowCount(ByVal table As String) As Integer
+        Dim ok As Boolean
+        Return CInt(Sys.App_DB.SQL("select count(*) from [" & table & "]", ok).Tables(0).Rows(0)(0))
+    End Function
+
+    Private Sub Pump(ByVal ms As Integer)
+        Dim untilTime As Date = Now.AddMilliseconds(ms)
+        While Now < untilTime
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Real IsNot Nothing Then
+            If Real.IsThreadRun() Then Real.BtnPause.PerformClick()
+            Paperless_Recorder.My.MyProject.Forms.MainWindow.ReadAlmTimer.Enabled = False
+            Real.Close()
+        End If
+        If Server IsNot Nothing Then Server.Stop()
+    End Sub
+
+    <Fact>
+    Public Sub Play_StoresEachDevicesValuesFromTheDevice_AndPauseStopsStoring()
+        SetUpDevices("1:LU3000", "2:LU3200")
+        Play()
+
+        For Each d As DeviceStandIn.Device In Server.Devices
+            Dim table As String = d.Model & "-" & d.Unit.ToString
+            Dim row As DataRow = NewestRow(table, "PV01 is not null")
+            ' Read at most one reading cycle before the row's (whole-second) time.
+            Dim t As Date = CDate(row("RecordTime"))
+            For ch As Integer = 0 To d.Channels - 1
+                Dim dev As DeviceStandIn.Device = d, c As Integer = ch
+                Dim seen = Enumerable.Range(0, 91).Select(Function(k) dev.Value(c, t.AddSeconds(-8 + k * 0.1))).ToArray()
+                Assert.InRange(CDbl(row("PV" & (ch + 1).ToString("00"))), seen.Min() - 0.01, seen.Max() + 0.01)
+            Next
+        Next
+
+        Real.BtnPause.PerformClick()
+        Dim stored As Integer = RowCount("LU3000-1")
+        Pump(4000)
+        Assert.Equal(stored, RowCount("LU3000-1"))
+    End Sub
+
+    <Fact>
+    Public Sub AValueAboveTheDevicesHighLimit_ReachesTheChannelsAlarm_AndTheAlarmTable()
+        SetUpDevices("2:LU3200")
+        ' Channel 1's A1 (high) limit down to 10.0: its value (20 to 80) is always above.
+        Dim d As DeviceStandIn.Device = Server.Device(2)
+        d.Write(d.AlarmDef(0) + 2, 100US)
+        Play()
+
+        Dim row As DataRow = NewestRow("Alm-LU3200-2", "PV01 <> ""No""")
+        Assert.Equal("A1", Sys.App_Devs(0).GetChannel(0).Alarm)
+        Assert.Equal("No", Sys.App_Devs(0).GetChannel(1).Alarm)
+        ' A1's alarm type (1) names the text: AmList13's entry 1, "1" by default.
+        Assert.Equal("1" & Environment.NewLine, row("PV01").ToString())
+        Assert.Equal("No", row("PV02").ToString())
+    End Sub
+
+    <Fact>
+    Public Sub AutoPaging_OnADeviceWithFewerThanEightChannels_StaysOnItsChannels()
+        Dim dev As New Device With {.Model = DevLU.EnumDev.LU1000, .ID = 1}
+        dev.AddChannels(4)
+        For ch As Integer = 0 To 3
+            dev.SetChannel(ch, New Device.ChannelType With {.ch = ch + 1, .UpRang = 100, .Unit = "", .Tag = "", .Alarm = "No", .Data = Single.NaN})
+        Next
+        Dim form As New RealForm
+        form.Create(dev)
+        form.Show()
+        Try
+            form.TurnPageTimer.Interval = 100
+            form.OptAutoPage.Checked = True
+            Pump(500)
+            Assert.Equal({"CH01", "CH02", "CH03", "CH04"}, form.PanelInfo.Controls.Cast(Of Control).Select(Function(c) c.Name).ToArray())
+        Finally
+            form.Close()
+        End Try
+    End Sub
+End Class
