@@ -112,7 +112,7 @@ Public Class RealTimeTests
         SetUpDevices("2:LU3200")
         ' Channel 1's A1 (high) limit down to 10.0: its value (20 to 80) is always above.
         Dim d As DeviceStandIn.Device = Server.Device(2)
-        d.Write(d.AlarmDef(0) + 2, 100US)
+        d.Write(d.AlarmDef(0) + 3, 100US)
         Play()
 
         Dim row As DataRow = NewestRow("Alm-LU3200-2", "PV01 <> ""No""")

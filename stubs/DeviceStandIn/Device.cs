@@ -33,8 +33,9 @@ namespace DeviceStandIn
         public int OldName(int ch) { return 0x1000 + 5 * ch; }         // old models, 10 bytes of text
         public int Head(int ch) { return 0x300 + 24 * ch; }            // new models, 24 registers
         public int PairBlock(int ch) { return (Channels == 64 ? 2307 : 1155) + 78 * (ch / 2); } // new, 47 read
-        // New models: alarm k (A1..A4) of a channel: type at AlarmDef+1+5k (0 off, 1 high, 2 low), limit at +2+5k.
-        public int AlarmDef(int ch) { return PairBlock(ch) + 39 * (ch % 2); }
+        // New models: alarm k (A1..A4) of a channel pair at AlarmDef+5k, as ChanPara3200Frm shows it: +0 source
+        // (0 the pair's first channel, 1 its second), +1 mode (0 off, 1 high, 2 low), +2 output, +3 limit, +4 Hy.
+        public int AlarmDef(int ch) { return PairBlock(ch); }
 
         /// <summary>spec "unit:model[:64]", e.g. "1:LU3000", "2:LU5200", "3:LU5000:64".</summary>
         public Device(string spec)
@@ -59,8 +60,10 @@ namespace DeviceStandIn
                 {
                     int a = AlarmDef(ch), pb = PairBlock(ch);
                     Regs[pb + 20] = Regs[pb + 28] = 15;               // signal type of the even / odd channel
-                    Regs[a + 1] = 1; Regs[a + 2] = 900;               // A1 high at 90.0
-                    Regs[a + 6] = 2; Regs[a + 7] = 100;               // A2 low at 10.0
+                    int k = 10 * unit;                                // first channel A1, A2; second A3, A4
+                    Regs[a + k] = Regs[a + k + 5] = (ushort)unit;
+                    Regs[a + k + 1] = 1; Regs[a + k + 3] = 900;       // high at 90.0
+                    Regs[a + k + 6] = 2; Regs[a + k + 8] = 100;       // low at 10.0
                 }
                 else
                 {
@@ -114,8 +117,8 @@ namespace DeviceStandIn
                 if (IsNew)
                     for (int k = 0; k < 4; k++)
                     {
-                        int type = Regs[AlarmDef(ch) + 1 + 5 * k]; double lim = Raw(AlarmDef(ch) + 2 + 5 * k, ch);
-                        if (type == 1 && v > lim || type == 2 && v < lim) b |= 1 << k;
+                        int g = AlarmDef(ch) + 5 * k, type = Regs[g + 1]; double lim = Raw(g + 3, ch);
+                        if (Regs[g] == ch % 2 && (type == 1 && v > lim || type == 2 && v < lim)) b |= 1 << k;
                     }
                 else
                 {
