@@ -10,9 +10,9 @@ Public Class HistoryAlarmTests
     Private Shared ReadOnly T0 As New Date(2024, 3, 5, 10, 0, 0)
 
     ''' <summary>
-    ''' A program folder whose now.mdb holds LU3000-1's tables (Sys.CreateDev*Table), two channels on an LU921 board
-    ''' saved as PollingForm saves them, and a row a minute from T0-5 to T0+15 (stored newest first): PV01 = 10*m,
-    ''' PV02 = 0 but null (a NaN reading) at m = 3, alarms "H" on PV01 from m = 8, "No" elsewhere.
+    ''' A program folder whose now.mdb holds LU3000-1's tables (Sys.CreateDev*Table), two channels on an LU901 board
+    ''' (unit 0, ℃) saved as PollingForm saves them, and a row a minute from T0-5 to T0+15 (stored newest first):
+    ''' PV01 = 10*m, PV02 = 0 but null (a NaN reading) at m = 3, alarms "H" on PV01 from m = 8, "No" elsewhere.
     ''' Returns the data file's path.
     ''' </summary>
     Private Function StoredDevice() As String
@@ -28,7 +28,7 @@ Public Class HistoryAlarmTests
         Sys.CreateDevAlmTable(Sys.App_DB, 1, DevLU.EnumDev.LU3000, ok)
         Dim dev As New Device With {.Model = DevLU.EnumDev.LU3000, .ID = 1}
         For ch As Integer = 0 To 1
-            Dim para As New DevLU.StructParam With {.P0_CHANID = ch, .P1_ControlBoard = DevLU.EnumBoard.LU921, .Po_ShowUpRang = 200, .Pp_ShowDownRang = -100}
+            Dim para As New DevLU.StructParam With {.P0_CHANID = ch, .P1_ControlBoard = DevLU.EnumBoard.LU901, .P4_ProjUnit = "0", .Po_ShowUpRang = 200, .Pp_ShowDownRang = -100}
             Sys.SaveParaToDbFile(dev, para, 0, 0, 0, 0, 0, 0, 0, "TagA" & ch.ToString)
         Next
         For m As Integer = 15 To -5 Step -1
@@ -143,6 +143,8 @@ Public Class HistoryAlarmTests
             Assert.Equal("No", grid.Rows(7)(1))
             Assert.Equal("H" & Environment.NewLine, grid.Rows(8)(1))
             Assert.Equal("No", grid.Rows(8)(2))
+            ' The channel cards show the unit, not its number.
+            Assert.Equal("℃", alm.PanelInfo.Controls(0).Controls.Find("LblUnit", True)(0).Text)
         End Using
     End Sub
 

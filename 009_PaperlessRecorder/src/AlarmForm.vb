@@ -181,7 +181,8 @@ Public Class AlarmForm
 
         ' Only the client area is captured for printing.
         b = New Bitmap(Me.ClientRectangle.Width, Me.ClientRectangle.Height)
-        Me.DrawToBitmap(b, Me.ClientRectangle)
+        ' Mono's DrawToBitmap draws no child controls, so the view is copied from the screen.
+        Graphics.FromImage(b).CopyFromScreen(Me.PointToScreen(Point.Empty), Point.Empty, b.Size)
         PrintForm.SetPrintBitmap(b)
         PrintForm.ShowDialog()
     End Sub
@@ -376,6 +377,7 @@ Public Class AlarmForm
         Chanel = Chanel & DevLU.EnumBoard.LU921.ToString & """" & ","
         Chanel = Chanel & """" & DevLU.EnumBoard.LU926.ToString & """" & ","
         Chanel = Chanel & """" & DevLU.EnumBoard.LU906.ToString & """" & ","
+        Chanel = Chanel & """" & DevLU.EnumBoard.LU901.ToString & """,""" & DevLU.EnumBoard.LU960.ToString & """,""" & DevLU.EnumBoard.LU50.ToString & """" & ","
         Chanel = Chanel & """" & DevLU.EnumBoard.LU962.ToString & """" & ") order by CHAN"
 
         Dim Rows As DataSet
@@ -451,7 +453,7 @@ Public Class AlarmForm
 
             If Tb.Rows(i)(2) IsNot DBNull.Value Then
 
-                m_Unit(UBound(m_Unit)) = Tb.Rows(i)(2).ToString
+                m_Unit(UBound(m_Unit)) = Sys.GetUnit(Tb.Rows(i)(2))
             End If
             m_UpRang(UBound(m_UpRang)) = 0
             If Tb.Rows(i)(3) IsNot DBNull.Value Then

@@ -73,7 +73,8 @@ Public Class DeviceHistory
     Friend Sub Print_Form()
         Dim bmp As Bitmap = Nothing
         bmp = New Bitmap(Me.ClientRectangle.Width, Me.ClientRectangle.Height)
-        Me.DrawToBitmap(bmp, Me.ClientRectangle)
+        ' Mono's DrawToBitmap draws no child controls, so the view is copied from the screen.
+        Graphics.FromImage(bmp).CopyFromScreen(Me.PointToScreen(Point.Empty), Point.Empty, bmp.Size)
         PrintForm.SetPrintBitmap(bmp)
         PrintForm.ShowDialog()
     End Sub

@@ -154,7 +154,8 @@ Public Class DeviceReal
 
         Dim bmp As Bitmap = Nothing
         bmp = New Bitmap(MainContianer.ClientRectangle.Width, MainContianer.ClientRectangle.Height)
-        MainContianer.DrawToBitmap(bmp, MainContianer.ClientRectangle)
+        ' Mono's DrawToBitmap draws no child controls, so the view is copied from the screen.
+        Graphics.FromImage(bmp).CopyFromScreen(MainContianer.PointToScreen(Point.Empty), Point.Empty, bmp.Size)
         bmp.Save(Sys.App_PrintBmp)
         PrintForm.SetPrintBitmap(bmp)
         PrintForm.ShowDialog()
