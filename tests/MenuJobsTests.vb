@@ -137,7 +137,8 @@ Public Class MenuJobsTests
     <Fact>
     Public Sub DataFileOverTheLimit_IsArchived_TheNewOneKeepsTheConfiguredDevicesParameters_FileCleanupListsDeletesAndSetsTheLimit()
         Dim folder As String = ProgramFolder()
-        ' CheckDataFileLen and ClearFileForm work on Data beside the program.
+        ' CheckDataFileLen and ClearFileForm work on Data beside the program (under the test runner, the test host's
+        ' folder); the test removes what it makes there.
         Dim data As String = Path.Combine(Application.StartupPath, "Data")
         Dim archives As Func(Of String()) = Function() Directory.GetFiles(data, "??????????????-??????????????.mdb")
         Directory.CreateDirectory(data)
@@ -385,7 +386,8 @@ Public Class MenuJobsTests
 
     ''' <summary>
     ''' While it lives, answers the modal boxes the program opens (Mono draws them as its own forms): a message box
-    ''' gets Reply and its text is kept; a file dialog gets FileName typed into its name box and accepted.
+    ''' gets Reply and its text is kept; a file dialog gets FileName typed into its name box and accepted; another
+    ''' dialog is closed and its form's name kept.
     ''' </summary>
     Private Class Answers
         Implements IDisposable
@@ -409,6 +411,9 @@ Public Class MenuJobsTests
                     Case "DialogForm"
                         All(f).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
                         f.AcceptButton.PerformClick()
+                    Case Else
+                        ' Any other dialog is unexpected: it is named and closed, so that the test fails instead of waiting.
+                        If f.Modal Then Messages.Add(f.GetType.Name) : f.Close()
                 End Select
             Next
         End Sub
