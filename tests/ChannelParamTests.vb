@@ -1,5 +1,3 @@
-Imports System.IO
-Imports System.Reflection
 Imports Paperless_Recorder
 Imports Xunit
 
@@ -10,36 +8,15 @@ Public Class ChannelParamTests
 
     Private Server As DeviceStandIn.Server
     Private Form As newChanPara
-    Private Answers As MessageAnswers
+    Private Answers As DialogAnswers
 
     ''' <summary>
-    ''' The stand-in's devices as the device dialog and polling leave them (SysFile.xml, a parameter row a channel),
-    ''' and the view open on them as MainWindow opens it.
+    ''' The stand-in's devices as the device dialog and polling leave them (TestFolders.SetUpDevices, a parameter row a
+    ''' channel), and the view open on them as MainWindow opens it.
     ''' </summary>
     Private Sub Open(ByVal ParamArray specs() As String)
-        Answers = New MessageAnswers
-        Server = New DeviceStandIn.Server(0, specs)
-        Server.Start()
-        Dim folder As String = NewProgramFolder()
-        SysLanguage.App_LngRes.Disconnect()
-        SysLanguage.App_LngRes.XmlFile = Path.Combine(folder, "Zhcn.xml")
-        SysLanguage.App_LngRes.Connction()
-        Sys.App_DB.CreateDB()
-        Sys.App_DB.Connect("")
-        Dim ok As Boolean
-        Dim s2e As New Sys.StructS2eDev With {.IpAddr = "127.0.0.1", .Port = Server.Port.ToString}
-        s2e.App_Devs = Server.Devices.Select(Function(d) New Device With {.ID = d.Unit, .Model = CType([Enum].Parse(GetType(DevLU.EnumDev), d.Model), DevLU.EnumDev)}).ToArray()
-        For Each dev As Device In s2e.App_Devs
-            Sys.CreateDevParaTable(Sys.App_DB, dev.ID, dev.Model, ok)
-            For ch As Integer = 0 To Server.Device(dev.ID).Channels - 1
-                Dim para As New DevLU.StructParam With {.P0_CHANID = ch, .P1_ControlBoard = DevLU.EnumBoard.LU901, .P3_RecordInterval = 1, .Pt_PositAndNeg = 1, .p7_SettingValue = 50}
-                Sys.SaveParaToDbFile(dev, para, 0, 0, 0, 0, 0, 0, 0, "")
-            Next
-        Next
-        Sys.sysSetNetDevs(New Sys.StructS2eDev() {s2e})
-        Sys.sysGetNetDevs(Sys.m_s2eDevs, True)
-        Sys.sysGetComDevs(Sys.m_serDevs, True)
-        Sys.GetPara()
+        Answers = New DialogAnswers
+        Server = SetUpDevices("Zhcn.xml", New DevLU.StructParam With {.P1_ControlBoard = DevLU.EnumBoard.LU901, .P3_RecordInterval = 1, .Pt_PositAndNeg = 1, .p7_SettingValue = 50}, specs)
         Sys.loginPower = Sys.userPower.super
         Form = New newChanPara
         Form.Show()
@@ -173,28 +150,4 @@ Public Class ChannelParamTests
         Assert.Equal(before, Regs(1, rec, 26))
         Assert.Equal(&H101US, Server.Device(2).Read(Server.Device(2).Head(2)))
     End Sub
-
-    ''' <summary>Answers each message box the code shows (OK) and keeps its text.</summary>
-    Private Class MessageAnswers
-        Implements IDisposable
-        Private ReadOnly m_Timer As New System.Windows.Forms.Timer With {.Interval = 100}
-        Public ReadOnly Messages As New List(Of String)
-
-        Public Sub New()
-            AddHandler m_Timer.Tick, AddressOf Answer
-            m_Timer.Start()
-        End Sub
-
-        Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
-            For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                If Not f.Visible OrElse f.GetType.Name <> "MessageBoxForm" Then Continue For
-                Messages.Add(CStr(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                f.Controls.OfType(Of Button).First().PerformClick()
-            Next
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            m_Timer.Dispose()
-        End Sub
-    End Class
 End Class

@@ -16,12 +16,7 @@ Public Class HistoryAlarmTests
     ''' Returns the data file's path.
     ''' </summary>
     Private Function StoredDevice() As String
-        Dim folder As String = NewProgramFolder()
-        SysLanguage.App_LngRes.Disconnect()
-        SysLanguage.App_LngRes.XmlFile = Path.Combine(folder, "English.xml")
-        SysLanguage.App_LngRes.Connction()
-        Sys.App_DB.CreateDB()
-        Sys.App_DB.Connect("")
+        Dim folder As String = NewDataFolder()
         Dim ok As Boolean
         Sys.CreateDevValueTable(Sys.App_DB, 1, DevLU.EnumDev.LU3000, ok, False)
         Sys.CreateDevParaTable(Sys.App_DB, 1, DevLU.EnumDev.LU3000, ok)
@@ -61,7 +56,7 @@ Public Class HistoryAlarmTests
 
     <Fact>
     Public Sub HistoryQuery_ReturnsStoredRowsInTimeOrderWithinRange_AndTheCurveGetsTheSamePoints()
-        Using answer As New DialogAnswer(StoredDevice()), his As DeviceHistory = OpenHistory()
+        Using answer As New DialogAnswers(FileName:=StoredDevice()), his As DeviceHistory = OpenHistory()
             Assert.Equal({"CHAN01", "CHAN02"}, his.ChannelsPanel.Controls.Cast(Of Control).Select(Function(c) c.Name).ToArray())
             ' The earliest record time, for "set start time".
             Assert.Equal(T0.AddMinutes(-5), CDate(his.TxtST.Text))
@@ -90,7 +85,7 @@ Public Class HistoryAlarmTests
 
     <Fact>
     Public Sub Search_OnAllChannels_KeepsTheTimeRangeForEveryChannel()
-        Using answer As New DialogAnswer(StoredDevice()), his As DeviceHistory = OpenHistory()
+        Using answer As New DialogAnswers(FileName:=StoredDevice()), his As DeviceHistory = OpenHistory()
             ' PV01 > 75 holds from m = 8 to 15; only 8, 9 and 10 lie in the range.
             his.SupperSearch.SelectedIndex = 0
             his.SearchCondition.SelectedIndex = 2
@@ -103,7 +98,7 @@ Public Class HistoryAlarmTests
     <Fact>
     Public Sub SaveAs_WritesAnXlsWithTheGridsRows()
         Dim data As String = StoredDevice()
-        Using answer As New DialogAnswer(data), his As DeviceHistory = OpenHistory()
+        Using answer As New DialogAnswers(FileName:=data), his As DeviceHistory = OpenHistory()
             his.BtnQuery.PerformClick()
             Dim grid As DataTable = CType(his.DataGrid.DataSource, DataTable)
             ' The save dialog is answered with a path as it is picked here, with "/".
@@ -126,7 +121,7 @@ Public Class HistoryAlarmTests
 
     <Fact>
     Public Sub AlarmQuery_ReturnsTheStoredAlarmRowsInTheRange()
-        Using answer As New DialogAnswer(StoredDevice()), alm As New AlarmForm
+        Using answer As New DialogAnswers(FileName:=StoredDevice()), alm As New AlarmForm
             alm.Show()
             alm.BtnDataFile.PerformClick()
             alm.CmbDev.SelectedItem = "LU3000"
@@ -147,44 +142,4 @@ Public Class HistoryAlarmTests
             Assert.Equal("℃", alm.PanelInfo.Controls(0).Controls.Find("LblUnit", True)(0).Text)
         End Using
     End Sub
-
-    ''' <summary>
-    ''' Answers the modal dialogs opened while it lives (Mono's file dialogs and message boxes are its own forms): a
-    ''' file dialog gets FileName typed into its name box and accepted, a message box is accepted and its text kept.
-    ''' </summary>
-    Private Class DialogAnswer
-        Implements IDisposable
-        Private ReadOnly m_Timer As New Timer With {.Interval = 100}
-        Public FileName As String
-        Public ReadOnly Messages As New List(Of String)
-
-        Public Sub New(ByVal FileName As String)
-            Me.FileName = FileName
-            AddHandler m_Timer.Tick, AddressOf Answer
-            m_Timer.Start()
-        End Sub
-
-        Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
-            For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                If Not f.Visible OrElse f.AcceptButton Is Nothing Then Continue For
-                Select Case f.GetType.Name
-                    Case "DialogForm"
-                        All(f).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
-                    Case "MessageBoxForm"
-                        Messages.Add(CStr(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                    Case Else
-                        Continue For
-                End Select
-                f.AcceptButton.PerformClick()
-            Next
-        End Sub
-
-        Private Shared Function All(ByVal c As Control) As IEnumerable(Of Control)
-            Return c.Controls.Cast(Of Control).SelectMany(Function(k) {k}.Concat(All(k)))
-        End Function
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            m_Timer.Dispose()
-        End Sub
-    End Class
 End Class

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports System.Text
 Imports NS_DBEngine
 Imports NS_ProcResolver
@@ -64,7 +63,7 @@ Public Class MenuJobsTests
     Public Sub ChangeUser_RefusesAWrongPassword_LogsInWithTheRightOneAndRecordsTheUser_ModifyChangesThePassword()
         ProgramFolder()
         Sys.loginName = ""
-        Using ans As New Answers, form As New LoginForm
+        Using ans As New DialogAnswers, form As New LoginForm
             form.Show()
             form.ComboBox1.Text = "Admin"
             form.PasswordTextBox.Text = "wrong"
@@ -83,7 +82,7 @@ Public Class MenuJobsTests
 
         Sys.loginName = ""
         Sys.loginPower = userPower.General
-        Using ans As New Answers, form As New LoginForm
+        Using ans As New DialogAnswers, form As New LoginForm
             form.Show()
             form.btnSet.PerformClick()
             form.oldPassword.Text = "admin"
@@ -104,7 +103,7 @@ Public Class MenuJobsTests
     <Fact>
     Public Sub UserManage_AddsUpdatesAndDeletesAUserWithItsPower_AndIsForTheSuperUserOnly()
         ProgramFolder()
-        Using ans As New Answers, form As New UserForm
+        Using ans As New DialogAnswers, form As New UserForm
             form.Show()
             form.btnAdd.PerformClick()
             form.txtUserName.Text = "op1"
@@ -128,7 +127,7 @@ Public Class MenuJobsTests
         End Using
 
         Sys.loginPower = userPower.advanced
-        Using ans As New Answers, main As New MainWindow
+        Using ans As New DialogAnswers, main As New MainWindow
             main.tsmUserManage.PerformClick()
             Assert.Equal({Sys.m_ErrPower}, ans.Messages)
         End Using
@@ -180,7 +179,7 @@ Public Class MenuJobsTests
             Assert.Equal(0, Sys.App_DB.SQL("select * from [Alm-LU3000-1]", ok).Tables(0).Rows.Count)
             Assert.True(Sys.App_DB.DBSize < 1024 * 1024)
 
-            Using ans As New Answers, form As New ClearFileForm
+            Using ans As New DialogAnswers, form As New ClearFileForm
                 form.Show()
                 Assert.Equal({Path.GetFileNameWithoutExtension(archive)}, form.ListBox1.Items.Cast(Of String).ToArray())
                 form.ListBox1.SelectedIndex = 0
@@ -231,7 +230,7 @@ Public Class MenuJobsTests
     <Fact>
     Public Sub DeviceClock_ReadShowsTheChosenDevicesClock_ClockSetsEveryDeviceToThePcTime_AndTheCountdownRuns()
         ProgramFolder()
-        Using server As New DeviceStandIn.Server(0, "1:LU3000", "2:LU3200"), ans As New Answers, form As New SysTimeForm
+        Using server As New DeviceStandIn.Server(0, "1:LU3000", "2:LU3200"), ans As New DialogAnswers, form As New SysTimeForm
             server.Start()
             server.Device(1).ClockOffset = TimeSpan.FromDays(-3)
             server.Device(2).ClockOffset = TimeSpan.FromHours(5)
@@ -342,7 +341,7 @@ Public Class MenuJobsTests
         File.WriteAllBytes(Path.Combine(folder, "LU5000.his"), dataFile)
         File.WriteAllBytes(Path.Combine(folder, "LU5000.alm"), almFile)
 
-        Using ans As New Answers, form As New USBForm
+        Using ans As New DialogAnswers, form As New USBForm
             form.usb_DB.SetPath(Path.Combine(folder, "USB"))
             form.cmbYBType.SelectedIndex = 0
             form.Show()
@@ -383,47 +382,4 @@ Public Class MenuJobsTests
             usb.Disconnect()
         End Try
     End Sub
-
-    ''' <summary>
-    ''' While it lives, answers the modal boxes the program opens (Mono draws them as its own forms): a message box
-    ''' gets Reply and its text is kept; a file dialog gets FileName typed into its name box and accepted; another
-    ''' dialog is closed and its form's name kept.
-    ''' </summary>
-    Private Class Answers
-        Implements IDisposable
-        Private ReadOnly m_Timer As New Timer With {.Interval = 50}
-        Public Reply As DialogResult = DialogResult.OK
-        Public FileName As String = ""
-        Public ReadOnly Messages As New List(Of String)
-
-        Public Sub New()
-            AddHandler m_Timer.Tick, AddressOf Answer
-            m_Timer.Start()
-        End Sub
-
-        Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
-            For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                If Not f.Visible Then Continue For
-                Select Case f.GetType.Name
-                    Case "MessageBoxForm"
-                        Messages.Add(CStr(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                        f.DialogResult = Reply
-                    Case "DialogForm"
-                        All(f).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
-                        f.AcceptButton.PerformClick()
-                    Case Else
-                        ' Any other dialog is unexpected: it is named and closed, so that the test fails instead of waiting.
-                        If f.Modal Then Messages.Add(f.GetType.Name) : f.Close()
-                End Select
-            Next
-        End Sub
-
-        Private Shared Function All(ByVal c As Control) As IEnumerable(Of Control)
-            Return c.Controls.Cast(Of Control).SelectMany(Function(k) {k}.Concat(All(k)))
-        End Function
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            m_Timer.Dispose()
-        End Sub
-    End Class
 End Class

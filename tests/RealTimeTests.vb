@@ -1,4 +1,3 @@
-Imports System.IO
 Imports Paperless_Recorder
 Imports Xunit
 
@@ -10,35 +9,11 @@ Public Class RealTimeTests
     Private Real As DeviceReal
 
     ''' <summary>
-    ''' The stand-in's devices as the device dialog and polling leave them: SysFile.xml's NetComm section
-    ''' (sysSetNetDevs), their tables in now.mdb with one parameter row a channel (alarm type 1 as A1's), then
-    ''' loaded as WelcomeForm and MainWindow load them.
+    ''' The stand-in's devices as the device dialog and polling leave them (TestFolders.SetUpDevices), a parameter row
+    ''' a channel with alarm type 1 as A1's.
     ''' </summary>
     Private Sub SetUpDevices(ByVal ParamArray specs() As String)
-        Server = New DeviceStandIn.Server(0, specs)
-        Server.Start()
-        Dim folder As String = NewProgramFolder()
-        SysLanguage.App_LngRes.Disconnect()
-        SysLanguage.App_LngRes.XmlFile = Path.Combine(folder, "English.xml")
-        SysLanguage.App_LngRes.Connction()
-        Sys.App_DB.CreateDB()
-        Sys.App_DB.Connect("")
-        Dim ok As Boolean
-        Dim s2e As New Sys.StructS2eDev With {.IpAddr = "127.0.0.1", .Port = Server.Port.ToString}
-        s2e.App_Devs = Server.Devices.Select(Function(d) New Device With {.ID = d.Unit, .Model = CType([Enum].Parse(GetType(DevLU.EnumDev), d.Model), DevLU.EnumDev)}).ToArray()
-        For Each dev As Device In s2e.App_Devs
-            Sys.CreateDevParaTable(Sys.App_DB, dev.ID, dev.Model, ok)
-            Sys.CreateDevValueTable(Sys.App_DB, dev.ID, dev.Model, ok, True)
-            Sys.CreateDevAlmTable(Sys.App_DB, dev.ID, dev.Model, ok)
-            For ch As Integer = 0 To Server.Device(dev.ID).Channels - 1
-                Dim para As New DevLU.StructParam With {.P0_CHANID = ch, .P1_ControlBoard = DevLU.EnumBoard.LU901, .Po_ShowUpRang = 100, .P9_PID1 = 1}
-                Sys.SaveParaToDbFile(dev, para, 0, 0, 0, 0, 0, 0, 0, "")
-            Next
-        Next
-        Sys.sysSetNetDevs(New Sys.StructS2eDev() {s2e})
-        Sys.sysGetNetDevs(Sys.m_s2eDevs, True)
-        Sys.sysGetComDevs(Sys.m_serDevs, True)
-        Sys.GetPara()
+        Server = TestFolders.SetUpDevices("English.xml", New DevLU.StructParam With {.P1_ControlBoard = DevLU.EnumBoard.LU901, .Po_ShowUpRang = 100, .P9_PID1 = 1}, specs)
     End Sub
 
     Private Sub Play()
