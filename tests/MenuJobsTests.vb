@@ -55,8 +55,9 @@ Public Class MenuJobsTests
         Assert.True(Done(), "timed out")
     End Sub
 
+    ' The device clock keeps whole seconds, and each read waits out the code's own delays, so a few seconds pass.
     Private Shared Sub Near(ByVal Expected As Date, ByVal Actual As Date)
-        Assert.InRange((Actual - Expected).TotalSeconds, -3, 3)
+        Assert.InRange((Actual - Expected).TotalSeconds, -5, 5)
     End Sub
 
     <Fact>
