@@ -84,6 +84,36 @@ Public Class HistoryAlarmTests
     End Sub
 
     <Fact>
+    Public Sub Interval_ThinsTheQueriedRows_AndScrollMovesTheCurveByTheChosenShareOfItsLength()
+        Using answer As New DialogAnswers(FileName:=StoredDevice()), his As DeviceHistory = OpenHistory()
+            his.TxtInterval.Value = 120
+            his.BtnQuery.PerformClick()
+            Assert.Equal({0, 2, 4, 6, 8, 10}, Minutes(CType(his.DataGrid.DataSource, DataTable).Rows))
+            his.StartDT.Value = T0
+            his.TxtInterval.Value = 3
+            his.CmbIntervalUnit.SelectedIndex = 1
+            his.BtnQuery.PerformClick()
+            Assert.Equal({0, 3, 6, 9}, Minutes(CType(his.DataGrid.DataSource, DataTable).Rows))
+
+            ' A 10-minute window: "1/300" moves it 2 s a tick, "1/5" 120 s.
+            his.BtnCurve.PerformClick()
+            his.CmbTimeLens.SelectedIndex = 0
+            For Each move As KeyValuePair(Of Integer, Button) In {New KeyValuePair(Of Integer, Button)(0, his.LeftRun), New KeyValuePair(Of Integer, Button)(5, his.RightRun)}
+                his.DateTimeCurST.Value = T0
+                his.btnCurveQ.PerformClick()
+                his.CmbMoveScreen.SelectedIndex = move.Key
+                move.Value.PerformClick()
+                Dim until As Date = Now.AddSeconds(10)
+                While his.DateTimeCurST.Value = T0 AndAlso Now < until
+                    Application.DoEvents()
+                End While
+                his.Pause.PerformClick()
+                Assert.Equal(If(move.Key = 0, 2, -120), CInt(his.DateTimeCurST.Value.Subtract(T0).TotalSeconds))
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Search_OnAllChannels_KeepsTheTimeRangeForEveryChannel()
         Using answer As New DialogAnswers(FileName:=StoredDevice()), his As DeviceHistory = OpenHistory()
             ' PV01 > 75 holds from m = 8 to 15; only 8, 9 and 10 lie in the range.

@@ -360,6 +360,21 @@ Public Class MenuJobsTests
             form.btnBrower.PerformClick()
             form.btnDown.PerformClick()
             PumpUntil(Function() form.txtFileName.Text = "" AndAlso form.BtnClose.Enabled, 30)
+
+            ' The imported file in the history view's data table.
+            ans.FileName = Path.Combine(folder, "USB", "now.mdb")
+            Using his As New DeviceHistory
+                his.Show()
+                his.BtnSelFile.PerformClick()
+                his.CmbDev.SelectedItem = "LU5000"
+                his.CmbID.SelectedIndex = 0
+                his.ChkSelectAll.Checked = True
+                his.StartDT.Value = t0
+                his.EndDT.Value = t0.AddMinutes(2)
+                his.BtnQuery.PerformClick()
+                Assert.Empty(ans.Messages)
+                Assert.Equal(3, CType(his.DataGrid.DataSource, DataTable).Rows.Count)
+            End Using
         End Using
 
         Dim ok As Boolean
@@ -371,9 +386,10 @@ Public Class MenuJobsTests
             Assert.Equal(t0.AddMinutes(2), CDate(values(2)("RecordTime")))
             Assert.Equal(231.5F, CSng(values(2)("PV32")))
             Assert.Equal(-19999.0F, CSng(values(2)("PV33")))
-            Dim para As DataRowCollection = usb.SQL("select CHAN,Board,DisUp,DisLow,PointPlace from [Para-LU5000-7] order by CHAN", ok).Tables(0).Rows
+            Dim para As DataRowCollection = usb.SQL("select CHAN,Board,DisUp,DisLow,PointPlace,TagStr from [Para-LU5000-7] order by CHAN", ok).Tables(0).Rows
             Assert.Equal(32, para.Count)
-            Assert.Equal("CHAN01|LU901|1000|-50|1", String.Join("|", para(0).ItemArray))
+            ' The tag is the history view's column alias for the channel.
+            Assert.Equal("CHAN01|LU901|1000|-50|1|CH01", String.Join("|", para(0).ItemArray))
             Dim alarms As DataRowCollection = usb.SQL("select RecordTime,PV03,PV11 from [Alm-LU5000-7] order by RecordTime", ok).Tables(0).Rows
             Assert.Equal(2, alarms.Count)
             Assert.Equal(New Date(2024, 1, 5, 12, 30, 45), CDate(alarms(0)(0)))

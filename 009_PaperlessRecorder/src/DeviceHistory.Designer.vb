@@ -482,7 +482,6 @@ Partial Class DeviceHistory
         'CmbIntervalUnit
         '
         Me.CmbIntervalUnit.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.CmbIntervalUnit.Enabled = False
         Me.CmbIntervalUnit.FormattingEnabled = True
         Me.CmbIntervalUnit.Items.AddRange(New Object() {"Seconds", "Minutes", "Hours", "Days"})
         Me.CmbIntervalUnit.Location = New System.Drawing.Point(94, 62)
@@ -493,7 +492,6 @@ Partial Class DeviceHistory
         '
         'TxtInterval
         '
-        Me.TxtInterval.Enabled = False
         Me.TxtInterval.Location = New System.Drawing.Point(53, 63)
         Me.TxtInterval.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
         Me.TxtInterval.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})

@@ -1115,6 +1115,7 @@ Public Class DeviceHistory
                 Exit Sub
             End If
             m_SaveAsTable = Tb.Tables(0)
+            DealWithShowData(m_SaveAsTable)
             i = m_SaveAsTable.Rows.Count - 1
             If i >= 0 Then
                 ' The start picker moves to the time of the last row returned, so the next query
@@ -1321,9 +1322,9 @@ Public Class DeviceHistory
             Case 5
                 TimeValue = 5
         End Select
-        ' Each tick moves the window by a fifth of the time length. With 1 hour the step is 720 s,
-        ' repeated every timer interval.
-        TimeValue = CountTime() \ 5
+        ' Each tick moves the window by the chosen share of the time length. With 1 hour and
+        ' "1/5" the step is 720 s, repeated every timer interval.
+        TimeValue = CountTime() \ TimeValue
         ' Moving the curve left shows later records, so the start time goes forward.
         If m_IsLeftMoveCurve Then '向左移动
             DateTimeCurST.Value = DateTimeCurST.Value.AddSeconds(TimeValue)

@@ -340,9 +340,9 @@ Public Class USBForm
                 End If
             Next
             Strtype = System.Text.Encoding.Default.GetString(u5000, 0, value)
-            sql = "insert into " & tbName & " (CHAN,Board,DisLow,DisUp,Unit,pointplace) VALUEs ('"
+            sql = "insert into " & tbName & " (CHAN,Board,DisLow,DisUp,Unit,pointplace,TagStr) VALUEs ('"
             sql &= "CHAN" & Format(ptr + 1, "00") & "','" & strPoin(ptr) & _
-                "','" & PV_Down.ToString & "','" & PV1.ToString & "','" & Strtype.Replace("'", "''") & "'," & SHIFT.ToString & ")"
+                "','" & PV_Down.ToString & "','" & PV1.ToString & "','" & Strtype.Replace("'", "''") & "'," & SHIFT.ToString & ",'CH" & Format(ptr + 1, "00") & "')"
 
             usb_DB.SQL(sql, isNotExist)
         Next
