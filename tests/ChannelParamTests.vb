@@ -87,6 +87,9 @@ Public Class ChannelParamTests
         Assert.Empty(Answers.Messages)
         Form.Btn1.PerformClick()
         Assert.Equal(18.5D, Form.numOutIHigh.Value)
+        ' Leaving the view after a write gives the language file's notice.
+        Form.ParaChanged()
+        Assert.Equal({"通道参数已改变，请轮询通道参数！"}, Answers.Messages)
     End Sub
 
     <Fact>

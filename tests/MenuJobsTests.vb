@@ -266,44 +266,48 @@ Public Class MenuJobsTests
     End Sub
 
     <Fact>
-    Public Sub Upload_StoresTheDevicesHistoryOfTheChosenSpanInUpLoadDataFileNowMdb()
+    Public Sub Upload_StoresTheDevicesHistoryOfTheChosenSpanInUpLoadDataFileNowMdb_ScaledByTheChannelsDecimalPlaces()
         Dim folder As String = ProgramFolder()
-        Using server As New DeviceStandIn.Server(0, "1:LU3000")
+        Using server As New DeviceStandIn.Server(0, "1:LU3000", "2:LU3200")
             server.Start()
-            Dim dev As Device = NetDevice(server, 1, DevLU.EnumDev.LU3000)
-            dev.AddChannels(1)
-            dev.SetChannel(0, New Device.ChannelType With {.ch = 1, .Board = DevLU.EnumBoard.LU901, .RecordInterval = 2})
-            Sys.App_Devs = {dev}
+            ' An old-model and a new-model device, each with one channel.
+            Sys.App_Devs = {NetDevice(server, 1, DevLU.EnumDev.LU3000), NetDevice(server, 2, DevLU.EnumDev.LU3200)}
             ' The upload file as MainWindow.CreateDirAndFile makes it before it opens the form.
             Sys.UpLoadFilePath = Path.Combine(folder, "UpLoadDataFile")
             Dim ok As Boolean
             Dim up As New DBEngine(Sys.UpLoadFilePath, "now.mdb")
             up.CreateDB()
             up.Connect("")
-            Sys.CreateDevValueTable(up, 1, DevLU.EnumDev.LU3000, ok, False)
+            For Each dev As Device In Sys.App_Devs
+                dev.AddChannels(1)
+                dev.SetChannel(0, New Device.ChannelType With {.ch = 1, .Board = DevLU.EnumBoard.LU901, .RecordInterval = 2})
+                Sys.CreateDevValueTable(up, dev.ID, dev.Model, ok, False)
+            Next
             up.Disconnect()
 
             ' A minute inside one of the device's blocks of 252 records, 2 s apart, ten minutes back.
             Dim epoch As New Date(2000, 1, 1)
             Dim block As Date = epoch.AddSeconds(Math.Floor((Now.AddMinutes(-10) - epoch).TotalSeconds / 504) * 504)
-            Using form As New UpLoadForm
-                form.IsCoverData = True
-                form.Show()
-                form.CmbID.SelectedIndex = 0
-                form.StartDT.Value = block.AddSeconds(20)
-                form.EndDT.Value = block.AddSeconds(80)
-                form.btn1.PerformClick()
-                PumpUntil(Function() form.btn2.Enabled, 60)
-            End Using
+            For Each dev As Device In Sys.App_Devs
+                Using form As New UpLoadForm
+                    form.IsCoverData = True
+                    form.Show()
+                    form.CmbID.SelectedIndex = dev.ID - 1
+                    form.StartDT.Value = block.AddSeconds(20)
+                    form.EndDT.Value = block.AddSeconds(80)
+                    form.btn1.PerformClick()
+                    PumpUntil(Function() form.btn2.Enabled, 60)
+                End Using
 
-            up.Connect("")
-            Dim rows As DataRowCollection = up.SQL("select RecordTime,PV01 from [LU3000-1] order by RecordTime", ok).Tables(0).Rows
-            up.Disconnect()
-            Assert.Equal(31, rows.Count)
-            For i As Integer = 0 To 30
-                Dim t As Date = block.AddSeconds(20 + 2 * i)
-                Assert.Equal(t, CDate(rows(i)(0)))
-                Assert.InRange(CDbl(rows(i)(1)) - server.Device(1).Value(0, t), -0.06, 0.06)
+                up.Connect("")
+                Dim rows As DataRowCollection = up.SQL("select RecordTime,PV01 from [" & dev.Model.ToString & "-" & dev.ID.ToString & "] order by RecordTime", ok).Tables(0).Rows
+                up.Disconnect()
+                Assert.Equal(31, rows.Count)
+                For i As Integer = 0 To 30
+                    Dim t As Date = block.AddSeconds(20 + 2 * i)
+                    Assert.Equal(t, CDate(rows(i)(0)))
+                    Assert.InRange(CDbl(rows(i)(1)) - server.Device(dev.ID).Value(0, t), -0.06, 0.06)
+                Next
             Next
         End Using
     End Sub

@@ -13,7 +13,7 @@ Public Class RealTimeTests
     ''' a channel with alarm type 1 as A1's.
     ''' </summary>
     Private Sub SetUpDevices(ByVal ParamArray specs() As String)
-        Server = TestFolders.SetUpDevices("English.xml", New DevLU.StructParam With {.P1_ControlBoard = DevLU.EnumBoard.LU901, .Po_ShowUpRang = 100, .P9_PID1 = 1}, specs)
+        Server = TestFolders.SetUpDevices("English.xml", New DevLU.StructParam With {.P1_ControlBoard = DevLU.EnumBoard.LU901, .Po_ShowUpRang = 100, .P9_PID1 = 1, .Pt_PositAndNeg = 1}, specs)
     End Sub
 
     Private Sub Play()
@@ -96,6 +96,30 @@ Public Class RealTimeTests
         ' A1's alarm type (1) names the text: AmList13's entry 1, "1" by default.
         Assert.Equal("1" & Environment.NewLine, row("PV01").ToString())
         Assert.Equal("No", row("PV02").ToString())
+    End Sub
+
+    <Fact>
+    Public Sub AfterAShortOutage_ItsSecondsAreFetchedFromTheDevice_InTheChannelsUnits()
+        SetUpDevices("1:LU1000")
+        ' The device went silent 40 s ago and answers again.
+        Dim since As Date = Now.AddSeconds(-40)
+        since = since.AddTicks(-since.Ticks Mod TimeSpan.TicksPerSecond)
+        Dim dev As Device = Sys.m_s2eDevs(0).App_Devs(0)
+        dev.CommuErr = True
+        dev.CommuErrTimes = 0
+        dev.CommuErrDate = since
+        Play()
+
+        Dim until As String = "#" & since.AddSeconds(30).ToString("yyyy/MM/dd HH:mm:ss") & "#"
+        NewestRow("LU1000-1", "RecordTime >= #" & since.AddSeconds(29).ToString("yyyy/MM/dd HH:mm:ss") & "# and RecordTime < " & until)
+        Dim ok As Boolean
+        Dim rows As DataRowCollection = Sys.App_DB.SQL("select RecordTime,PV01 from [LU1000-1] where RecordTime < " & until & " order by RecordTime", ok).Tables(0).Rows
+        ' A row a second, each the device's value (one decimal place), not its raw word.
+        Assert.Equal(30, rows.Count)
+        For i As Integer = 0 To 29
+            Assert.Equal(since.AddSeconds(i), CDate(rows(i)(0)))
+            Assert.InRange(CDbl(rows(i)(1)) - Server.Device(1).Value(0, since.AddSeconds(i)), -0.06, 0.06)
+        Next
     End Sub
 
     <Fact>

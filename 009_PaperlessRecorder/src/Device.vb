@@ -22,6 +22,7 @@ Public Class Device
         Dim UpRang As Single
         Dim LowRang As Single
         Dim RecordInterval As Byte
+        Dim PointPlace As Byte
         Dim Data As Single
         Dim Pile As Single
         Dim Alarm As String

@@ -158,7 +158,7 @@ Public Class PollingForm
                     Next
                 Next
             Else
-                MsgBox("conn error" & App_netComm.IPAddr & " " & m_strAddress & m_Dev.ID.ToString)
+                MsgBox("conn error" & App_netComm.IPAddr & " " & App_netComm.Port.ToString)
             End If
         Next
         LblInfo.Text = m_strFinish
@@ -312,11 +312,11 @@ Public Class PollingForm
             If m_Dev.Model >= DevLU.EnumDev.LU5200 Then
                 If m_DevLU.ReadN3200ChansParam(IndexChannel, NParam, tstrRu(0)) Then
                     If m_Dev.Model = DevLU.EnumDev.LU5000V2 Or m_Dev.Model = DevLU.EnumDev.LU5200 Then
-                        ' CInt rounds halves to even, so channels 0, 1, 2, 3, 4, 5 map to blocks
-                        ' 0, 0, 1, 2, 2, 2.
-                        m_DevLU.Read5200ChansParam(CInt(IndexChannel / 2), paras)
+                        ' A pair block holds channels 2k and 2k+1, so channels 0, 1, 2, 3, 4, 5
+                        ' map to blocks 0, 0, 1, 1, 2, 2.
+                        m_DevLU.Read5200ChansParam(IndexChannel \ 2, paras)
                     Else
-                        m_DevLU.Read3200ChansParam(CInt(IndexChannel / 2), paras)
+                        m_DevLU.Read3200ChansParam(IndexChannel \ 2, paras)
                     End If
                     ' Even channels take their decimal-point code from paras(21), odd channels
                     ' from paras(29).
@@ -369,7 +369,7 @@ Public Class PollingForm
                             Loop
                             i = 0
                         Case DevLU.EnumBoard.LU50
-                            Do While Not (m_DevLU.Read50TPFD(CInt(IndexChannel / 2), 1, tRuntime)) And i < 3
+                            Do While Not (m_DevLU.Read50TPFD(IndexChannel \ 2, 1, tRuntime)) And i < 3
                                 i = i + 1
                             Loop
                             i = 0

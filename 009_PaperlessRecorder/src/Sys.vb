@@ -683,10 +683,10 @@ Module Sys
                     .Dispose()
                     ' This column order fixes the indexes SetPara reads: 0 CHAN, 1 SN, 2 Board, 3
                     ' Unit, 4 DisUp, 5 DisLow, 6 SetValue, 7 CtrMode, 8 TagStr, 9 to 15 Out to
-                    ' Density, 16 RecordInterval, 17 InType, 18 to 21 PID1, PID2, RT, Hy.
+                    ' Density, 16 RecordInterval, 17 InType, 18 to 21 PID1, PID2, RT, Hy, 22 PointPlace.
                     sqlString = "select " & PreChan & _
                     ",SN,Board,Unit,DisUp,DisLow,SetValue,CtrMode,TagStr,OutValue,SegValue,MinValue,TempValue,PressValue,FreqValue,DensityValue" & _
-                    ",RecordInterval,InType,PID1,PID2,RT,Hy" & _
+                    ",RecordInterval,InType,PID1,PID2,RT,Hy,PointPlace" & _
                     " from [Para-" & .Model.ToString & "-" & .ID.ToString & "]  order by " & PreChan
                     di = App_DB.SQL(sqlString, Ok)
                     If Ok Then
@@ -708,7 +708,7 @@ Module Sys
 
                     sqlString = "select " & PreChan & _
                     ",SN,Board,Unit,DisUp,DisLow,SetValue,CtrMode,TagStr,OutValue,SegValue,MinValue,TempValue,PressValue,FreqValue,DensityValue" & _
-                    ",RecordInterval,InType,PID1,PID2,RT,Hy" & _
+                    ",RecordInterval,InType,PID1,PID2,RT,Hy,PointPlace" & _
                     " from [Para-" & .Model.ToString & "-" & .ID.ToString & "]  order by " & PreChan
                     di = App_DB.SQL(sqlString, Ok)
                     If Ok Then
@@ -986,6 +986,11 @@ Module Sys
                 aChan.AM4 = 0
                 If IsDBNull(Tb.Rows(i)(21)) = False Then
                     aChan.AM4 = Tb.Rows(i)(21)
+                End If
+
+                aChan.PointPlace = 0
+                If IsDBNull(Tb.Rows(i)(22)) = False Then
+                    aChan.PointPlace = Tb.Rows(i)(22)
                 End If
             Catch ex As Exception
             End Try

@@ -83,12 +83,20 @@ Public Class TcpThreadCls
                 End If
             Next
         End If
-        ' Outage length in seconds, split into about 128 equal steps. For example, 1280 s gives
-        ' stime = 10 s and timecnt = 128 rows.
+        ' Outage length in seconds, split into about 128 equal steps of at least 1 s, and at most
+        ' the 129 values a channel holds. For example, 1280 s gives stime = 10 s and timecnt = 128
+        ' rows, and 40 s gives 1 s and 40 rows.
         Dim errtime As Object = DateDiff(DateInterval.Second, Devs.CommuErrDate, DateTime.Now)
-        Dim stime As Integer = CInt(errtime / 128)
-        Dim timecnt As Object = errtime / stime
+        Dim stime As Integer = Math.Max(1, CInt(errtime / 128))
+        Dim timecnt As Object = Math.Min(129, CDbl(errtime / stime))
         Dim cn As Integer = count
+        ' The device sends raw words: each channel's values are divided by 10^its decimal places.
+        Dim places(cn) As Integer
+        For i = index To endIndex
+            With Devs.GetChannel(i)
+                If .ch - 1 - startChan < cn Then places(.ch - 1 - startChan) = .PointPlace
+            End With
+        Next
         Dim strdata(cn) As DevLU.StrHisData
         For i = 0 To cn - 1
             ReDim strdata(i).data(128)
@@ -116,7 +124,7 @@ Public Class TcpThreadCls
                 If (strdata(j).data(i).ToString.Contains("99999")) Then
                     strValues = strValues & ",null"
                 Else
-                    strValues = strValues & "," & strdata(j).data(i).ToString
+                    strValues = strValues & "," & (strdata(j).data(i) / 10 ^ places(j)).ToString
                 End If
             Next
             Sys.App_DB.SQL(strField & ") values(" & strValues & ")", bErr)

@@ -416,7 +416,8 @@ L:
         para.Pz_OvershootControl = Nothing
         para.R1_50MOutMode = Nothing
         PointPlace = 0
-        If m_DevLU.ReadChansParam(Channel - 1, para) Then
+        ' Models from LU5200 on have the new channel heads, read as polling reads them.
+        If If(App_Devs(CmbID.SelectedIndex).Model >= EnumDev.LU5200, m_DevLU.ReadN3200ChansParam(Channel - 1, para, ""), m_DevLU.ReadChansParam(Channel - 1, para)) Then
             RecordInterval = para.P3_RecordInterval
             If para.P1_ControlBoard = EnumBoard.LU50 Then
                 ' For an LU50 board the decimal places come from the last digit of Ps_InputMode \

@@ -195,6 +195,7 @@ Partial Public Class newChanPara
 #Region "Base"
     Private Sub newChanPara_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
+        Language()
         CmbDevs.Items.Clear()
 
         ' With no devices, the method returns before the embedded page is added and before m_DevLU
