@@ -229,6 +229,44 @@ Public Class MenuJobsTests
     End Sub
 
     <Fact>
+    Public Sub EditMenu_CutsPastesCopiesDeletesAndUndoesInTheFocusedTextBoxOfTheHistoryView()
+        ProgramFolder()
+        Sys.m_serDevs = {}
+        Sys.m_s2eDevs = {}
+        ' No user is stored, so the window opens the login dialog, which DialogAnswers closes.
+        Using ans As New DialogAnswers, main As New MainWindow
+            main.Show()
+            main.tsbHis.PerformClick()
+            Dim box As TextBox = Paperless_Recorder.My.MyProject.Forms.DeviceHistory.Value1
+            box.Focus()
+            box.Text = "12.5"
+            box.Select(2, 2)
+            main.tsmDel.PerformClick()
+            Assert.Equal("12", box.Text)
+            main.tsmUndo.PerformClick()
+            Assert.Equal("12.5", box.Text)
+            box.SelectAll()
+            main.tsmCut.PerformClick()
+            Assert.Equal("", box.Text)
+            main.tsmCopyto.PerformClick()
+            Assert.Equal("12.5", box.Text)
+            box.Select(0, 2)
+            main.tsmCopy.PerformClick()
+            box.Select(4, 0)
+            main.tsmCopyto.PerformClick()
+            Assert.Equal("12.512", box.Text)
+            ' A read-only box, like TxtST, only copies.
+            Dim shown As TextBox = Paperless_Recorder.My.MyProject.Forms.DeviceHistory.TxtST
+            shown.Focus()
+            shown.Text = "abc"
+            shown.SelectAll()
+            main.tsmCut.PerformClick()
+            main.tsmCopyto.PerformClick()
+            Assert.Equal("abc", shown.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DeviceClock_ReadShowsTheChosenDevicesClock_ClockSetsEveryDeviceToThePcTime_AndTheCountdownRuns()
         ProgramFolder()
         Using server As New DeviceStandIn.Server(0, "1:LU3000", "2:LU3200"), ans As New DialogAnswers, form As New SysTimeForm

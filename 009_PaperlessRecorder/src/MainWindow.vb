@@ -864,25 +864,43 @@ Public Class MainWindow
         Me.Hide()
     End Sub
 
+    ''' <summary>
+    ''' The text box that holds the focus, found down the ActiveControl chain (this window, the
+    ''' central view, the view form). Nothing when the focus is not in a text box.
+    ''' </summary>
+    Private Function FocusedTextBox() As TextBoxBase
+        Dim ctl As Control = Me.ActiveControl
+        While TypeOf ctl Is ContainerControl
+            ctl = CType(ctl, ContainerControl).ActiveControl
+        End While
+        Return TryCast(ctl, TextBoxBase)
+    End Function
+
     Private Sub tsmUndo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmUndo.Click
-        ' SendKeys sends to whichever control holds focus once the menu closes.
-        SendKeys.Send("^Z")
+        ' The edit jobs act on the focused text box itself, as its keys do (Mono's SendKeys does not
+        ' reach it); like the keys, only Copy works on a read-only box.
+        Dim box As TextBoxBase = FocusedTextBox()
+        If box IsNot Nothing AndAlso Not box.ReadOnly Then box.Undo()
     End Sub
 
     Private Sub tsmCute_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmCut.Click
-        SendKeys.Send("^X")
+        Dim box As TextBoxBase = FocusedTextBox()
+        If box IsNot Nothing AndAlso Not box.ReadOnly Then box.Cut()
     End Sub
 
     Private Sub tsmCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmCopy.Click
-        SendKeys.Send("^C")
+        Dim box As TextBoxBase = FocusedTextBox()
+        If box IsNot Nothing Then box.Copy()
     End Sub
 
     Private Sub tsmCopyto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmCopyto.Click
-        SendKeys.Send("^V")
+        Dim box As TextBoxBase = FocusedTextBox()
+        If box IsNot Nothing AndAlso Not box.ReadOnly Then box.Paste()
     End Sub
 
     Private Sub tsmDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmDel.Click
-        SendKeys.Send("{DEL}")
+        Dim box As TextBoxBase = FocusedTextBox()
+        If box IsNot Nothing AndAlso Not box.ReadOnly Then box.SelectedText = ""
     End Sub
 
     Private Sub tsmAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmAbout.Click
