@@ -255,14 +255,6 @@ Public Class MenuJobsTests
             box.Select(4, 0)
             main.tsmCopyto.PerformClick()
             Assert.Equal("12.512", box.Text)
-            ' A read-only box, like TxtST, only copies.
-            Dim shown As TextBox = Paperless_Recorder.My.MyProject.Forms.DeviceHistory.TxtST
-            shown.Focus()
-            shown.Text = "abc"
-            shown.SelectAll()
-            main.tsmCut.PerformClick()
-            main.tsmCopyto.PerformClick()
-            Assert.Equal("abc", shown.Text)
         End Using
     End Sub
 

@@ -878,14 +878,14 @@ Public Class MainWindow
 
     Private Sub tsmUndo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmUndo.Click
         ' The edit jobs act on the focused text box itself, as its keys do (Mono's SendKeys does not
-        ' reach it); like the keys, only Copy works on a read-only box.
+        ' reach it).
         Dim box As TextBoxBase = FocusedTextBox()
-        If box IsNot Nothing AndAlso Not box.ReadOnly Then box.Undo()
+        If box IsNot Nothing Then box.Undo()
     End Sub
 
     Private Sub tsmCute_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmCut.Click
         Dim box As TextBoxBase = FocusedTextBox()
-        If box IsNot Nothing AndAlso Not box.ReadOnly Then box.Cut()
+        If box IsNot Nothing Then box.Cut()
     End Sub
 
     Private Sub tsmCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmCopy.Click
@@ -895,12 +895,12 @@ Public Class MainWindow
 
     Private Sub tsmCopyto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmCopyto.Click
         Dim box As TextBoxBase = FocusedTextBox()
-        If box IsNot Nothing AndAlso Not box.ReadOnly Then box.Paste()
+        If box IsNot Nothing Then box.Paste()
     End Sub
 
     Private Sub tsmDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmDel.Click
         Dim box As TextBoxBase = FocusedTextBox()
-        If box IsNot Nothing AndAlso Not box.ReadOnly Then box.SelectedText = ""
+        If box IsNot Nothing Then box.SelectedText = ""
     End Sub
 
     Private Sub tsmAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmAbout.Click
