@@ -108,18 +108,19 @@ Public Class ChannelParamTests
         Assert.Equal("CHAN03+CHAN04", f.NameChannel.Text)
 
         f.BtnRead.PerformClick()
-        Assert.Equal({"CH03", "CH04", "℃", "%", "0-10V", "1000"}, {f.TextBox1.Text, f.TextBox4.Text, f.TextBox2.Text, f.TextBox3.Text, f.ComboBox4.Text, f.NumericUpDown2.Value.ToString})
+        Assert.Equal({"CH03", "CH04", "℃", "%", "0-10V", "100.0", "90.0"}, {f.TextBox1.Text, f.TextBox4.Text, f.TextBox2.Text, f.TextBox3.Text, f.ComboBox4.Text, f.NumericUpDown2.Text, f.a4.Text})
         Assert.Equal(1, f.a3.SelectedIndex)
         Dim blockBefore() As UShort = Regs(2, block, 47)
 
         f.TextBox1.Text = "T03X"
-        f.NumericUpDown2.Value = 1500
-        f.e3.Value = 1.234D                                   ' e3 is register 22 of the block
+        ' Range and alarm limit in CHAN03's units, one decimal place (its head's poi): 1000 is 100.0, 900 is 90.0.
+        f.NumericUpDown2.Value = 150
+        f.a4.Value = 85.5D                                    ' a4 is register 3 of the block
         f.Btn2.PerformClick()
 
         Assert.Equal({"成功"}, Answers.Messages)
         Dim expected() As UShort = CType(blockBefore.Clone, UShort())
-        expected(22) = 1234
+        expected(3) = 855
         Assert.Equal(expected, Regs(2, block, 47))
         Assert.Equal({&H54US, &H30US, &H33US, &H58US, 0US}, Regs(2, heads + 1, 5))
         Assert.Equal(1500US, dev.Read(heads + 21))
@@ -129,7 +130,7 @@ Public Class ChannelParamTests
         Assert.Equal("", f.TextBox1.Text)
         f.BtnRead.PerformClick()
         Assert.Equal({"T03X", "CH04", "℃", "0-10V", "4", "2", "1"}, {f.TextBox1.Text, f.TextBox4.Text, f.TextBox2.Text, f.ComboBox4.Text, f.ComboBox1.Text, f.NumericUpDown1.Value.ToString, f.ComboBox2.Text})
-        Assert.Equal({1500D, 1.234D}, {f.NumericUpDown2.Value, f.e3.Value})
+        Assert.Equal({150D, 85.5D}, {f.NumericUpDown2.Value, f.a4.Value})
     End Sub
 
     <Fact>

@@ -21,7 +21,8 @@ Partial Public Class ChanPara3200Frm
     ''' <summary>
     ''' Fills screen texts from the language resource; each default is the text the designer gave.
     ''' param1 to param47 name the settings a1-a5, b1-b5, c1-c5, d1-d5, e1-e8, f1-f8, g1-g5 and h1-h6
-    ''' in that order. A list key holds a combo's items joined by ';', replaced by index.
+    ''' in that order; row1 to row10 name the grid's rows (Load adds them). A list key holds a combo's items joined by
+    ''' ';', replaced by index.
     ''' </summary>
     Friend Sub Language()
         Dim lbls() As Label = {Label2, Label4, Label3, Label5, Label6, Label15, Label13, Label14, Label12, Label11, _
@@ -37,6 +38,16 @@ Partial Public Class ChanPara3200Frm
         Column2.HeaderText = Sys.SysGetNodeValue(cPara3200Frm, ChanPara3200FrmPara, Column2.HeaderText)
         Column3.HeaderText = Sys.SysGetNodeValue(cPara3200Frm, ChanPara3200FrmVal, Column3.HeaderText)
         Column4.HeaderText = Sys.SysGetNodeValue(cPara3200Frm, ChanPara3200FrmRange, Column4.HeaderText)
+        GroupBox1.Text = Sys.SysGetNodeValue(cPara3200Frm, ChanPara3200FrmGroup1, GroupBox1.Text)
+        GroupBox2.Text = Sys.SysGetNodeValue(cPara3200Frm, ChanPara3200FrmGroup2, GroupBox2.Text)
+        GroupBox4.Text = Sys.SysGetNodeValue(cPara3200Frm, ChanPara3200FrmGroup3, GroupBox4.Text)
+        GroupBox3.Text = Sys.SysGetNodeValue(cPara3200Frm, ChanPara3200FrmGroup4, GroupBox3.Text)
+        BtnRead.Text = Sys.SysGetNodeValue(cPara3200Frm, ChanPara3200FrmRead, BtnRead.Text)
+        Btn2.Text = Sys.SysGetNodeValue(cPara3200Frm, ChanPara3200FrmWrite, Btn2.Text)
+        Label1.Text = Sys.SysGetNodeValue(cPara3200Frm, ChanPara3200FrmChannel, Label1.Text)
+        For i As Integer = 0 To DataGrid.Rows.Count - 1
+            DataGrid.Rows(i).Cells(1).Value = Sys.SysGetNodeValue(cPara3200Frm, "row" & (i + 1).ToString, DataGrid.Rows(i).Cells(1).Value.ToString)
+        Next
 
         Dim keys() As String = {ChanPara3200FrmAM, ChanPara3200FrmAM13, ChanPara3200FrmAS, ChanPara3200FrmPOI}
         Dim cmbs()() As ComboBox = {New ComboBox() {a2, b2}, New ComboBox() {c2, d2}, New ComboBox() {a3, b3, c3, d3}, New ComboBox() {e2, f2}}
@@ -67,6 +78,12 @@ Partial Public Class ChanPara3200Frm
             ComboBox10, TextBox4, ComboBox9, ComboBox8, NumericUpDown4, ComboBox7, TextBox3, ComboBox6, NumericUpDown6, NumericUpDown5}
         groupControl = New Control() {Nothing, a1, a2, a3, a4, a5, b1, b2, b3, b4, b5, c1, c2, c3, c4, c5, d1, d2, d3, d4, d5, _
             e1, e2, e3, e4, e5, e6, e7, e8, f1, f2, f3, f4, f5, f6, f7, f8, g1, g2, g3, g4, g5, h1, h2, h3, h4, h5, h6}
+        ' The designer's limits of these boxes are their registers' raw limits: they show no places until a read.
+        unitControl = New NumericUpDown()() {New NumericUpDown() {NumericUpDown2, NumericUpDown3, e3, e4, e5, e6, e7, e8}, New NumericUpDown() {NumericUpDown6, NumericUpDown5, f3, f4, f5, f6, f7, f8}, _
+            New NumericUpDown() {a4, a5}, New NumericUpDown() {b4, b5}, New NumericUpDown() {c4, c5}, New NumericUpDown() {d4, d5}, New NumericUpDown() {h1, h2, h5, h6}}
+        For Each b As NumericUpDown In unitControl.SelectMany(Function(u) u)
+            b.DecimalPlaces = 0
+        Next
         ComboBox8.Items.AddRange(New ArrayList(ComboBox4.Items).ToArray)
         ComboBox7.Items.AddRange(New ArrayList(ComboBox5.Items).ToArray)
         Dim rows() As String = {"Channel", "Name", "Board", "Sn", "Interval", "Unit", "Unit text", "poi", "Upper", "Lower"}
@@ -155,6 +172,15 @@ Partial Public Class ChanPara3200Frm
         End If
     End Sub
 
+    ''' <summary>
+    ''' A channel's decimal places as polling's i2f scales its range with them: its poi code (head row 8) 1 to 3;
+    ''' code 0 is one place on a signal type (its Sn in the block) below 15 and none above; any other code none.
+    ''' </summary>
+    Private Function Places(ByVal poi As Integer, ByVal sn As Integer) As Integer
+        If poi = 0 And sn < 15 Then Return 1
+        Return IIf(poi >= 1 And poi <= 3, poi, 0)
+    End Function
+
     Private Function GetValue(ByVal c As Control) As Int16
         If TypeOf c Is NumericUpDown Then Return CShort(CType(c, NumericUpDown).Value * 10 ^ CType(c, NumericUpDown).DecimalPlaces)
         If TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDownList Then Return CType(c, ComboBox).SelectedIndex
@@ -183,6 +209,17 @@ Partial Public Class ChanPara3200Frm
         ProgressForm.Close()
         If Not ok Then MsgBox(m_strErr) : Exit Sub
 
+        ' Each value in a channel's units shows with that channel's places, its limits with them; an AC or OPv
+        ' naming PV2 (1, 2) picks the second channel, any other the first.
+        Dim dp() As Integer = {Places(head(7), val(21)), Places(head(17), val(29))}
+        Dim src() As Integer = {0, 1, val(1), val(6), val(11), val(16), val(44) - 1}
+        For i As Integer = 0 To unitControl.Length - 1
+            Dim d As Integer = dp(IIf(src(i) = 1, 1, 0))
+            For Each b As NumericUpDown In unitControl(i)
+                Dim k As Decimal = CDec(10 ^ (b.DecimalPlaces - d))
+                b.Minimum *= k : b.Maximum *= k : b.DecimalPlaces = d
+            Next
+        Next
         For i As Integer = 1 To 20
             ShowValue(headControl(i), head(i - 1))
         Next

@@ -16,6 +16,11 @@ Partial Public Class ChanPara3200Frm
     ''' reads it.
     ''' </summary>
     Private headControl() As Control      '主通道其余相关参数控件
+    ''' <summary>
+    ''' The number boxes that hold a value in a channel's units, in the units of: the pair's first channel, its
+    ''' second, alarms 1 to 4 (the channel their AC names) and the output (the channel its OPv names).
+    ''' </summary>
+    Private unitControl()() As NumericUpDown
     Private m_otherFrm As newChanPara
     ''' <summary>
     ''' Dim at class level gives a Private field. Both strings are Nothing until assigned, so

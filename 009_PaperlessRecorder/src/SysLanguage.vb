@@ -227,6 +227,13 @@ Module SysLanguage
     Public Const ChanPara3200FrmRemark = "Remark"
     Public Const ChanPara3200FrmRange = "Range"
     Public Const ChanPara3200FrmUnModify = "UnModify"
+    Public Const ChanPara3200FrmGroup1 = "Group1"
+    Public Const ChanPara3200FrmGroup2 = "Group2"
+    Public Const ChanPara3200FrmGroup3 = "Group3"
+    Public Const ChanPara3200FrmGroup4 = "Group4"
+    Public Const ChanPara3200FrmRead = "Read"
+    Public Const ChanPara3200FrmWrite = "Write"
+    Public Const ChanPara3200FrmChannel = "Channel"
 
     Public Const ChanPara3200FrmOK = "Success"
     Public Const ChanPara3200FrmErr = "Failure"
