@@ -39,19 +39,9 @@ Public Class HistoryAlarmTests
         Return Rows.Cast(Of DataRow).Select(Function(r) CInt(CDate(r(0)).Subtract(T0).TotalMinutes)).ToArray()
     End Function
 
-    ''' <summary>
-    ''' The history view with the data file chosen through its file dialog, LU3000 address 1 and all channels checked.
-    ''' </summary>
+    ''' <summary>The history view on LU3000 address 1 from T0 to T0+10 min (TestFolders.OpenHistory).</summary>
     Private Function OpenHistory() As DeviceHistory
-        Dim his As New DeviceHistory
-        his.Show()
-        his.BtnSelFile.PerformClick()
-        his.CmbDev.SelectedItem = "LU3000"
-        his.CmbID.SelectedIndex = 0
-        his.ChkSelectAll.Checked = True
-        his.StartDT.Value = T0
-        his.EndDT.Value = T0.AddMinutes(10)
-        Return his
+        Return TestFolders.OpenHistory("LU3000", T0, T0.AddMinutes(10))
     End Function
 
     <Fact>

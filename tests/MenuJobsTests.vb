@@ -397,14 +397,7 @@ Public Class MenuJobsTests
 
             ' The imported file in the history view's data table.
             ans.FileName = Path.Combine(folder, "USB", "now.mdb")
-            Using his As New DeviceHistory
-                his.Show()
-                his.BtnSelFile.PerformClick()
-                his.CmbDev.SelectedItem = "LU5000"
-                his.CmbID.SelectedIndex = 0
-                his.ChkSelectAll.Checked = True
-                his.StartDT.Value = t0
-                his.EndDT.Value = t0.AddMinutes(2)
+            Using his As DeviceHistory = OpenHistory("LU5000", t0, t0.AddMinutes(2))
                 his.BtnQuery.PerformClick()
                 Assert.Empty(ans.Messages)
                 Assert.Equal(3, CType(his.DataGrid.DataSource, DataTable).Rows.Count)

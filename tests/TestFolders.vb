@@ -60,6 +60,22 @@ Module TestFolders
         Sys.GetPara()
         Return server
     End Function
+
+    ''' <summary>
+    ''' The history view with the data file chosen through its file dialog (a DialogAnswers gives its name), the first
+    ''' address of Model, all channels checked and the time range Start to Finish.
+    ''' </summary>
+    Function OpenHistory(ByVal Model As String, ByVal Start As Date, ByVal Finish As Date) As DeviceHistory
+        Dim his As New DeviceHistory
+        his.Show()
+        his.BtnSelFile.PerformClick()
+        his.CmbDev.SelectedItem = Model
+        his.CmbID.SelectedIndex = 0
+        his.ChkSelectAll.Checked = True
+        his.StartDT.Value = Start
+        his.EndDT.Value = Finish
+        Return his
+    End Function
 End Module
 
 ''' <summary>
