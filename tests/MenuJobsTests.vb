@@ -229,7 +229,7 @@ Public Class MenuJobsTests
     End Sub
 
     <Fact>
-    Public Sub EditMenu_CutsPastesCopiesDeletesAndUndoesInTheFocusedTextBoxOfTheHistoryView()
+    Public Sub EditMenu_CutsPastesCopiesDeletesAndUndoesInTheFocusedTextBoxOfTheHistoryView_AndOnlyCopiesFromAReadOnlyBox()
         ProgramFolder()
         Sys.m_serDevs = {}
         Sys.m_s2eDevs = {}
@@ -255,11 +255,25 @@ Public Class MenuJobsTests
             box.Select(4, 0)
             main.tsmCopyto.PerformClick()
             Assert.Equal("12.512", box.Text)
+            ' The read-only start-time box is only copied from.
+            Dim start As TextBox = Paperless_Recorder.My.MyProject.Forms.DeviceHistory.TxtST
+            start.Text = "2026-12-15 20:00:00"
+            start.Focus()
+            start.SelectAll()
+            main.tsmCut.PerformClick()
+            main.tsmDel.PerformClick()
+            main.tsmCopyto.PerformClick()
+            Assert.Equal("2026-12-15 20:00:00", start.Text)
+            main.tsmCopy.PerformClick()
+            box.Focus()
+            box.SelectAll()
+            main.tsmCopyto.PerformClick()
+            Assert.Equal(start.Text, box.Text)
         End Using
     End Sub
 
     <Fact>
-    Public Sub DeviceClock_ReadShowsTheChosenDevicesClock_ClockSetsEveryDeviceToThePcTime_AndTheCountdownRuns()
+    Public Sub DeviceClock_ReadShowsTheChosenDevicesClock_ClockSetsEveryDeviceToThePcTime_TheCountdownRuns_AndClosingGivesTheMainWindowBack()
         ProgramFolder()
         Using server As New DeviceStandIn.Server(0, "1:LU3000", "2:LU3200"), ans As New DialogAnswers, form As New SysTimeForm
             server.Start()
@@ -292,6 +306,21 @@ Public Class MenuJobsTests
             Assert.Contains(form.Label3.Text, {"00:02:00", "00:01:59"})
             PumpUntil(Function() form.Label3.Text < "00:01:59", 3)
             form.CheckBox1.Checked = False
+
+            ' Opened from the menu and closed by OK, then by Cancel, the dialog gives the main window back.
+            Sys.m_serDevs = {}
+            Sys.m_s2eDevs = {}
+            Using main As New MainWindow
+                main.Show()
+                Dim dialog As SysTimeForm = Paperless_Recorder.My.MyProject.Forms.SysTimeForm
+                For Each close As Button In {dialog.BtnOk, dialog.BtnCancel}
+                    Dim clickOnShow As EventHandler = Sub() If dialog.Visible Then dialog.BeginInvoke(New Action(AddressOf close.PerformClick))
+                    AddHandler dialog.VisibleChanged, clickOnShow
+                    main.tsmSetSysTime.PerformClick()
+                    RemoveHandler dialog.VisibleChanged, clickOnShow
+                    Assert.True(main.Enabled)
+                Next
+            End Using
         End Using
     End Sub
 

@@ -885,7 +885,7 @@ Public Class MainWindow
 
     Private Sub tsmCute_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmCut.Click
         Dim box As TextBoxBase = FocusedTextBox()
-        If box IsNot Nothing Then box.Cut()
+        If box IsNot Nothing AndAlso Not box.ReadOnly Then box.Cut()
     End Sub
 
     Private Sub tsmCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmCopy.Click
@@ -895,12 +895,12 @@ Public Class MainWindow
 
     Private Sub tsmCopyto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmCopyto.Click
         Dim box As TextBoxBase = FocusedTextBox()
-        If box IsNot Nothing Then box.Paste()
+        If box IsNot Nothing AndAlso Not box.ReadOnly Then box.Paste()
     End Sub
 
     Private Sub tsmDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmDel.Click
         Dim box As TextBoxBase = FocusedTextBox()
-        If box IsNot Nothing Then box.SelectedText = ""
+        If box IsNot Nothing AndAlso Not box.ReadOnly Then box.SelectedText = ""
     End Sub
 
     Private Sub tsmAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmAbout.Click

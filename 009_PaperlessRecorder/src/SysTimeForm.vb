@@ -220,7 +220,7 @@ Public Class SysTimeForm
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOk.Click
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     ''' <summary>
@@ -308,7 +308,7 @@ Public Class SysTimeForm
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCancel.Click
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub Label1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label1.Click
