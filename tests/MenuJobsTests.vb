@@ -325,7 +325,7 @@ Public Class MenuJobsTests
     End Sub
 
     <Fact>
-    Public Sub Upload_StoresTheDevicesHistoryOfTheChosenSpanInUpLoadDataFileNowMdb_ScaledByTheChannelsDecimalPlaces()
+    Public Sub Upload_StoresTheDevicesHistoryOfTheChosenSpanInUpLoadDataFileNowMdb_AtItsOwnTimes_ToTheEnd_ScaledByTheChannelsDecimalPlaces()
         Dim folder As String = ProgramFolder()
         Using server As New DeviceStandIn.Server(0, "1:LU3000", "2:LU3200")
             server.Start()
@@ -344,16 +344,17 @@ Public Class MenuJobsTests
             Next
             up.Disconnect()
 
-            ' A minute inside one of the device's blocks of 252 records, 2 s apart, ten minutes back.
+            ' From an odd second of one of the device's blocks of 252 records, 2 s apart, twenty minutes back, into the
+            ' next block, past the last 3-minute step.
             Dim epoch As New Date(2000, 1, 1)
-            Dim block As Date = epoch.AddSeconds(Math.Floor((Now.AddMinutes(-10) - epoch).TotalSeconds / 504) * 504)
+            Dim block As Date = epoch.AddSeconds(Math.Floor((Now.AddMinutes(-20) - epoch).TotalSeconds / 504) * 504)
             For Each dev As Device In Sys.App_Devs
                 Using form As New UpLoadForm
                     form.IsCoverData = True
                     form.Show()
                     form.CmbID.SelectedIndex = dev.ID - 1
-                    form.StartDT.Value = block.AddSeconds(20)
-                    form.EndDT.Value = block.AddSeconds(80)
+                    form.StartDT.Value = block.AddSeconds(21)
+                    form.EndDT.Value = block.AddSeconds(544)
                     form.btn1.PerformClick()
                     PumpUntil(Function() form.btn2.Enabled, 60)
                 End Using
@@ -361,9 +362,9 @@ Public Class MenuJobsTests
                 up.Connect("")
                 Dim rows As DataRowCollection = up.SQL("select RecordTime,PV01 from [" & dev.Model.ToString & "-" & dev.ID.ToString & "] order by RecordTime", ok).Tables(0).Rows
                 up.Disconnect()
-                Assert.Equal(31, rows.Count)
-                For i As Integer = 0 To 30
-                    Dim t As Date = block.AddSeconds(20 + 2 * i)
+                Assert.Equal(262, rows.Count)
+                For i As Integer = 0 To 261
+                    Dim t As Date = block.AddSeconds(22 + 2 * i)
                     Assert.Equal(t, CDate(rows(i)(0)))
                     Assert.InRange(CDbl(rows(i)(1)) - server.Device(dev.ID).Value(0, t), -0.06, 0.06)
                 Next

@@ -99,10 +99,10 @@ Public Class RealTimeTests
     End Sub
 
     <Fact>
-    Public Sub AfterAShortOutage_ItsSecondsAreFetchedFromTheDevice_InTheChannelsUnits()
+    Public Sub AfterAnOutage_ItsRowsAreFetchedFromTheDevice_InStepsThatReachItsEnd_InTheChannelsUnits()
         SetUpDevices("1:LU1000")
-        ' The device went silent 40 s ago and answers again.
-        Dim since As Date = Now.AddSeconds(-40)
+        ' The device went silent 156 s ago and answers again: more than 128 steps of 1 s, so the steps are 2 s.
+        Dim since As Date = Now.AddSeconds(-156)
         since = since.AddTicks(-since.Ticks Mod TimeSpan.TicksPerSecond)
         Dim dev As Device = Sys.m_s2eDevs(0).App_Devs(0)
         dev.CommuErr = True
@@ -110,15 +110,15 @@ Public Class RealTimeTests
         dev.CommuErrDate = since
         Play()
 
-        Dim until As String = "#" & since.AddSeconds(30).ToString("yyyy/MM/dd HH:mm:ss") & "#"
-        NewestRow("LU1000-1", "RecordTime >= #" & since.AddSeconds(29).ToString("yyyy/MM/dd HH:mm:ss") & "# and RecordTime < " & until)
+        Dim until As String = "#" & since.AddSeconds(150).ToString("yyyy/MM/dd HH:mm:ss") & "#"
+        NewestRow("LU1000-1", "RecordTime >= #" & since.AddSeconds(148).ToString("yyyy/MM/dd HH:mm:ss") & "# and RecordTime < " & until)
         Dim ok As Boolean
         Dim rows As DataRowCollection = Sys.App_DB.SQL("select RecordTime,PV01 from [LU1000-1] where RecordTime < " & until & " order by RecordTime", ok).Tables(0).Rows
-        ' A row a second, each the device's value (one decimal place), not its raw word.
-        Assert.Equal(30, rows.Count)
-        For i As Integer = 0 To 29
-            Assert.Equal(since.AddSeconds(i), CDate(rows(i)(0)))
-            Assert.InRange(CDbl(rows(i)(1)) - Server.Device(1).Value(0, since.AddSeconds(i)), -0.06, 0.06)
+        ' A row every 2 s, each the device's value (one decimal place), not its raw word.
+        Assert.Equal(75, rows.Count)
+        For i As Integer = 0 To 74
+            Assert.Equal(since.AddSeconds(2 * i), CDate(rows(i)(0)))
+            Assert.InRange(CDbl(rows(i)(1)) - Server.Device(1).Value(0, since.AddSeconds(2 * i)), -0.06, 0.06)
         Next
     End Sub
 

@@ -83,11 +83,12 @@ Public Class TcpThreadCls
                 End If
             Next
         End If
-        ' Outage length in seconds, split into about 128 equal steps of at least 1 s, and at most
-        ' the 129 values a channel holds. For example, 1280 s gives stime = 10 s and timecnt = 128
-        ' rows, and 40 s gives 1 s and 40 rows.
+        ' Outage length in seconds, split into at most 128 equal steps of at least 1 s (rounded up,
+        ' so that they cover the whole outage), and at most the 129 values a channel holds. For
+        ' example, 1280 s gives stime = 10 s and timecnt = 128 rows, 156 s gives 2 s and 78 rows,
+        ' and 40 s gives 1 s and 40 rows.
         Dim errtime As Object = DateDiff(DateInterval.Second, Devs.CommuErrDate, DateTime.Now)
-        Dim stime As Integer = Math.Max(1, CInt(errtime / 128))
+        Dim stime As Integer = Math.Max(1, CInt(Math.Ceiling(errtime / 128)))
         Dim timecnt As Object = Math.Min(129, CDbl(errtime / stime))
         Dim cn As Integer = count
         ' The device sends raw words: each channel's values are divided by 10^its decimal places.

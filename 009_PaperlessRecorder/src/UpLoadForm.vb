@@ -453,12 +453,15 @@ L:
         Else
             ' Each continuation moves the read position 1.5 minutes for an LU50 board and 3
             ' minutes otherwise, whether or not the previous read succeeded. A failed read
-            ' therefore skips ahead instead of retrying the same time.
+            ' therefore skips ahead instead of retrying the same time. A step from before the end
+            ' time to past it reads once more at the end time, whose block may not have been read.
+            Dim beforeEnd As Boolean = StartTime.CompareTo(EndDT.Value) < 0
             If status50 Then
                 StartTime = StartTime.AddMinutes(1.5)
             Else
                 StartTime = StartTime.AddMinutes(3)
             End If
+            If beforeEnd AndAlso StartTime.CompareTo(EndDT.Value) > 0 Then StartTime = EndDT.Value
         End If
         ' Past the end time this channel is done, and Timer2 then calls ChannelNumber to start the
         ' next one.
@@ -508,13 +511,14 @@ L:
 
         datalen = 0
         Dim tt As Date = HisTime
-        ' When the block starts before the chosen start time, the leading samples are dropped.
-        ' Example: block at 10:00:00, start 10:01:00 and 2 s per sample give 60 \ 2 = 30 samples
-        ' skipped, with storage starting at 10:01:00.
+        ' When the block starts before the chosen start time, the samples before it are dropped and
+        ' the first kept one is stamped with its own time. Example: block at 10:00:00, start
+        ' 10:01:01 and 2 s per sample give 61 / 2 rounded up = 31 samples skipped, with storage
+        ' starting at 10:01:02.
         If HisTime.CompareTo(StartDT.Value) < 0 Then
             Dim ts As TimeSpan = StartDT.Value.Subtract(HisTime)
-            datalen = CInt(ts.TotalSeconds) \ datatype  'cast to intager
-            tt = StartDT.Value
+            datalen = CInt(Math.Ceiling(ts.TotalSeconds / datatype))
+            tt = HisTime.AddSeconds(datalen * datatype)
         End If
 
         ' ProgressTime is reused here as a block counter from 1 to 4 for the current read.
