@@ -1,3 +1,4 @@
+Imports System.IO
 Imports Paperless_Recorder
 Imports Xunit
 
@@ -12,11 +13,14 @@ Public Class ChannelParamTests
 
     ''' <summary>
     ''' The stand-in's devices as the device dialog and polling leave them (TestFolders.SetUpDevices, a parameter row a
-    ''' channel), and the view open on them as MainWindow opens it.
+    ''' channel), and the view open on them as MainWindow opens it, started in Chinese (the shipped Zhcn.xml).
     ''' </summary>
     Private Sub Open(ByVal ParamArray specs() As String)
         Answers = New DialogAnswers
         Server = SetUpDevices("Zhcn.xml", New DevLU.StructParam With {.P1_ControlBoard = DevLU.EnumBoard.LU901, .P3_RecordInterval = 1, .Pt_PositAndNeg = 1, .p7_SettingValue = 50}, specs)
+        SysLanguage.App_LngRes.Disconnect()
+        File.Copy(Path.Combine(Path.GetDirectoryName(New Uri(GetType(ChannelParamTests).Assembly.CodeBase).LocalPath), "Language", "Zhcn.xml"), SysLanguage.App_LngRes.XmlFile, True)
+        SysLanguage.App_LngRes.Connction()
         Sys.loginPower = Sys.userPower.super
         Form = New newChanPara
         Form.Show()
@@ -93,14 +97,20 @@ Public Class ChannelParamTests
     End Sub
 
     <Fact>
-    Public Sub Form3200_ReadThenWriteOfOnePair_SendsBackWhatItShows_AndReadsBackTheChanges()
+    Public Sub Form3200_InChinese_ReadThenWriteOfOnePair_SendsBackWhatItShows_AndReadsBackTheChanges()
         Open("1:LU3000", "2:LU3200")
         Dim dev As DeviceStandIn.Device = Server.Device(2)
         Dim block As Integer = dev.PairBlock(2), heads As Integer = dev.Head(2)
-        ' Alarm outputs (a3, b3) the form's lists hold.
+        ' Alarm outputs (a3, b3) the form's lists hold, and output 2's low limit (h5, OPL2).
         dev.Write(block + 2, 1)
         dev.Write(block + 7, 2)
+        dev.Write(block + 45, 50)
         Dim f As ChanPara3200Frm = Frm3200
+        ' Its rows, column headers and lists come from Zhcn.xml.
+        Assert.Equal({"通道", "参数"}, {CType(f.Controls.Find("DataGrid", True)(0), DataGridView).Rows(0).Cells(1).Value, f.Column2.HeaderText})
+        Assert.Equal({"0：无控制，无报警", "0：无报警", "0：无物理输出接口", "1：小数点固定在十位"}, {f.a2.Items(0), f.c2.Items(0), f.a3.Items(0), f.e2.Items(1)})
+        Assert.Equal(14, f.d2.Items.Count)
+        Assert.StartsWith("13：", f.d2.Items(13).ToString)
         ChooseOld(0, "CHAN01")
         ' A new model chosen on the first page hands back to the 3200 form.
         Form.CmbDevs.SelectedIndex = 1
@@ -113,6 +123,7 @@ Public Class ChannelParamTests
         f.BtnRead.PerformClick()
         Assert.Equal({"CH03", "CH04", "℃", "%", "0-10V", "100.0", "90.0"}, {f.TextBox1.Text, f.TextBox4.Text, f.TextBox2.Text, f.TextBox3.Text, f.ComboBox4.Text, f.NumericUpDown2.Text, f.a4.Text})
         Assert.Equal(1, f.a3.SelectedIndex)
+        Assert.Equal(50D, f.h5.Value)
         Dim blockBefore() As UShort = Regs(2, block, 47)
 
         f.TextBox1.Text = "T03X"

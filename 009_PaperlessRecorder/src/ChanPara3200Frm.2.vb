@@ -80,8 +80,9 @@ Partial Public Class ChanPara3200Frm
             e1, e2, e3, e4, e5, e6, e7, e8, f1, f2, f3, f4, f5, f6, f7, f8, g1, g2, g3, g4, g5, h1, h2, h3, h4, h5, h6}
         ' The designer's limits of these boxes are their registers' raw limits: they show no places until a read.
         unitControl = New NumericUpDown()() {New NumericUpDown() {NumericUpDown2, NumericUpDown3, e3, e4, e5, e6, e7, e8}, New NumericUpDown() {NumericUpDown6, NumericUpDown5, f3, f4, f5, f6, f7, f8}, _
-            New NumericUpDown() {a4, a5}, New NumericUpDown() {b4, b5}, New NumericUpDown() {c4, c5}, New NumericUpDown() {d4, d5}, New NumericUpDown() {h1, h2, h5, h6}}
-        For Each b As NumericUpDown In unitControl.SelectMany(Function(u) u)
+            New NumericUpDown() {a4, a5}, New NumericUpDown() {b4, b5}, New NumericUpDown() {c4, c5}, New NumericUpDown() {d4, d5}, New NumericUpDown() {h1, h2}}
+        ' Output 2's limits (h5, h6) stay raw, as output 1's (g4, g5) are.
+        For Each b As NumericUpDown In unitControl.SelectMany(Function(u) u).Concat({h5, h6})
             b.DecimalPlaces = 0
         Next
         ComboBox8.Items.AddRange(New ArrayList(ComboBox4.Items).ToArray)
@@ -93,6 +94,9 @@ Partial Public Class ChanPara3200Frm
                 If TypeOf c Is NumericUpDown Then CType(c, NumericUpDown).Minimum = Int16.MinValue : CType(c, NumericUpDown).Maximum = Int16.MaxValue
             Next
         Next
+        ' Under Mono this runs only when the page is first shown, after newChanPara's Language call: the rows get
+        ' their names from the language file here.
+        Language()
         CmbDevs.Items.Clear()
         If Sys.App_Devs IsNot Nothing Then
             For Each d As Device In Sys.App_Devs
