@@ -94,8 +94,7 @@ Partial Public Class ChanPara3200Frm
                 If TypeOf c Is NumericUpDown Then CType(c, NumericUpDown).Minimum = Int16.MinValue : CType(c, NumericUpDown).Maximum = Int16.MaxValue
             Next
         Next
-        ' Under Mono this runs only when the page is first shown, after newChanPara's Language call: the rows get
-        ' their names from the language file here.
+        ' Under Mono this runs after newChanPara's Language call, so the rows get their names from the language file here.
         Language()
         CmbDevs.Items.Clear()
         If Sys.App_Devs IsNot Nothing Then
