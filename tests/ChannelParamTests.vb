@@ -19,7 +19,7 @@ Public Class ChannelParamTests
         Answers = New DialogAnswers
         Server = SetUpDevices("Zhcn.xml", New DevLU.StructParam With {.P1_ControlBoard = DevLU.EnumBoard.LU901, .P3_RecordInterval = 1, .Pt_PositAndNeg = 1, .p7_SettingValue = 50}, specs)
         SysLanguage.App_LngRes.Disconnect()
-        File.Copy(Path.Combine(Path.GetDirectoryName(New Uri(GetType(ChannelParamTests).Assembly.CodeBase).LocalPath), "Language", "Zhcn.xml"), SysLanguage.App_LngRes.XmlFile, True)
+        File.Copy(Path.Combine(ShippedFolder(), "Language", "Zhcn.xml"), SysLanguage.App_LngRes.XmlFile, True)
         SysLanguage.App_LngRes.Connction()
         Sys.loginPower = Sys.userPower.super
         Form = New newChanPara

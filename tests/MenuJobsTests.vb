@@ -14,7 +14,7 @@ Public Class MenuJobsTests
     ''' </summary>
     Private Function ProgramFolder() As String
         Dim folder As String = NewProgramFolder()
-        Dim shipped As String = Path.GetDirectoryName(New Uri(GetType(MenuJobsTests).Assembly.CodeBase).LocalPath)
+        Dim shipped As String = ShippedFolder()
         File.Copy(Path.Combine(shipped, "SysData.mdb"), Path.Combine(folder, "SysData.mdb"))
         Directory.CreateDirectory(Path.Combine(folder, "Language"))
         For Each f As String In {"Zhcn.xml", "English.xml"}
@@ -45,15 +45,6 @@ Public Class MenuJobsTests
     Private Shared Function NetDevice(ByVal Server As DeviceStandIn.Server, ByVal ID As Byte, ByVal Model As DevLU.EnumDev) As Device
         Return New Device With {.ID = ID, .Model = Model, .m_IP = "127.0.0.1", .m_Port = Server.Port}
     End Function
-
-    Private Shared Sub PumpUntil(ByVal Done As Func(Of Boolean), ByVal Seconds As Integer)
-        Dim limit As Date = Now.AddSeconds(Seconds)
-        While Not Done() AndAlso Now < limit
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        End While
-        Assert.True(Done(), "timed out")
-    End Sub
 
     ' The device clock keeps whole seconds, and each read waits out the code's own delays, so a few seconds pass.
     Private Shared Sub Near(ByVal Expected As Date, ByVal Actual As Date)

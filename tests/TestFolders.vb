@@ -11,6 +11,21 @@ Imports Paperless_Recorder
 ''' (Sys.App_DB: folder\Data\now.mdb) pointed at it, as they are beside the exe.
 ''' </summary>
 Module TestFolders
+    ''' <summary>The folder of the tests' build output, which holds the program's shipped files (SysData.mdb, Language\).</summary>
+    Function ShippedFolder() As String
+        Return Path.GetDirectoryName(New Uri(GetType(TestFolders).Assembly.CodeBase).LocalPath)
+    End Function
+
+    ''' <summary>Pumps the message loop until Done holds, for at most Seconds; the test fails if it does not.</summary>
+    Sub PumpUntil(ByVal Done As Func(Of Boolean), ByVal Seconds As Integer)
+        Dim limit As Date = Now.AddSeconds(Seconds)
+        While Not Done() AndAlso Now < limit
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+        Xunit.Assert.True(Done(), "timed out")
+    End Sub
+
     Function NewProgramFolder() As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), "plr-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
