@@ -68,6 +68,17 @@ Public Class LibraryTests
                 Assert.Equal(New Byte() {0, 1}, buf.Take(2).ToArray())
                 s.Write(New Byte() {0, 0, 0, 0, 0, 5, 1, 3, 2, &H12, &H34}, 0, 11)
                 Assert.Equal(-1, net.TcpRecv(reply))
+
+                ' A reply longer than the 1024-byte read buffer comes back whole, header and all.
+                Assert.True(net.TcpSend(request, request.Length, False))
+                s.Read(buf, 0, buf.Length)
+                Dim longReply(1105) As Byte
+                longReply(1) = 2
+                longReply(1105) = 7
+                s.Write(longReply, 0, longReply.Length)
+                Dim whole(1099) As Byte
+                Assert.Equal(1100, net.TcpRecv(whole))
+                Assert.Equal(7, whole(1099))
             End Using
             net.DisConnetcion()
         Finally

@@ -226,9 +226,11 @@ namespace NS_NetComm
                 {
                     do
                     {
-                        // Each pass overwrites the buffer from offset 0, so nLen is only the
-                        // length of the last read; a reply larger than 1024 bytes is truncated.
-                        nLen = stream.Read(buffer, 0, buffer.Length);
+                        // Each pass appends after the data already read, growing the buffer when
+                        // it is full, so nLen is the total length of the reply.
+                        if (nLen == buffer.Length)
+                            Array.Resize(ref buffer, buffer.Length * 2);
+                        nLen += stream.Read(buffer, nLen, buffer.Length - nLen);
                     } while (stream.DataAvailable);
 
                     byte[] bIndex = new byte[2];
