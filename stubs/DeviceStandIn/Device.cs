@@ -1,6 +1,6 @@
 // A plain stand-in for an LU-series paperless recorder, not the device. It holds one register bank
 // per device and answers from it what the program's DevLU asks (layouts read from DevLU.vb,
-// PollingForm.vb, newChanPara.4.vb, ThreadMgr.vb, UpLoadForm.vb); values are a slow sine per channel.
+// PollingForm.vb, newChanPara.Write.vb, ThreadMgr.vb, UpLoadForm.vb); values are a slow sine per channel.
 using System;
 using System.Collections.Generic;
 using System.Text;
