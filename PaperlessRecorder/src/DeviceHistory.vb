@@ -1354,7 +1354,7 @@ Public Class DeviceHistory
         BtnEn(False)
     End Sub
 
-    Private Sub Play_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pause.Click
+    Private Sub Pause_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pause.Click
         MovCurveTimer.Enabled = False
         BtnEn(True)
     End Sub

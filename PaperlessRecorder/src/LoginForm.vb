@@ -259,16 +259,16 @@ Public Class LoginForm
         End If
     End Sub
 
-    Private Function IsChinese(ByVal str As String) As Boolean
+    Private Function HasNoNul(ByVal str As String) As Boolean
         Dim j As Integer = 0
-        Dim IsChs As Boolean = True
+        Dim noNul As Boolean = True
         For j = 0 To str.Length - 1
             If Convert.ToInt32(Convert.ToChar(str.Substring(j, 1))) = 0 Then
-                IsChs = False
+                noNul = False
                 Exit For
             End If
         Next
-        Return IsChs
+        Return noNul
     End Function
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -839,11 +839,11 @@ Public Class MainWindow
     ''' </summary>
     Private Sub tsmChangeUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmChangUser.Click
         Dim form As LoginForm
-        Dim msg As String = loginName
+        Dim previousUser As String = loginName
         form = New LoginForm
         form.ShowDialog()
         If loginName = "" Then
-            loginName = msg
+            loginName = previousUser
 
         End If
 
@@ -883,7 +883,7 @@ Public Class MainWindow
         If box IsNot Nothing Then box.Undo()
     End Sub
 
-    Private Sub tsmCute_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmCut.Click
+    Private Sub tsmCut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmCut.Click
         Dim box As TextBoxBase = FocusedTextBox()
         If box IsNot Nothing AndAlso Not box.ReadOnly Then box.Cut()
     End Sub

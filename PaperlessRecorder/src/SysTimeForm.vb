@@ -219,7 +219,7 @@ Public Class SysTimeForm
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOk.Click
+    Private Sub BtnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOk.Click
         Me.DialogResult = DialogResult.OK
     End Sub
 
@@ -284,7 +284,7 @@ Public Class SysTimeForm
         m_DevLU = Nothing
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnClock.Click
+    Private Sub BtnClock_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnClock.Click
         ' Only the first device's link is opened. Address 0 with SetTime_BC is what sets every
         ' device's clock.
         If (Me.cmbModel.Items.Count = 0) Then Exit Sub
@@ -307,7 +307,7 @@ Public Class SysTimeForm
         m_DevLU.SetTime_BC(Now)
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCancel.Click
+    Private Sub BtnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCancel.Click
         Me.DialogResult = DialogResult.Cancel
     End Sub
 

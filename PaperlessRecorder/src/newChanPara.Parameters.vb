@@ -1,7 +1,7 @@
 Partial Public Class newChanPara
     Inherits System.Windows.Forms.Form
 
-#Region "打乱报警类型字节"
+#Region "Input Type"
     ''' <summary>
     ''' x packs four digits, read from the right: ones digit to CmbSignF, tens to CmbSignT, hundreds
     ''' to CmbSignP, thousands to CmbPointF. For "1203": F=3, T=0, P=2, PointF=1. A digit at or past
@@ -71,36 +71,36 @@ Partial Public Class newChanPara
     ''' <summary>
     ''' 楼控模块特殊化控件
     ''' </summary>
-    ''' <param name="dis"></param>
+    ''' <param name="enable"></param>
     ''' <remarks></remarks>
-    Private Sub DisEnabled50Sth(ByVal dis As Boolean)
-        ' dis=True enables the general control and alarm fields and disables the flow-compensation
+    Private Sub EnableGeneralFields(ByVal enable As Boolean)
+        ' enable=True enables the general control and alarm fields and disables the flow-compensation
         ' fields. False, used for LU50, does the reverse.
-        numDalPV.Enabled = dis
-        numDFilter.Enabled = dis
-        numCtrlCyc.Enabled = dis
-        CmbPosNeg.Enabled = dis
-        CmbCp.Enabled = dis
-        numSetValue.Enabled = dis
-        CmbPoint.Enabled = dis
-        CmbCtrModel.Enabled = dis
-        CmbTypeAlmUp.Enabled = dis
-        CmbTypeAlmLow.Enabled = dis
-        CmbTypeAlmDal.Enabled = dis
-        numDLP.Enabled = dis
-        numAlm1.Enabled = dis
-        CmbSN.Enabled = dis
+        numDalPV.Enabled = enable
+        numDFilter.Enabled = enable
+        numCtrlCyc.Enabled = enable
+        CmbPosNeg.Enabled = enable
+        CmbCp.Enabled = enable
+        numSetValue.Enabled = enable
+        CmbPoint.Enabled = enable
+        CmbCtrModel.Enabled = enable
+        CmbTypeAlmUp.Enabled = enable
+        CmbTypeAlmLow.Enabled = enable
+        CmbTypeAlmDal.Enabled = enable
+        numDLP.Enabled = enable
+        numAlm1.Enabled = enable
+        CmbSN.Enabled = enable
 
-        CmbSignF.Enabled = Not dis
-        CmbCpMode.Enabled = Not dis
-        CmbSignT.Enabled = Not dis
-        CmbSignP.Enabled = Not dis
-        CmbPointF.Enabled = Not dis
-        CmbFluxKp.Enabled = Not dis
-        CmbPointOut.Enabled = Not dis
-        CmbPointAlm.Enabled = Not dis
-        FluxK.Enabled = Not dis
-        Cut.Enabled = Not dis
+        CmbSignF.Enabled = Not enable
+        CmbCpMode.Enabled = Not enable
+        CmbSignT.Enabled = Not enable
+        CmbSignP.Enabled = Not enable
+        CmbPointF.Enabled = Not enable
+        CmbFluxKp.Enabled = Not enable
+        CmbPointOut.Enabled = Not enable
+        CmbPointAlm.Enabled = Not enable
+        FluxK.Enabled = Not enable
+        Cut.Enabled = Not enable
     End Sub
 
     ''' <summary>
@@ -129,7 +129,7 @@ Partial Public Class newChanPara
             Me.Label26.Text = "0～9999"
             Me.Label24.Text = "0～9999"
 
-            DisEnabled50Sth(False)
+            EnableGeneralFields(False)
         Else
             LblHy.Text = SysGetNodeValue("ChannelForm", "LblHy", "回差")
             LblLowMv.Text = SysGetNodeValue("ChannelForm", "LblLowMV", "量程下限")
@@ -153,7 +153,7 @@ Partial Public Class newChanPara
             CmbOutMode.Items.Add("4-20mA")
             CmbOutMode.Items.Add("Free")
 
-            DisEnabled50Sth(True)
+            EnableGeneralFields(True)
         End If
     End Sub
 
