@@ -349,8 +349,8 @@ Public Class ComplexPB
                 e.Graphics.DrawLine(New Pen(Me.CoordClr), DrawX, 0, DrawX, Me.PictureBoxTT.Height)
                 If Me.CoordTipsStyle = 2 Or Me.CoordTipsStyle = 3 Then
                     Me.strYCoordTip = PrepareYCoordTipText(DrawX, DrawY)
-                    Dim [structure] As System.Drawing.SizeF = e.Graphics.MeasureString(Me.strYCoordTip, Me.Font)
-                    Dim rectangle As Rectangle = Me.PrepareYCoordTipRect([structure])
+                    Dim tipSize As System.Drawing.SizeF = e.Graphics.MeasureString(Me.strYCoordTip, Me.Font)
+                    Dim rectangle As Rectangle = Me.PrepareYCoordTipRect(tipSize)
                     e.Graphics.FillRectangle(New System.Drawing.SolidBrush(CoordClr), rectangle)
                     e.Graphics.DrawString(Me.strYCoordTip, Me.Font, New System.Drawing.SolidBrush(Me.CoordTextClr), rectangle.X, rectangle.Y)
                 End If
@@ -473,7 +473,7 @@ Public Class ComplexPB
     Private Function PrepareYCoordTipText(ByVal X As Integer, ByVal Y As Integer) As String
         Dim CoordText, TimeFormat As String
         Dim ValSum As Double
-        Dim ValText As Long
+        Dim ticks As Long
         CoordText = ""
         TimeFormat = ""
 
@@ -482,7 +482,7 @@ Public Class ComplexPB
         ValSum = CDbl(X / Me.PictureBoxTT.Width)
         'Сохраняем значение в сумме
         'Used long type, cause "Date" type can have
-        ValText = CLng((XMaxViewValue.Ticks - (XMinViewValue.Ticks)) * ValSum + XMinViewValue.Ticks)
+        ticks = CLng((XMaxViewValue.Ticks - (XMinViewValue.Ticks)) * ValSum + XMinViewValue.Ticks)
 
         'Set output format for value
         Select Case Me.DateViewStyle
@@ -495,7 +495,7 @@ Public Class ComplexPB
 
         ' Tick counts stay below the two kind bits that FromBinary reads, so the result has an
         ' unspecified kind.
-        CoordText = Format(Date.FromBinary(ValText), TimeFormat)
+        CoordText = Format(Date.FromBinary(ticks), TimeFormat)
         Return (CoordText)
     End Function
 

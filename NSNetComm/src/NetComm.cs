@@ -9,7 +9,7 @@ namespace NS_NetComm
 {
     public class NetComm
     {
-        private static object ob = new Object();
+        private static object sendLock = new Object();
 
         #region 变量定义
         private ushort m_nIndex;
@@ -167,7 +167,7 @@ namespace NS_NetComm
             // The six extra bytes hold the header written below.
             byte[] buffer = new byte[nSendLen + 6];
 
-            lock (ob)
+            lock (sendLock)
             {
                 try
                 {

@@ -4,7 +4,7 @@ Public Class RealValue
     ''' <summary>
     ''' Right margin in pixels kept between right-aligned labels and the edge of their panel.
     ''' </summary>
-    Private Const DisLeft As Integer = 5
+    Private Const RightMargin As Integer = 5
     Private Sub RealValue_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         With Panel2
 
@@ -16,9 +16,9 @@ Public Class RealValue
         LblRun.Left = 0
         Seg.Left = 64
         LblSeg.Left = Seg.Left + Seg.Width
-        LblMin.Left = Panel2.Width - LblMin.Width - DisLeft
+        LblMin.Left = Panel2.Width - LblMin.Width - RightMargin
         Min.Left = LblMin.Left - Min.Width
-        Out.Width = Panel2.Width - Out.Left - DisLeft
+        Out.Width = Panel2.Width - Out.Left - RightMargin
 
         ' The repaint is skipped while Out is smaller than these limits. The Bitmap constructor
         ' throws on a zero width or height.
@@ -28,9 +28,9 @@ Public Class RealValue
 
         LblDensity.Left = 0
         Density.Left = LblDensity.Left + LblDensity.Width
-        Press.Left = Panel3.Width - Press.Width - DisLeft
+        Press.Left = Panel3.Width - Press.Width - RightMargin
         LblPress.Left = Press.Left - LblPress.Width
-        Freq.Left = Panel3.Width - Freq.Width - DisLeft
+        Freq.Left = Panel3.Width - Freq.Width - RightMargin
         LblFreq.Left = Freq.Left - LblFreq.Width
         LblTemp.Left = 0
         Temp.Left = LblTemp.Left + LblTemp.Width
@@ -121,10 +121,10 @@ Public Class RealValue
 
     ''' <summary>
     ''' Press is an AutoSize label whose width changes with its text. This keeps its right edge
-    ''' DisLeft pixels inside Panel3 and keeps the caption directly to its left.
+    ''' RightMargin pixels inside Panel3 and keeps the caption directly to its left.
     ''' </summary>
     Private Sub Press_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Press.Resize
-        Press.Left = Panel3.Width - Press.Width - DisLeft
+        Press.Left = Panel3.Width - Press.Width - RightMargin
         LblPress.Left = Press.Left - LblPress.Width
     End Sub
 
@@ -133,7 +133,7 @@ Public Class RealValue
     End Sub
 
     Private Sub Freq_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Freq.Resize
-        Freq.Left = Panel3.Width - Freq.Width - DisLeft
+        Freq.Left = Panel3.Width - Freq.Width - RightMargin
         LblFreq.Left = Freq.Left - LblFreq.Width
     End Sub
 
@@ -174,11 +174,11 @@ Public Class RealValue
     End Sub
 
     ''' <summary>
-    ''' Keeps LblMin right-aligned with a DisLeft margin and Min directly to its left whenever the
+    ''' Keeps LblMin right-aligned with a RightMargin margin and Min directly to its left whenever the
     ''' caption width changes.
     ''' </summary>
     Private Sub LblMin_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles LblMin.Resize
-        LblMin.Left = Panel2.Width - LblMin.Width - DisLeft
+        LblMin.Left = Panel2.Width - LblMin.Width - RightMargin
         Min.Left = LblMin.Left - Min.Width
     End Sub
 

@@ -367,22 +367,22 @@ Public Class AlarmForm
     ''' 从数据库相关设备地址的参数表取出通道名
     ''' </remarks>
     Private Sub GetChannels()
-        Dim Chanel As String = ""
+        Dim sql As String = ""
         Dim i As Integer = 0
         Dim retDt As Boolean
 
         ' The columns are read by position in SetChannels: 0 CHAN, 1 Board, 2 Unit, 3 DisUp, 4
         ' DisLow, 5 TagStr. The order is by CHAN text, and checkboxes are created in that order.
-        Chanel = "select CHAN,Board,Unit,DisUp,DisLow,TagStr from [Para-" & CmbDev.Text & "-" & CmbID.Text & "] where Board in(" & """"
-        Chanel = Chanel & DevLU.EnumBoard.LU921.ToString & """" & ","
-        Chanel = Chanel & """" & DevLU.EnumBoard.LU926.ToString & """" & ","
-        Chanel = Chanel & """" & DevLU.EnumBoard.LU906.ToString & """" & ","
-        Chanel = Chanel & """" & DevLU.EnumBoard.LU901.ToString & """,""" & DevLU.EnumBoard.LU960.ToString & """,""" & DevLU.EnumBoard.LU50.ToString & """" & ","
-        Chanel = Chanel & """" & DevLU.EnumBoard.LU962.ToString & """" & ") order by CHAN"
+        sql = "select CHAN,Board,Unit,DisUp,DisLow,TagStr from [Para-" & CmbDev.Text & "-" & CmbID.Text & "] where Board in(" & """"
+        sql = sql & DevLU.EnumBoard.LU921.ToString & """" & ","
+        sql = sql & """" & DevLU.EnumBoard.LU926.ToString & """" & ","
+        sql = sql & """" & DevLU.EnumBoard.LU906.ToString & """" & ","
+        sql = sql & """" & DevLU.EnumBoard.LU901.ToString & """,""" & DevLU.EnumBoard.LU960.ToString & """,""" & DevLU.EnumBoard.LU50.ToString & """" & ","
+        sql = sql & """" & DevLU.EnumBoard.LU962.ToString & """" & ") order by CHAN"
 
         Dim Rows As DataSet
 
-        Rows = m_DB.SQL(Chanel, retDt)
+        Rows = m_DB.SQL(sql, retDt)
         If retDt = True Then
             If Rows Is Nothing Then Exit Sub
             SetChannels(Rows.Tables(0)) ' 设置通道
@@ -486,15 +486,15 @@ Public Class AlarmForm
         ' Checkboxes are laid out in two columns, with the slot taken from the count before
         ' adding. With the panel 175 wide, the width is CInt(77.5) = 78. The fourth box (count 3)
         ' goes to column 1, row 1, so Left = 78 + 4 = 82 and Top = 20 + 4 = 24.
-        Dim oddOrELve As Integer = ChannelsPanel.Controls.Count Mod 2
-        Dim ColMul As Integer = ChannelsPanel.Controls.Count \ 2
+        Dim column As Integer = ChannelsPanel.Controls.Count Mod 2
+        Dim row As Integer = ChannelsPanel.Controls.Count \ 2
         ch.Name = name      ' 控件名
         ch.Text = name ' 控件显示
         ch.Width = CInt(ChannelsPanel.Width * 0.5 - 10)
         ch.Height = 20
         ' 计算位置
-        ch.Left = oddOrELve * ch.Width + (oddOrELve + 1) * 2
-        ch.Top = ColMul * ch.Height + (ColMul + 1) * 2
+        ch.Left = column * ch.Width + (column + 1) * 2
+        ch.Top = row * ch.Height + (row + 1) * 2
 
         AddHandler ch.CheckedChanged, AddressOf ch_ValueChanged
 

@@ -742,7 +742,7 @@ Public Class DevLU
                 name = System.Text.Encoding.Unicode.GetString(myunit)
                 name = name.Replace("\0", "")
                 ' Either branch leaves the name free of NUL characters.
-                If IsChinese(name, nametmp) Then
+                If HasNoNul(name, nametmp) Then
                 Else
                     name = nametmp
                 End If
@@ -857,7 +857,7 @@ Public Class DevLU
 
             retSpot = &H19
             name(0) = System.Text.Encoding.Unicode.GetString(myunit)
-            If IsChinese(name(0), nametmp) Then
+            If HasNoNul(name(0), nametmp) Then
             Else
                 name(0) = nametmp
             End If
@@ -880,7 +880,7 @@ Public Class DevLU
                 retSpot += 2
             Next
             cunit(0) = System.Text.Encoding.Unicode.GetString(myunit)
-            If IsChinese(cunit(0), nametmp) Then
+            If HasNoNul(cunit(0), nametmp) Then
             Else
                 cunit(0) = nametmp
             End If
@@ -915,7 +915,7 @@ Public Class DevLU
 
             retSpot = &H49
             name(1) = System.Text.Encoding.Unicode.GetString(myunit)
-            If IsChinese(name(1), nametmp) Then
+            If HasNoNul(name(1), nametmp) Then
             Else
                 name(1) = nametmp
             End If
@@ -938,7 +938,7 @@ Public Class DevLU
                 retSpot += 2
             Next
             cunit(1) = System.Text.Encoding.Unicode.GetString(myunit)
-            If IsChinese(cunit(1), nametmp) Then
+            If HasNoNul(cunit(1), nametmp) Then
             Else
                 cunit(1) = nametmp
             End If
@@ -1001,7 +1001,7 @@ Public Class DevLU
             Next
 
             name = System.Text.Encoding.Unicode.GetString(myunit)
-            If IsChinese(name, nametmp) Then
+            If HasNoNul(name, nametmp) Then
             Else
                 name = nametmp
             End If
@@ -1202,7 +1202,7 @@ Public Class DevLU
                 retSpot += 1
             Next
             name = System.Text.Encoding.Unicode.GetString(myunit)
-            If IsChinese(name, nametmp) Then
+            If HasNoNul(name, nametmp) Then
             Else
                 name = nametmp
             End If
@@ -1219,7 +1219,7 @@ Public Class DevLU
                 retSpot += 1
             Next
             cunit = System.Text.Encoding.Unicode.GetString(myunit)
-            If IsChinese(cunit, nametmp) Then
+            If HasNoNul(cunit, nametmp) Then
             Else
                 cunit = nametmp
             End If
@@ -1679,7 +1679,7 @@ Public Class DevLU
                 ' Encoding.Default is the machine's ANSI code page, so the decoded text depends on
                 ' the regional settings of the PC.
                 name(tempCount) = System.Text.Encoding.Default.GetString(chanName)
-                If IsChinese(name(tempCount), nametmp) Then
+                If HasNoNul(name(tempCount), nametmp) Then
                 Else
                     name(tempCount) = nametmp
                 End If
@@ -1690,23 +1690,23 @@ Public Class DevLU
         End If
         Return retbool
     End Function
-    Private Function IsChinese(ByVal str As String, ByRef newstr As String) As Boolean
+    Private Function HasNoNul(ByVal str As String, ByRef newstr As String) As Boolean
         ' Returns False when the string holds any NUL. newstr is always the string with every NUL
         ' removed, so callers end up with newstr either way.
         Dim i As Integer = 0
-        Dim cod As Integer
-        Dim isch As Boolean = True
+        Dim charCode As Integer
+        Dim noNul As Boolean = True
         newstr = str
         For i = 0 To str.Length - 1
 
-            cod = Convert.ToInt32(Convert.ToChar(str.Substring(i, 1)))
-            If cod = 0 Then
-                isch = False
+            charCode = Convert.ToInt32(Convert.ToChar(str.Substring(i, 1)))
+            If charCode = 0 Then
+                noNul = False
                 newstr = newstr.Replace(str.Substring(i, 1), "")
             End If
 
         Next
-        Return isch
+        Return noNul
     End Function
     'startchan =0为第一通道
     Public Function ReadRealTimeData(ByVal Startchan As Integer, ByVal ChanCounter As Integer, ByRef data() As Single) As Boolean
@@ -2333,7 +2333,6 @@ Public Class DevLU
         Dim sysTime As New DateTime(1970, 1, 1, 0, 0, 0, 0)
         Dim adr, adrt As Integer
         Dim secSpace As Long
-        Dim myDataSetlveSpot As DateTime
 
 
         secSpace = 0

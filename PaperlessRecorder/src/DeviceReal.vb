@@ -79,7 +79,7 @@ Public Class DeviceReal
         Dim i As Integer = 0
         Dim x As Integer = 0
         Dim sTip As String
-        Dim devNum As Integer = 0
+        Dim stripWidth As Integer = 0
 
         ' x numbers devices across the serial list and then the network list, and must match the
         ' order the forms were added.
@@ -95,7 +95,7 @@ Public Class DeviceReal
 
             For devNo = 0 To Sys.m_serDevs(i).App_Devs.Length - 1
                 dev = Sys.m_serDevs(i).App_Devs(devNo)
-                CreateCtr(dev, x, devNum, sTip)
+                CreateCtr(dev, x, stripWidth, sTip)
                 x = x + 1
             Next
         Next
@@ -105,12 +105,12 @@ Public Class DeviceReal
 
             For devNo = 0 To Sys.m_s2eDevs(i).App_Devs.Length - 1
                 dev = Sys.m_s2eDevs(i).App_Devs(devNo)
-                CreateCtr(dev, x, devNum, sTip)
+                CreateCtr(dev, x, stripWidth, sTip)
                 x = x + 1
             Next
         Next
 
-        titleW = devNum
+        titleW = stripWidth
 
         ' The strip is never narrower than its background, which keeps the scroll limits in
         ' MoveDevicesPanel valid.

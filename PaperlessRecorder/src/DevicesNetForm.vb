@@ -213,32 +213,32 @@ Public Class DevicesNetForm
             ' commcount is 1-based, so DataGrid_MouseClick subtracts 1 to get the cmbComm index.
             commcount = commcount + 1
             For j = 0 To m_comDevs(i).App_Devs.Length - 1
-                Dim ddd As Device = m_comDevs(i).App_Devs(j)
+                Dim rowDev As Device = m_comDevs(i).App_Devs(j)
                 DataGrid.Rows.Add()
-                DataGrid.Rows(DataGrid.Rows.Count - 1).Cells(DataGrid.Columns(0).Name).Value = ddd.ID.ToString
-                DataGrid.Rows(DataGrid.Rows.Count - 1).Cells(DataGrid.Columns(1).Name).Value = ddd.Model.ToString
+                DataGrid.Rows(DataGrid.Rows.Count - 1).Cells(DataGrid.Columns(0).Name).Value = rowDev.ID.ToString
+                DataGrid.Rows(DataGrid.Rows.Count - 1).Cells(DataGrid.Columns(1).Name).Value = rowDev.Model.ToString
                 DataGrid.Rows(DataGrid.Rows.Count - 1).Cells(DataGrid.Columns(2).Name).Value = tpara
                 DataGrid.Rows(DataGrid.Rows.Count - 1).Cells(DataGrid.Columns(3).Name).Value = "Modbus RTU"
                 DataGrid.Rows(DataGrid.Rows.Count - 1).Cells(DataGrid.Columns(4).Name).Value = commcount.ToString
                 ' Column 5 holds the device's index within App_Devs, not its address. Delete and
                 ' Modify use it.
                 DataGrid.Rows(DataGrid.Rows.Count - 1).Cells(DataGrid.Columns(5).Name).Value = j.ToString
-                ddd = Nothing
+                rowDev = Nothing
             Next
         Next
         For i = 0 To m_netDevs.Length - 1
             If m_netDevs(i).App_Devs Is Nothing Then Continue For
             commcount = commcount + 1
             For j = 0 To m_netDevs(i).App_Devs.Length - 1
-                Dim ddd As Device = m_netDevs(i).App_Devs(j)
+                Dim rowDev As Device = m_netDevs(i).App_Devs(j)
                 DataGrid.Rows.Add()
-                DataGrid.Rows(DataGrid.Rows.Count - 1).Cells(DataGrid.Columns(0).Name).Value = ddd.ID.ToString
-                DataGrid.Rows(DataGrid.Rows.Count - 1).Cells(DataGrid.Columns(1).Name).Value = ddd.Model.ToString
+                DataGrid.Rows(DataGrid.Rows.Count - 1).Cells(DataGrid.Columns(0).Name).Value = rowDev.ID.ToString
+                DataGrid.Rows(DataGrid.Rows.Count - 1).Cells(DataGrid.Columns(1).Name).Value = rowDev.Model.ToString
                 DataGrid.Rows(DataGrid.Rows.Count - 1).Cells(DataGrid.Columns(2).Name).Value = m_netDevs(i).IpAddr & "," & m_netDevs(i).Port
                 DataGrid.Rows(DataGrid.Rows.Count - 1).Cells(DataGrid.Columns(3).Name).Value = "Modbus TCP"
                 DataGrid.Rows(DataGrid.Rows.Count - 1).Cells(DataGrid.Columns(4).Name).Value = commcount.ToString
                 DataGrid.Rows(DataGrid.Rows.Count - 1).Cells(DataGrid.Columns(5).Name).Value = j.ToString
-                ddd = Nothing
+                rowDev = Nothing
             Next
         Next
 
@@ -556,30 +556,30 @@ Public Class DevicesNetForm
             End If
         Else
             '修改子机ID
-            Dim dd As Integer = Val(Btnaddress.Tag.ToString)
-            Dim ooo As Integer = 1
+            Dim devIndex As Integer = Val(Btnaddress.Tag.ToString)
+            Dim oldID As Integer = 1
 
             If x < 2 Then
-                ooo = m_comDevs(x).App_Devs(dd).ID
+                oldID = m_comDevs(x).App_Devs(devIndex).ID
                 ' The device's own address is zeroed during the duplicate check so it does not
                 ' count as a conflict with itself. Addresses start at 1, so 0 never matches. On
                 ' conflict the old address is put back.
-                m_comDevs(x).App_Devs(dd).ID = 0
+                m_comDevs(x).App_Devs(devIndex).ID = 0
                 If IsAddrReply(ID) Then
-                    m_comDevs(x).App_Devs(dd).ID = ooo
+                    m_comDevs(x).App_Devs(devIndex).ID = oldID
                     MsgBox(m_strAddrReply)
                 Else
-                    m_comDevs(x).App_Devs(dd).ID = ID
+                    m_comDevs(x).App_Devs(devIndex).ID = ID
                     m_isChanged = True
                 End If
             Else
-                ooo = m_netDevs(x - 2).App_Devs(dd).ID
-                m_netDevs(x - 2).App_Devs(dd).ID = 0
+                oldID = m_netDevs(x - 2).App_Devs(devIndex).ID
+                m_netDevs(x - 2).App_Devs(devIndex).ID = 0
                 If IsAddrReply(ID) Then
-                    m_netDevs(x - 2).App_Devs(dd).ID = ooo
+                    m_netDevs(x - 2).App_Devs(devIndex).ID = oldID
                     MsgBox(m_strAddrReply)
                 Else
-                    m_netDevs(x - 2).App_Devs(dd).ID = ID
+                    m_netDevs(x - 2).App_Devs(devIndex).ID = ID
                     m_isChanged = True
                 End If
             End If
@@ -637,10 +637,10 @@ Public Class DevicesNetForm
     Private Sub BtnScan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnScan.Click
         Dim i As Integer, j As Integer
         Dim adev As DevLU
-        Dim modwl As DevLU.EnumDev
-        Dim isNet As Boolean
-        Dim boardversion As Integer
-        Dim version As Integer
+        Dim model As DevLU.EnumDev
+        Dim tableOk As Boolean
+        Dim companyCode As Integer
+        Dim modelType As Integer
         Dim tmp As Integer
         BtnScan.Enabled = False
         ProgressBar1.Visible = True
@@ -671,16 +671,16 @@ Public Class DevicesNetForm
                 End If
                 ' Or evaluates both sides, so both handshakes are always sent, even when the first
                 ' succeeds.
-                If adev.Handshake(17, boardversion, version, modwl) _
-                    Or adev.Handshake(3, boardversion, version, modwl) Then
-                    m_comDevs(i).App_Devs(j).Model = modwl
-                    ' version 64 marks a device as a 64-channel model.
-                    If version = 64 Then
+                If adev.Handshake(17, companyCode, modelType, model) _
+                    Or adev.Handshake(3, companyCode, modelType, model) Then
+                    m_comDevs(i).App_Devs(j).Model = model
+                    ' modelType 64 marks a device as a 64-channel model.
+                    If modelType = 64 Then
                         m_comDevs(i).App_Devs(j).m_Is64CH = True
                     End If
-                    CreateDevParaTable(App_DB, m_comDevs(i).App_Devs(j).ID, modwl, isNet)
-                    CreateDevValueTable(App_DB, m_comDevs(i).App_Devs(j).ID, modwl, isNet, True)
-                    CreateDevAlmTable(App_DB, m_comDevs(i).App_Devs(j).ID, modwl, isNet)
+                    CreateDevParaTable(App_DB, m_comDevs(i).App_Devs(j).ID, model, tableOk)
+                    CreateDevValueTable(App_DB, m_comDevs(i).App_Devs(j).ID, model, tableOk, True)
+                    CreateDevAlmTable(App_DB, m_comDevs(i).App_Devs(j).ID, model, tableOk)
                 End If
                 ' Value must never exceed Maximum (the grid row count), or the ProgressBar throws
                 ' ArgumentOutOfRangeException.
@@ -705,15 +705,15 @@ Public Class DevicesNetForm
                 For j = 0 To m_netDevs(i).App_Devs.Length - 1
                     adev.SubAddr = m_netDevs(i).App_Devs(j).ID
                     m_netDevs(i).App_Devs(j).Model = DevLU.EnumDev.Unknown
-                    If adev.Handshake(17, boardversion, version, modwl) _
-                        Or adev.Handshake(3, boardversion, version, modwl) Then
-                        m_netDevs(i).App_Devs(j).Model = modwl
-                        If version = 64 Then
+                    If adev.Handshake(17, companyCode, modelType, model) _
+                        Or adev.Handshake(3, companyCode, modelType, model) Then
+                        m_netDevs(i).App_Devs(j).Model = model
+                        If modelType = 64 Then
                             m_netDevs(i).App_Devs(j).m_Is64CH = True
                         End If
-                        CreateDevParaTable(App_DB, m_netDevs(i).App_Devs(j).ID, modwl, isNet)
-                        CreateDevValueTable(App_DB, m_netDevs(i).App_Devs(j).ID, modwl, isNet, True)
-                        CreateDevAlmTable(App_DB, m_netDevs(i).App_Devs(j).ID, modwl, isNet)
+                        CreateDevParaTable(App_DB, m_netDevs(i).App_Devs(j).ID, model, tableOk)
+                        CreateDevValueTable(App_DB, m_netDevs(i).App_Devs(j).ID, model, tableOk, True)
+                        CreateDevAlmTable(App_DB, m_netDevs(i).App_Devs(j).ID, model, tableOk)
                     End If
                     If ProgressBar1.Value < ProgressBar1.Maximum Then
                         ProgressBar1.Value += 1

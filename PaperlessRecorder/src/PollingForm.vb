@@ -258,8 +258,8 @@ Public Class PollingForm
         Dim NParam As DevLU.StructParam
         ' These one-element arrays are what the read calls fill. If a read fails, its 0 or ""
         ' default is what gets saved.
-        Dim tintRu() As Integer = {0}, tstrRu() As String = {""}
-        Dim tintSource() As Integer = {0, 0}, tRuntime() As Single = {0, 0, 0, 0}
+        Dim mvOut() As Integer = {0}, chanNames() As String = {""}
+        Dim runTime() As Integer = {0, 0}, lu50Values() As Single = {0, 0, 0, 0}
         Dim RunNum As Integer
         Dim paras(47) As Short
         Dim i As Integer
@@ -310,7 +310,7 @@ Public Class PollingForm
             ' This relies on the declared order of EnumDev: models at or after LU5200 use the
             ' N3200 read.
             If m_Dev.Model >= DevLU.EnumDev.LU5200 Then
-                If m_DevLU.ReadN3200ChansParam(IndexChannel, NParam, tstrRu(0)) Then
+                If m_DevLU.ReadN3200ChansParam(IndexChannel, NParam, chanNames(0)) Then
                     If m_Dev.Model = DevLU.EnumDev.LU5000V2 Or m_Dev.Model = DevLU.EnumDev.LU5200 Then
                         ' A pair block holds channels 2k and 2k+1, so channels 0, 1, 2, 3, 4, 5
                         ' map to blocks 0, 0, 1, 1, 2, 2.
@@ -340,7 +340,7 @@ Public Class PollingForm
                     If paras(17) < 14 Then
                         NParam.Pc_ComeAndGoValue = paras(17)
                     End If
-                    SaveParaToDbFile(m_Dev, NParam, tintRu(0), tintSource(0), tintSource(1), tRuntime(0), tRuntime(1), tRuntime(2), tRuntime(3), tstrRu(0))
+                    SaveParaToDbFile(m_Dev, NParam, mvOut(0), runTime(0), runTime(1), lu50Values(0), lu50Values(1), lu50Values(2), lu50Values(3), chanNames(0))
                     Exit Do
 
                 Else
@@ -358,33 +358,33 @@ Public Class PollingForm
                     ' And does not short-circuit, so the name is read once more even when i
                     ' reaches 3: four reads at most. The save below runs whether or not any of
                     ' them succeed.
-                    Do While Not (m_DevLU.ReadChansName(IndexChannel, 1, tstrRu)) And i < 3
+                    Do While Not (m_DevLU.ReadChansName(IndexChannel, 1, chanNames)) And i < 3
                         i = i + 1
                     Loop
                     i = 0
                     Select Case NParam.P1_ControlBoard
                         Case DevLU.EnumBoard.LU906
-                            Do While Not (m_DevLU.Read960_906MV(IndexChannel, 1, tintRu)) And i < 3
+                            Do While Not (m_DevLU.Read960_906MV(IndexChannel, 1, mvOut)) And i < 3
                                 i = i + 1
                             Loop
                             i = 0
                         Case DevLU.EnumBoard.LU50
-                            Do While Not (m_DevLU.Read50TPFD(IndexChannel \ 2, 1, tRuntime)) And i < 3
+                            Do While Not (m_DevLU.Read50TPFD(IndexChannel \ 2, 1, lu50Values)) And i < 3
                                 i = i + 1
                             Loop
                             i = 0
                         Case DevLU.EnumBoard.LU960
-                            Do While Not (m_DevLU.Read960_906MV(IndexChannel, 1, tintRu)) And i < 3
+                            Do While Not (m_DevLU.Read960_906MV(IndexChannel, 1, mvOut)) And i < 3
                                 i = i + 1
                             Loop
                             i = 0
-                            Do While Not (m_DevLU.Read960RunTime(IndexChannel, 1, tintSource)) And i < 3
+                            Do While Not (m_DevLU.Read960RunTime(IndexChannel, 1, runTime)) And i < 3
                                 i = i + 1
                             Loop
                             i = 0
 
                     End Select
-                    SaveParaToDbFile(m_Dev, NParam, tintRu(0), tintSource(0), tintSource(1), tRuntime(0), tRuntime(1), tRuntime(2), tRuntime(3), tstrRu(0))
+                    SaveParaToDbFile(m_Dev, NParam, mvOut(0), runTime(0), runTime(1), lu50Values(0), lu50Values(1), lu50Values(2), lu50Values(3), chanNames(0))
                     Exit Do
                 Else
                     sysDoevennts(1000)

@@ -1295,14 +1295,14 @@ Module Sys
         Dim LinkStr As String = ""
         Dim f As Object = New Object
         Dim execlName As String
-        Dim err1, err2, success1, success2 As String
+        Dim noDataMsg, tooManyRowsMsg, failMsg, okMsg As String
         Dim dlg1 As SaveFileDialog
         Dim tmpstr As String
 
-        err1 = "导出错误,数据为空"
-        err2 = "xls文档最多存储65535条数据,请重设查询时间段"
-        success2 = "导出成功"
-        success1 = "导出失败"
+        noDataMsg = "导出错误,数据为空"
+        tooManyRowsMsg = "xls文档最多存储65535条数据,请重设查询时间段"
+        okMsg = "导出成功"
+        failMsg = "导出失败"
 
 
         ' Each message is read from the language file. A missing one is written back with the
@@ -1311,52 +1311,52 @@ Module Sys
         tmpstr = SysLanguage.App_LngRes.GetNodeValue(SysPart, "NoData")
         tmpstr = tmpstr.Trim
         If tmpstr = "" Then
-            tmpstr = err1
+            tmpstr = noDataMsg
             SysLanguage.App_LngRes.AppendNode(SysPart, "NoData", tmpstr)
         End If
-        err1 = tmpstr
+        noDataMsg = tmpstr
 
         tmpstr = SysLanguage.App_LngRes.GetNodeValue(SysPart, "OverRecord")
         tmpstr = tmpstr.Trim
         If tmpstr = "" Then
-            tmpstr = err2
+            tmpstr = tooManyRowsMsg
             SysLanguage.App_LngRes.AppendNode(SysPart, "OverRecord", tmpstr)
         End If
-        err2 = tmpstr
+        tooManyRowsMsg = tmpstr
 
         tmpstr = SysLanguage.App_LngRes.GetNodeValue(SysPart, "ExptSuccess")
         tmpstr = tmpstr.Trim
         If tmpstr = "" Then
-            tmpstr = success2
+            tmpstr = okMsg
             SysLanguage.App_LngRes.AppendNode(SysPart, "ExptSuccess", tmpstr)
         End If
-        success2 = tmpstr
+        okMsg = tmpstr
 
         tmpstr = SysLanguage.App_LngRes.GetNodeValue(SysPart, "ExptFail")
         tmpstr = tmpstr.Trim
         If tmpstr = "" Then
-            tmpstr = success1
+            tmpstr = failMsg
             SysLanguage.App_LngRes.AppendNode(SysPart, "ExptFail", tmpstr)
         End If
-        success1 = tmpstr
+        failMsg = tmpstr
         SysLanguage.App_LngRes.Save()
 
 
         If Table Is Nothing Then
-            MsgBox(err1, MsgBoxStyle.Critical)
+            MsgBox(noDataMsg, MsgBoxStyle.Critical)
             Exit Sub
         End If
 
         objResult = Table
         If objResult.Rows.Count = 0 Then
-            MsgBox(err1, MsgBoxStyle.Critical)
+            MsgBox(noDataMsg, MsgBoxStyle.Critical)
             Exit Sub
         End If
 
         ' An Excel 8.0 sheet has 65,536 rows. With HDR=Yes one row is the header, leaving 65,535
         ' data rows.
         If Table.Rows.Count > 65535 Then
-            MsgBox(err2)
+            MsgBox(tooManyRowsMsg)
             Exit Sub
         End If
 
@@ -1430,11 +1430,11 @@ Module Sys
 
             Next                              '导入数据
 
-            MsgBox(success2)
+            MsgBox(okMsg)
 
         Catch ex As Exception
 
-            MsgBox(success1)
+            MsgBox(failMsg)
         Finally
             objCmd.Dispose()
             objExecl.Close()

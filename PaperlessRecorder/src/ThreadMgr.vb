@@ -378,8 +378,8 @@ Public Class TcpThreadCls
                     ch.Press = chsta(1).ToString() & " Kpa"
                     ch.Freq = chsta(2).ToString() & " Hz"
                     ' The fourth value is scaled by 0.001 before it is shown as density.
-                    Dim acute As Double = CDbl(chsta(3) * 0.001)
-                    ch.Density = acute.ToString() & " Kg/m3"
+                    Dim density As Double = CDbl(chsta(3) * 0.001)
+                    ch.Density = density.ToString() & " Kg/m3"
                 Else
                     ' On a failed read every field shows "-1".
                     ch.Temp = CStr(-1)
@@ -452,12 +452,12 @@ Public Class TcpThreadCls
 End Class
 Public Class ThreadMgrCls
     '定义线程
-    Private threadID() As Threading.Thread
+    Private threads() As Threading.Thread
     Public Sub ThreadStart()
         Dim i As Integer
         Dim idx As Integer = 0
         ' One slot per network link plus one per serial port.
-        ReDim threadID(Sys.m_s2eDevs.Length - 1 + Sys.m_serDevs.Length)
+        ReDim threads(Sys.m_s2eDevs.Length - 1 + Sys.m_serDevs.Length)
         For i = 0 To Sys.m_s2eDevs.Length - 1
             ' Each thread gets its own TcpThreadCls, so its index is not shared.
             Dim obj As TcpThreadCls = New TcpThreadCls
@@ -466,7 +466,7 @@ Public Class ThreadMgrCls
             ' Background, so the program still ends where Mono raises no FormClosed for DeviceReal (ThreadClose).
             th.IsBackground = True
             th.Start()
-            threadID(idx) = th
+            threads(idx) = th
             idx += 1
             ' Keeps the form responsive while threads start.
             System.Windows.Forms.Application.DoEvents()
@@ -477,17 +477,17 @@ Public Class ThreadMgrCls
             Dim th As New Threading.Thread(New Threading.ThreadStart(AddressOf obj.GetSerialData))
             th.IsBackground = True
             th.Start()
-            threadID(idx) = th
+            threads(idx) = th
             idx += 1
             System.Windows.Forms.Application.DoEvents()
         Next
     End Sub
     Public Sub ThreadClose()
         Dim i As Integer
-        For i = 0 To threadID.Length - 1
+        For i = 0 To threads.Length - 1
             Try
                 ' Errors on one thread are ignored so the rest are still aborted.
-                threadID(i).Abort()
+                threads(i).Abort()
             Catch ex As Exception
             End Try
         Next

@@ -156,7 +156,7 @@ Public Class USBForm
         Dim ti1, ti2, PV As String
         Dim file1 As Integer
         Dim ptr As Long
-        Dim sql As String, isNotExist As Boolean
+        Dim sql As String, ok As Boolean
         Dim tbName As String = "", strInsert As String, m, n As Integer
         Dim deleteSql As String = "delete * FROM LU5000Alm"
         Dim stime As DateTime
@@ -173,7 +173,7 @@ Public Class USBForm
         FileClose(file1)
         ' Byte 1 is used directly as the device address, not as an ASCII digit.
         ptr = bData(1)
-        CreateDevAlmTable(usb_DB, CByte(ptr), DevLU.EnumDev.LU5000, isNotExist)
+        CreateDevAlmTable(usb_DB, CByte(ptr), DevLU.EnumDev.LU5000, ok)
         tbName = "[Alm-" + DevLU.EnumDev.LU5000.ToString + "-" + ptr.ToString & "]"
         ptr = 4
         ProgressBar1.Maximum = UBound(bData) - 48
@@ -216,7 +216,7 @@ Public Class USBForm
 
             ptr += 4 + 4
             sql = "insert into " & tbName & " (RecordTime," & Format(m, "PV00") & ") VALUEs (" & ti1 & "," & PV & ")"
-            usb_DB.SQL(sql, isNotExist)
+            usb_DB.SQL(sql, ok)
 
         Next
 
@@ -230,7 +230,7 @@ Public Class USBForm
         Dim temp1 As UInteger
         Dim file1, PV, n As Integer
         Dim ptr As Long
-        Dim isNotExist As Boolean
+        Dim ok As Boolean
         Dim u5000(9) As Byte
         Dim DevCount As Integer, value As Integer
         Dim ds As System.Data.DataSet
@@ -264,7 +264,7 @@ Public Class USBForm
         If subaddr < 0 Then
             subaddr = 0
         End If
-        CreateDevParaTable(usb_DB, subaddr, DevLU.EnumDev.LU5000, isNotExist)
+        CreateDevParaTable(usb_DB, subaddr, DevLU.EnumDev.LU5000, ok)
         tbName = "[Para-" + DevLU.EnumDev.LU5000.ToString + "-" + subaddr.ToString + "]"
 
         ReDim strPoin(DevCount)
@@ -274,7 +274,7 @@ Public Class USBForm
         ' Reads the value table written by SplitFiles5000Data, which is why Timer1_Tick runs the
         ' data import first. With fewer than two rows, every channel stays "LU901".
         sql = "select top 2 * from [" + DevLU.EnumDev.LU5000.ToString + "-" + subaddr.ToString + "]"
-        ds = usb_DB.SQL(sql, isNotExist)
+        ds = usb_DB.SQL(sql, ok)
         If ds.Tables(0).Rows.Count > 1 Then
             For ptr = 0 To DevCount - 1
                 ' Column 0 is the time, so channel ptr is column ptr + 1. -19999 is the padding
@@ -344,7 +344,7 @@ Public Class USBForm
             sql &= "CHAN" & Format(ptr + 1, "00") & "','" & strPoin(ptr) & _
                 "','" & PV_Down.ToString & "','" & PV1.ToString & "','" & Strtype.Replace("'", "''") & "'," & SHIFT.ToString & ",'CH" & Format(ptr + 1, "00") & "')"
 
-            usb_DB.SQL(sql, isNotExist)
+            usb_DB.SQL(sql, ok)
         Next
     End Sub
     Private Sub SplitFiles5000Data(ByVal file As String)
@@ -360,7 +360,7 @@ Public Class USBForm
         Dim lp1 As Long
         Dim strInsert(1000) As String
         Dim tbName As String = "", strSQL As String
-        Dim isNotExist As Boolean
+        Dim ok As Boolean
         Dim blockCount As Integer
         Dim LastDate As DateTime, StartDate As DateTime
 
@@ -409,7 +409,7 @@ Public Class USBForm
         If subaddr < 0 Then
             subaddr = 0
         End If
-        CreateDevValueTable(usb_DB, subaddr, DevLU.EnumDev.LU5000, isNotExist, True)
+        CreateDevValueTable(usb_DB, subaddr, DevLU.EnumDev.LU5000, ok, True)
 
         tbName = "[" + DevLU.EnumDev.LU5000.ToString + "-" + subaddr.ToString + "]"
         ProgressBar1.Maximum = blockCount
@@ -423,7 +423,7 @@ Public Class USBForm
             ' Inserts go to usb_DB in batches of up to 1000. strInsert holds indices 0 to 1000,
             ' count is reset after each flush, and the remainder is sent after the loop.
             If count >= 1000 Then
-                isNotExist = usb_DB.SQL(strInsert, 0, count)
+                ok = usb_DB.SQL(strInsert, 0, count)
                 count = 0
             End If
             ' DoEvents keeps the progress bar painting. Timer1_Tick disables btnUp and BtnClose
@@ -460,7 +460,7 @@ Public Class USBForm
         Next
 
         If count > 0 Then
-            isNotExist = usb_DB.SQL(strInsert, 0, count)
+            ok = usb_DB.SQL(strInsert, 0, count)
         End If
     End Sub
     ''' <summary>
@@ -612,12 +612,12 @@ Public Class USBForm
         Dim block As Integer, i As Integer, ptr As Integer, ptrData As Long, tname As String
         Dim Datename As String
         Dim strinsert As String, sqlstr As String
-        Dim strdate As String
+        Dim pvColumn As String
         Dim cm As OleDbCommand
         Dim conn As OleDbConnection = New OleDbConnection(cnProvider & _
         Application.StartupPath + "\USB\now.mdb" & cnPwdStr), count As Integer
         Dim sStr As String, newfile As String, num As String, ch As String = Strings.Left(cmbYBType.Text, 4)
-        Dim isNotExist As Boolean, ptr1 As Integer, pt As Integer, piat As Double
+        Dim ok As Boolean, ptr1 As Integer, pt As Integer, piat As Double
         newfile = checkFile(file, filenum)
 
         cm = Nothing
@@ -633,7 +633,7 @@ Public Class USBForm
 
         getPVaddr(file)
         tname = "[" & model.ToString & "-" & subaddr.ToString & "]"
-        CreateDevValueTable(usb_DB, subaddr, model, isNotExist, True)
+        CreateDevValueTable(usb_DB, subaddr, model, ok, True)
         usb_DB.Disconnect()
         fillDatetime(filenum)
         For Fnum = 0 To filenum - 1
@@ -651,17 +651,17 @@ Public Class USBForm
                 sStr = ""
                 i1 = 0
                 Datename = privDate(Fnum).strDate(i)
-                strdate = ""
+                pvColumn = ""
                 strinsert = ""
                 ptr = b(Fnum)(i * 512)
                 ' Byte 0 of each 512-byte block is the sample count. 252 two-byte samples after
                 ' the 8-byte prefix fill the block exactly (8 + 252 × 2 = 512).
                 If ptr > 252 Then ptr = 252
-                ' Byte 1 is the spacing in seconds between consecutive samples. cname advances by
+                ' Byte 1 is the spacing in seconds between consecutive samples. sampleTime advances by
                 ' it after each sample.
                 ptrData = b(Fnum)(i * 512 + 1)
-                Dim cname As DateTime
-                cname = DateTime.Parse(Datename)
+                Dim sampleTime As DateTime
+                sampleTime = DateTime.Parse(Datename)
                 ptr1 = 8
                 For pt = 0 To ptr - 1
                     strinsert = ""
@@ -686,8 +686,8 @@ Public Class USBForm
                     End If
                     strinsert = sStr
 
-                    strdate = "PV" & Format(Fnum + 1, "00")
-                    sqlstr = "select count(*) from " & tname & " where [RecordTime] = #" & cname.ToString & "#"
+                    pvColumn = "PV" & Format(Fnum + 1, "00")
+                    sqlstr = "select count(*) from " & tname & " where [RecordTime] = #" & sampleTime.ToString & "#"
 
                     cm = New OleDbCommand(sqlstr, conn)
                     ' The first file inserts one row per timestamp without checking. Every later
@@ -700,9 +700,9 @@ Public Class USBForm
                     End If
 
                     If i1 > 0 Then
-                        sqlstr = "update " & tname & " set " & strdate & "=" & strinsert & " where [RecordTime] = #" & cname.ToString & "#"
+                        sqlstr = "update " & tname & " set " & pvColumn & "=" & strinsert & " where [RecordTime] = #" & sampleTime.ToString & "#"
                     Else
-                        sqlstr = "insert into " & tname & " ([RecordTime]," & strdate & ") values ('" + cname.ToString + "'," & strinsert & ")"
+                        sqlstr = "insert into " & tname & " ([RecordTime]," & pvColumn & ") values ('" + sampleTime.ToString + "'," & strinsert & ")"
                     End If
 
                     cm = New OleDbCommand(sqlstr, conn)
@@ -713,7 +713,7 @@ Public Class USBForm
                     Else
                         ptr1 += 2
                     End If
-                    cname = cname.AddSeconds(ptrData)
+                    sampleTime = sampleTime.AddSeconds(ptrData)
                 Next
                 ProgressBar1.Value += 1
                 LbBlock.Text = ProgressBar1.Value.ToString & "/" & ProgressBar1.Maximum.ToString

@@ -193,7 +193,7 @@ Public Class UpLoadForm
         ProgressTime.Value = 0
 
         WriteBtnEn(False)
-        Dim TextBoxAdded As Boolean
+        Dim deleteOk As Boolean
         ' A non-empty IP selects the network link. The shared App_netComm is disconnected before
         ' it is pointed at this device's address and port.
         If App_Devs(CmbID.SelectedIndex).m_IP <> "" Then
@@ -219,7 +219,7 @@ Public Class UpLoadForm
         If Me.IsCoverData Then
             Dim str As String = "delete * from [" & App_Devs(CmbID.SelectedIndex).Model.ToString & "-" & _
                                             App_Devs(CmbID.SelectedIndex).ID.ToString & "]"
-            m_DB.SQL(str, TextBoxAdded)
+            m_DB.SQL(str, deleteOk)
         End If
         If App_Devs(CmbID.SelectedIndex).Model = EnumDev.LU5000 Then
             m_DevLU.Sleep_Time = 950
@@ -344,27 +344,27 @@ L:
     End Sub
 
     ''' <summary>
-    ''' Drives the per-channel upload for models other than LU5000. ChanLength is static: True
+    ''' Drives the per-channel upload for models other than LU5000. chanIndex is static: True
     ''' resets it to channel 0, and each later call from Timer2 moves to the next channel. Reaching
     ''' ChannelLength ends the upload and re-enables the controls.
     ''' </summary>
     Private Sub ChannelNumber(Optional ByVal StartRead As Boolean = False)
-        Static ChanLength As Integer = -1
+        Static chanIndex As Integer = -1
         If StartRead Then
-            ChanLength = 0
+            chanIndex = 0
         Else
-            ChanLength = ChanLength + 1
+            chanIndex = chanIndex + 1
         End If
         If PrgressChan.Value < PrgressChan.Maximum Then
             PrgressChan.Value += 1
         End If
-        If ChanLength >= App_Devs(CmbID.SelectedIndex).ChannelLength Then
+        If chanIndex >= App_Devs(CmbID.SelectedIndex).ChannelLength Then
             WriteBtnEn(True)
             m_DevLU = Nothing
             Exit Sub
         End If
         Dim chan As Device.ChannelType
-        chan = App_Devs(CmbID.SelectedIndex).GetChannel(ChanLength)
+        chan = App_Devs(CmbID.SelectedIndex).GetChannel(chanIndex)
         Dim PointPlace As Byte
         ReadPara(chan.ch, chan.RecordInterval, PointPlace)
         Label6.Text = chan.ch
@@ -473,7 +473,7 @@ L:
 
         Dim HisTime As DateTime
         Dim datalen As Integer = 0
-        Dim datatype As Byte = 0
+        Dim sampleSeconds As Byte = 0
         HisTime = StartTime
 
         Dim Length As Integer = 252
@@ -482,18 +482,18 @@ L:
         Dim Data() As Single = New Single() {}
         Dim value() As Single = New Single() {}
 
-        If m_DevLU.ReadHisData(1, NumChannel - 1, HisTime, Data, Length, datatype) = False Then
+        If m_DevLU.ReadHisData(1, NumChannel - 1, HisTime, Data, Length, sampleSeconds) = False Then
             Timer1.Enabled = True
             Exit Sub
         End If
-        ' datatype is a Byte, so this catches 0 and 255, and the channel's record interval is used
+        ' sampleSeconds is a Byte, so this catches 0 and 255, and the channel's record interval is used
         ' as the seconds per sample instead.
-        If datatype = 255 Or datatype <= 0 Then
-            datatype = Interval
+        If sampleSeconds = 255 Or sampleSeconds <= 0 Then
+            sampleSeconds = Interval
         End If
         ' A block that ends before the chosen start time holds nothing wanted, so the next tick
         ' moves on.
-        If HisTime.AddSeconds(datatype * Length).CompareTo(StartDT.Value) < 0 Then
+        If HisTime.AddSeconds(sampleSeconds * Length).CompareTo(StartDT.Value) < 0 Then
             Timer1.Enabled = True
             Exit Sub
         End If
@@ -517,8 +517,8 @@ L:
         ' starting at 10:01:02.
         If HisTime.CompareTo(StartDT.Value) < 0 Then
             Dim ts As TimeSpan = StartDT.Value.Subtract(HisTime)
-            datalen = CInt(Math.Ceiling(ts.TotalSeconds / datatype))
-            tt = HisTime.AddSeconds(datalen * datatype)
+            datalen = CInt(Math.Ceiling(ts.TotalSeconds / sampleSeconds))
+            tt = HisTime.AddSeconds(datalen * sampleSeconds)
         End If
 
         ' ProgressTime is reused here as a block counter from 1 to 4 for the current read.
@@ -545,7 +545,7 @@ L:
                 Application.DoEvents()
 
                 ReDim Data(-1)
-                m_DevLU.ReadHisData(i, NumChannel - 1, HisTime, Data, Length, datatype)
+                m_DevLU.ReadHisData(i, NumChannel - 1, HisTime, Data, Length, sampleSeconds)
 
                 If status50 Then
                     ReDim Preserve value(UBound(value) + Data.Length \ 2)
@@ -565,7 +565,7 @@ L:
         If UBound(value) - datalen > 0 Then
             ReDim Data(UBound(value) - datalen)
             Array.Copy(value, datalen, Data, 0, Data.Length)
-            Call StorValue(Data, tt, NumChannel, datatype, pntplace)
+            Call StorValue(Data, tt, NumChannel, sampleSeconds, pntplace)
         End If
         Timer1.Enabled = True
     End Sub

@@ -53,17 +53,17 @@ Public Class myBrowser
 
     Private Sub tsbGo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbGo.Click
         Navigate(tsbcmbAddr.Text)
-        ' Contains stays True only when no existing item matches the typed text exactly. The text
+        ' isNew stays True only when no existing item matches the typed text exactly. The text
         ' is then added, so each address appears once. The raw typed text is stored, not the
         ' prefixed address.
-        Dim Contains As Boolean = True
+        Dim isNew As Boolean = True
         For i As Integer = 0 To Me.tsbcmbAddr.Items.Count - 1
             If (Me.tsbcmbAddr.Items.Item(i).ToString() = Me.tsbcmbAddr.Text) Then
-                Contains = False
+                isNew = False
                 Exit For
             End If
         Next
-        If (Contains) Then
+        If (isNew) Then
             Me.tsbcmbAddr.Items.Add(Me.tsbcmbAddr.Text)
         End If
 

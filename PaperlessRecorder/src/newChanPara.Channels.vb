@@ -285,11 +285,11 @@ Partial Public Class newChanPara
 
         Dim RadBtn As New RadioButton
 
-        ' RowIndex alternates 0 and 1 and picks the column. ColIndex rises every two buttons and
+        ' ColIndex alternates 0 and 1 and picks the column. RowIndex rises every two buttons and
         ' picks the row. With 4 buttons already placed, the next one goes at Left 1, Top 2*20 +
         ' 3*2 = 46.
-        Dim RowIndex As Integer = chPanel.Controls.Count Mod 2
-        Dim ColIndex As Integer = chPanel.Controls.Count \ 2
+        Dim ColIndex As Integer = chPanel.Controls.Count Mod 2
+        Dim RowIndex As Integer = chPanel.Controls.Count \ 2
 
 
         RadBtn.Name = NameStr
@@ -297,8 +297,8 @@ Partial Public Class newChanPara
         ' Half the panel width less 15 leaves room for two columns side by side.
         RadBtn.Width = chPanel.Width * 0.5 - 15
         RadBtn.Height = 20
-        RadBtn.Left = RowIndex * RadBtn.Width + (RowIndex + 1)
-        RadBtn.Top = ColIndex * RadBtn.Height + (ColIndex + 1) * 2
+        RadBtn.Left = ColIndex * RadBtn.Width + (ColIndex + 1)
+        RadBtn.Top = RowIndex * RadBtn.Height + (RowIndex + 1) * 2
         ' CheckedChanged fires both for the button being checked and for the one being unchecked.
         AddHandler RadBtn.CheckedChanged, AddressOf ch_ValueChanged
         chPanel.Controls.Add(RadBtn)

@@ -276,14 +276,14 @@ Partial Public Class newChanPara
     ''' </summary>
     Private Sub numUpDownValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numLowMv.ValueChanged, numUpMv.ValueChanged, numSetValue.ValueChanged, numDalPV.ValueChanged, numPID1.ValueChanged, numPID2.ValueChanged, numRT.ValueChanged, numHy.ValueChanged, numAlm1.ValueChanged, numOutILow.ValueChanged, numOutIHigh.ValueChanged, numAlm2.ValueChanged, Cut.ValueChanged, FluxK.ValueChanged, numLowDisp.ValueChanged, numUpDisp.ValueChanged, numAlm3.ValueChanged
         Dim NUD As NumericUpDown = sender
-        Dim MaxValue As Decimal
-        MaxValue = NUD.Maximum / (10 ^ NUD.DecimalPlaces)
-        If NUD.Value > MaxValue Then
-            NUD.Value = MaxValue : Exit Sub
+        Dim limit As Decimal
+        limit = NUD.Maximum / (10 ^ NUD.DecimalPlaces)
+        If NUD.Value > limit Then
+            NUD.Value = limit : Exit Sub
         End If
-        MaxValue = NUD.Minimum / (10 ^ NUD.DecimalPlaces)
-        If NUD.Value < MaxValue Then
-            NUD.Value = MaxValue
+        limit = NUD.Minimum / (10 ^ NUD.DecimalPlaces)
+        If NUD.Value < limit Then
+            NUD.Value = limit
         End If
     End Sub
 

@@ -268,7 +268,7 @@ Public Class progSetupFrm
     End Sub
 
     Private Sub btn_setSeg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_setSeg.Click
-        Dim nGroup As Integer
+        Dim segIndex As Integer
         '取出当前选择的通道号
         If m_selectChan < 0 Then Exit Sub
         If isNetComm Then
@@ -278,14 +278,14 @@ Public Class progSetupFrm
         End If
         cmb960Seg.Focus()
         btn_setSeg.Enabled = False
-        ' This is the absolute segment index, not a group number. Group 3, item 5 gives 65.
-        nGroup = cmb960SegGroup.SelectedIndex * 20 + cmb960Seg.SelectedIndex
+        ' The absolute segment index: group 3, item 5 gives 65.
+        segIndex = cmb960SegGroup.SelectedIndex * 20 + cmb960Seg.SelectedIndex
 
         ' The setpoint is written first (flag False), then the time (flag True). The time is only
         ' written if the setpoint write succeeded. If the second write fails, the new setpoint is
         ' already on the device.
-        If m_DevLU.Set960ProSegment(m_selectChan, nGroup, System.Convert.ToInt16(m_setNum(nGroup).Value), False) Then
-            If m_DevLU.Set960ProSegment(m_selectChan, nGroup, System.Convert.ToInt16(m_timeNum(nGroup).Value), True) Then
+        If m_DevLU.Set960ProSegment(m_selectChan, segIndex, System.Convert.ToInt16(m_setNum(segIndex).Value), False) Then
+            If m_DevLU.Set960ProSegment(m_selectChan, segIndex, System.Convert.ToInt16(m_timeNum(segIndex).Value), True) Then
                 MsgBox(m_strOkMsg, MsgBoxStyle.Information)
             Else
                 MsgBox(m_strErrMsg, MsgBoxStyle.Exclamation)
