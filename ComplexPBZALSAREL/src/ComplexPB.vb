@@ -101,7 +101,7 @@ Public Class ComplexPB
     Private DrawY As Integer
     Private CoordClr As Color = Color.Blue
     Private CoordTextClr As Color = Color.White
-    Private DecDigits As Integer = 2 'Количество десятичных знаков - по умолчанию 2 знака
+    Private DecDigits As Integer = TTDecimalDigits.TwoDigits 'Количество десятичных знаков - по умолчанию 2 знака
 
     Private strXCoordTip As String = ""
     Private strYCoordTip As String = ""
@@ -115,11 +115,11 @@ Public Class ComplexPB
     ''' Holds TTCoordTipsStyle values: 1 labels the horizontal line, 2 the vertical line, 3 both, 4
     ''' neither.
     ''' </summary>
-    Public CoordTipsStyle As Integer = 3
+    Public CoordTipsStyle As Integer = TTCoordTipsStyle.XYCoordTips
     ''' <summary>
     ''' Holds TTDateViewStyle values: 1 shows time only, 2 shows date and time.
     ''' </summary>
-    Public DateViewStyle As Integer = 2
+    Public DateViewStyle As Integer = TTDateViewStyle.LongDate
 #End Region
 #Region "Properties for setting values of public properties"
     'Property for public property DateViewStyle
@@ -347,7 +347,7 @@ Public Class ComplexPB
                 ' The vertical line at DrawX carries the date label (the "Y" label here), placed
                 ' along the top edge.
                 e.Graphics.DrawLine(New Pen(Me.CoordClr), DrawX, 0, DrawX, Me.PictureBoxTT.Height)
-                If Me.CoordTipsStyle = 2 Or Me.CoordTipsStyle = 3 Then
+                If Me.CoordTipsStyle = TTCoordTipsStyle.YCoordTip Or Me.CoordTipsStyle = TTCoordTipsStyle.XYCoordTips Then
                     Me.strYCoordTip = PrepareYCoordTipText(DrawX, DrawY)
                     Dim tipSize As System.Drawing.SizeF = e.Graphics.MeasureString(Me.strYCoordTip, Me.Font)
                     Dim rectangle As Rectangle = Me.PrepareYCoordTipRect(tipSize)
@@ -361,7 +361,7 @@ Public Class ComplexPB
                 ' The horizontal line at DrawY carries the percentage label (the "X" label here),
                 ' placed at the right edge.
                 e.Graphics.DrawLine(New Pen(Me.CoordClr), 0, DrawY, Me.PictureBoxTT.Width, DrawY)
-                If Me.CoordTipsStyle = 1 Or Me.CoordTipsStyle = 3 Then
+                If Me.CoordTipsStyle = TTCoordTipsStyle.XCoordTip Or Me.CoordTipsStyle = TTCoordTipsStyle.XYCoordTips Then
                     Me.strXCoordTip = PrepareXCoordTipText(DrawX, DrawY)
                     Dim size As SizeF = e.Graphics.MeasureString(Me.strXCoordTip, Me.Font)
                     Dim rectangle As Rectangle = Me.PrepareXCoordTipRect(size)
@@ -416,23 +416,23 @@ Public Class ComplexPB
                 If Me.PictureBoxTT.Width - eX <= 2 Then
                     eX = Me.PictureBoxTT.Width
                 End If
-                ValSum = 1 - CDbl(eX / Me.PictureBoxTT.Width)
+                ValSum = 1 - eX / Me.PictureBoxTT.Width
             Case TTMaxPosition.MaxRight 'Top of ToolTip is right
                 If Me.PictureBoxTT.Width - eX <= 2 Then
                     eX = Me.PictureBoxTT.Width
                 End If
-                ValSum = CDbl(eX / Me.PictureBoxTT.Width)
+                ValSum = eX / Me.PictureBoxTT.Width
             Case TTMaxPosition.MaxTop 'Top of ToolTip is top
                 If Me.PictureBoxTT.Height - eY <= 2 Then
                     eY = Me.PictureBoxTT.Height
                 End If
                 ' Example: height 280, eY 70 gives 1 - 70/280 = 0.75.
-                ValSum = 1 - CDbl(eY / Me.PictureBoxTT.Height)
+                ValSum = 1 - eY / Me.PictureBoxTT.Height
             Case TTMaxPosition.MaxBottom 'Top of ToolTip is at bottom
                 If Me.PictureBoxTT.Height - eY <= 2 Then
                     eY = Me.PictureBoxTT.Height
                 End If
-                ValSum = CDbl(eY / Me.PictureBoxTT.Height)
+                ValSum = eY / Me.PictureBoxTT.Height
         End Select
 
         Select Case DDigits
@@ -479,7 +479,7 @@ Public Class ComplexPB
 
         'Prepare text of Y-coord
         'Prepare Valueue for Y coordinate
-        ValSum = CDbl(X / Me.PictureBoxTT.Width)
+        ValSum = X / Me.PictureBoxTT.Width
         'Сохраняем значение в сумме
         'Used long type, cause "Date" type can have
         ticks = CLng((XMaxViewValue.Ticks - (XMinViewValue.Ticks)) * ValSum + XMinViewValue.Ticks)
@@ -487,9 +487,9 @@ Public Class ComplexPB
         'Set output format for value
         Select Case Me.DateViewStyle
             ' Any value other than 1 or 2 leaves the format empty.
-            Case 2
+            Case TTDateViewStyle.LongDate
                 TimeFormat = "yyyy-MM-dd HH:mm:ss"
-            Case 1
+            Case TTDateViewStyle.ShortDate
                 TimeFormat = "HH:mm:ss"
         End Select
 

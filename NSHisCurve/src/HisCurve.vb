@@ -598,10 +598,10 @@ Public Class HisCurve
                 '输出坐标文本字符串
                 If r Mod 10 <> 0 Then
                     '输出画小刻度的横线
-                    e.DrawLine(Pen, 0, N, CLng(Single.Parse(PicStaff.Width)) \ 2 - 22, N)
+                    e.DrawLine(Pen, 0, N, PicStaff.Width \ 2 - 22, N)
                 Else
                     '输出画大刻度的横线
-                    e.DrawLine(Pen, 0, N, CLng(Single.Parse(PicStaff.Width)) \ 2 + 17, N)
+                    e.DrawLine(Pen, 0, N, PicStaff.Width \ 2 + 17, N)
                 End If
             Next
             '设置要显示的字体

@@ -609,9 +609,9 @@ Public Class RealCurve
             For i = 2 To 98 Step 2
                 STBars = i * STBar
                 If i Mod 10 <> 0 Then
-                    e.DrawLine(myPen, 0, STBars, CType(Single.Parse(CStr(PicStaff.Width)), Long) \ 2 - 22, STBars)
+                    e.DrawLine(myPen, 0, STBars, PicStaff.Width \ 2 - 22, STBars)
                 Else
-                    e.DrawLine(myPen, 0, STBars, CType(Single.Parse(CStr(PicStaff.Width)), Long) \ 2 + 17, STBars)
+                    e.DrawLine(myPen, 0, STBars, PicStaff.Width \ 2 + 17, STBars)
                 End If
             Next
 

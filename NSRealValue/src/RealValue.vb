@@ -647,10 +647,10 @@ Public Class RealValue
             Dim w As Single = 0
             ' Bar width scales Out's width by value/100. For example, a width of 164 and a value
             ' of "50" give w = 82.
-            w = Single.Parse(CStr(Out.Width)) * (Ivalue / 100)
+            w = CSng(Out.Width) * (Ivalue / 100)
             Dim p(3) As PointF
             p(0).X = 0
-            p(0).Y = Single.Parse(CStr(Out.Height))
+            p(0).Y = CSng(Out.Height)
             p(1).X = w
             p(1).Y = p(0).Y
             p(2).X = w

@@ -1,6 +1,5 @@
 using System.Diagnostics;
 using System.Windows.Forms;
-using Microsoft.VisualBasic.CompilerServices;
 
 namespace NS_CurveInfo
 {
@@ -323,7 +322,7 @@ namespace NS_CurveInfo
             // LblUnit
             // 
             LblUnit.AutoSize = true;
-            LblUnit.Font = new System.Drawing.Font("Microsoft Sans Serif", 9.0f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(0));
+            LblUnit.Font = new System.Drawing.Font("Microsoft Sans Serif", 9.0f, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, (byte)0);
             LblUnit.Location = new System.Drawing.Point(73, 0);
             LblUnit.Name = "LblUnit";
             LblUnit.Size = new System.Drawing.Size(43, 15);
@@ -333,7 +332,7 @@ namespace NS_CurveInfo
             // 
             // LblTag
             // 
-            LblTag.Font = new System.Drawing.Font("宋体", 9.0f, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(134));
+            LblTag.Font = new System.Drawing.Font("宋体", 9.0f, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, (byte)134);
             LblTag.ForeColor = System.Drawing.Color.Blue;
             LblTag.Location = new System.Drawing.Point(1, 17);
             LblTag.Name = "LblTag";

@@ -75,8 +75,7 @@ namespace NS_CurveInfo
                 if (Operators.CompareString(LblAlarmValue.Text, value, false) != 0)
                 {
                     Lblsign.Image = null;
-                    string switchVar = value;
-                    switch (switchVar)
+                    switch (value)
                     {
                         // The match is exact: "no" or "No " fall through to the alarm icon.
                         case "No":
