@@ -283,14 +283,11 @@ Partial Public Class ChanPara3200Frm
         ProgressForm.ProgressBar1.Maximum = 20
         ProgressForm.ProgressBar1.Value = 0
         ProgressForm.Show()
-        Dim ret As Boolean
         ' Turns "CHAN5" into the zero-based index 4. CInt throws if anything other than digits is
         ' left after "CHAN" is removed.
         Dim h As Integer = CInt(NameChannel.Text.Replace("CHAN", "")) - 1
         Dim d As Integer = CInt(CmbDec.Text.Replace("CHAN", "")) - 1
-        ret = m_DevLU.Copy3200ChansParam(h, d)
-        If ret Then
-        Else
+        If Not m_DevLU.Copy3200ChansParam(h, d) Then
             ProgressForm.Hide()
             MsgBox("error!")
         End If

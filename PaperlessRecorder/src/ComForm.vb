@@ -11,7 +11,7 @@ Public Class ComForm
         Com1.Items.Clear()
         Com2.Items.Clear()
         ' Both port lists offer COM1 to COM50 whatever ports the machine actually has.
-        For i As Integer = 1 To 50
+        For i As Integer = 1 To TopComNum
             Com1.Items.Add("COM" + i.ToString)
             Com2.Items.Add("COM" + i.ToString)
         Next
@@ -249,7 +249,7 @@ Public Class ComForm
     End Sub
     Private Sub SavePara()
         ' The stored port count is always 2, matching the loop below.
-        App_Res.AppendNode("SerComm", CStr(2))
+        App_Res.AppendNode("SerComm", "2")
         For i As Integer = 1 To 2
             With m_serDevs(i - 1).appCom
 
@@ -258,9 +258,9 @@ Public Class ComForm
                 App_Res.AppendNode("SerComm", "Ser" + i.ToString, "BaudRate", .BaudRate.ToString)
                 ' The first letter of the enum name is stored: None gives "N", Odd "O", Even "E",
                 ' the same letters as the parity lists.
-                App_Res.AppendNode("SerComm", "Ser" + i.ToString, "Parity", CType(.Parity, System.IO.Ports.Parity).ToString.Substring(0, 1))
+                App_Res.AppendNode("SerComm", "Ser" + i.ToString, "Parity", .Parity.ToString.Substring(0, 1))
                 App_Res.AppendNode("SerComm", "Ser" + i.ToString, "DataBit", .DataBits)
-                App_Res.AppendNode("SerComm", "Ser" + i.ToString, "StopBit", CType(.StopBits, System.IO.Ports.StopBits))
+                App_Res.AppendNode("SerComm", "Ser" + i.ToString, "StopBit", .StopBits)
             End With
         Next
         App_Res.Save()

@@ -1326,7 +1326,7 @@ Public Class DevLU
             ' before decoding.
             If myPacket(4) = 0 Then Exit Function
 
-            retbool = CBool(ByteToParam(chanNum, myPacket, param))
+            retbool = ByteToParam(chanNum, myPacket, param)
 
         End If
         Return retbool
@@ -1528,14 +1528,12 @@ Public Class DevLU
     Private Function Byte2Single(ByVal data As Byte(), ByVal offset As Integer) As Single
         ' Each 16-bit word arrives high byte first, and the first word is the low half. Bytes a b
         ' c d are rearranged to b a d c for BitConverter's little-endian read.
-        Dim fl As Single
         Dim _dnum() As Byte = {0, 0, 0, 0}
         _dnum(1) = data(offset + 0)
         _dnum(0) = data(offset + 1)
         _dnum(3) = data(offset + 2)
         _dnum(2) = data(offset + 3)
-        fl = BitConverter.ToSingle(_dnum, 0)
-        Return fl
+        Return BitConverter.ToSingle(_dnum, 0)
     End Function
     '获取单位
     Public Function retUnit(ByVal index As Byte) As String
@@ -2409,27 +2407,26 @@ Public Class DevLU
         'start CRC起始位置，第一位地址为0
         'leng  CRC长度
         'result 结果，是两个字节的byte数组
-        Dim wTemp1, wTemp2, wfini1, wfini2 As Byte
-        Dim crc As Byte() = New Byte(1) {}
+        Dim polyHi, polyLo, crcLo, crcHi As Byte
 
-        wfini1 = &HFF
-        wfini2 = &HFF
-        wTemp2 = 1
-        wTemp1 = &HA0
+        crcLo = &HFF
+        crcHi = &HFF
+        polyLo = 1
+        polyHi = &HA0
         For tempCount As Integer = start To start + leng - 1
-            wfini1 = wfini1 Xor data(tempCount)
+            crcLo = crcLo Xor data(tempCount)
             For tempCount1 As Integer = 0 To 7
-                Dim tempb1, tempb2 As Byte
-                tempb1 = wfini2
-                tempb2 = wfini1
-                wfini2 = wfini2 \ 2
-                wfini1 = wfini1 \ 2
-                If (tempb1 And 1) = 1 Then
-                    wfini1 = wfini1 Or &H80
+                Dim oldHi, oldLo As Byte
+                oldHi = crcHi
+                oldLo = crcLo
+                crcHi = crcHi \ 2
+                crcLo = crcLo \ 2
+                If (oldHi And 1) = 1 Then
+                    crcLo = crcLo Or &H80
                 End If
-                If (tempb2 And 1) = 1 Then
-                    wfini2 = wfini2 Xor wTemp1
-                    wfini1 = wfini1 Xor wTemp2
+                If (oldLo And 1) = 1 Then
+                    crcHi = crcHi Xor polyHi
+                    crcLo = crcLo Xor polyLo
                 End If
 
 
@@ -2439,10 +2436,9 @@ Public Class DevLU
 
 
         Dim result As Byte() = New Byte(1) {}
-        result(0) = wfini1
-        result(1) = wfini2
+        result(0) = crcLo
+        result(1) = crcHi
 
-        crc = result
-        Return crc
+        Return result
     End Function
 End Class

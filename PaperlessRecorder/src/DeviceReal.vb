@@ -15,7 +15,7 @@ Public Class DeviceReal
         rb.Text = dev.Model.ToString & "-" & dev.ID.ToString
 
         With rb
-            .Location = New System.Drawing.Point(CInt(2 + w), 33)
+            .Location = New System.Drawing.Point(2 + w, 33)
             ' Tag holds the index of this device's form in MainContianer, which ch_Click hands to
             ' Raise.
             rb.Tag = index
@@ -44,7 +44,7 @@ Public Class DeviceReal
 
             With newPic
                 .Size = New Size(32, 32)
-                .Location = New System.Drawing.Point(CInt(23 + w), 1)
+                .Location = New System.Drawing.Point(23 + w, 1)
                 .Cursor = System.Windows.Forms.Cursors.Hand
             End With
 
@@ -443,11 +443,11 @@ Public Class DeviceReal
             newPic.BackgroundImage = My.Resources.LU1000
             newPic.BackgroundImageLayout = ImageLayout.None
             newPic.Size = New Size(32, 32)
-            newPic.Location = New System.Drawing.Point(CInt(23 + w), 1)
+            newPic.Location = New System.Drawing.Point(23 + w, 1)
 
             rb = New RadioButton
             rb.Text = "LU1000-" & (index + 1).ToString
-            rb.Location = New System.Drawing.Point(CInt(2 + w), 34)
+            rb.Location = New System.Drawing.Point(2 + w, 34)
             w = w + rb.Width
 
             Me.DevicesPanel.Controls.Add(newPic)

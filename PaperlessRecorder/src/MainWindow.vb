@@ -496,13 +496,13 @@ Public Class MainWindow
     Private Sub AddForms()
         Dim cv As CentralView = Me.CentralView1
         With cv
-            .Add(My.Forms.DeviceReal, 0)
-            .Add(My.Forms.DeviceHistory, 1)
-            .Add(My.Forms.AlarmForm, 2)
-            .Add(My.Forms.newChanPara, 3)
-            .Add(My.Forms.myBrowser, 4)
-            .Raise(4)
-            .Raise(0)
+            .Add(My.Forms.DeviceReal, IDRealForm)
+            .Add(My.Forms.DeviceHistory, IDHisForm)
+            .Add(My.Forms.AlarmForm, IDAlmForm)
+            .Add(My.Forms.newChanPara, IDChannelForm)
+            .Add(My.Forms.myBrowser, IDWebForm)
+            .Raise(IDWebForm)
+            .Raise(IDRealForm)
         End With
     End Sub
 
@@ -554,7 +554,7 @@ Public Class MainWindow
         Me.tsbDevice.Checked = False
         Me.tsbWeb.Checked = False
         My.Forms.newChanPara.ParaChanged()
-        CentralView1.Raise(0)
+        CentralView1.Raise(IDRealForm)
     End Sub
 
     Private Sub tsbHis_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbHis.Click, tsmHisData.Click
@@ -563,7 +563,7 @@ Public Class MainWindow
         Me.tsbDevice.Checked = False
         Me.tsbWeb.Checked = False
         My.Forms.newChanPara.ParaChanged()
-        CentralView1.Raise(1)
+        CentralView1.Raise(IDHisForm)
 
     End Sub
 
@@ -573,7 +573,7 @@ Public Class MainWindow
         Me.tsbDevice.Checked = False
         Me.tsbWeb.Checked = False
         My.Forms.newChanPara.ParaChanged()
-        CentralView1.Raise(2)
+        CentralView1.Raise(IDAlmForm)
 
     End Sub
 
@@ -584,7 +584,7 @@ Public Class MainWindow
     ''' </summary>
     Private Sub tsbDevice_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbDevice.Click, tsmDeviceCfg.Click
         If My.Forms.DeviceReal.IsThreadRun() Then
-            Dim result As DialogResult = MessageBox.Show(m_strStartReaded, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(m_strStartReaded, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
             Exit Sub
         End If
@@ -593,7 +593,7 @@ Public Class MainWindow
         Me.tsbReal.Checked = False
         Me.tsbWeb.Checked = False
 
-        CentralView1.Raise(3)
+        CentralView1.Raise(IDChannelForm)
 
 
     End Sub
@@ -603,13 +603,13 @@ Public Class MainWindow
         Me.tsbAlarm.Checked = False
         Me.tsbDevice.Checked = False
         Me.tsbReal.Checked = False
-        CentralView1.Raise(4)
+        CentralView1.Raise(IDWebForm)
 
     End Sub
 
     Private Sub tsmOptModel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmOptModel.Click
         If My.Forms.DeviceReal.IsThreadRun() Then
-            Dim result As DialogResult = MessageBox.Show(m_strStartReaded, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(m_strStartReaded, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
             Exit Sub
         End If
@@ -637,7 +637,7 @@ Public Class MainWindow
 
     Private Sub tsmi_net_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmi_net.Click
         If My.Forms.DeviceReal.IsThreadRun() Then
-            Dim result As DialogResult = MessageBox.Show(m_strStartReaded, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(m_strStartReaded, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
             Exit Sub
         End If
@@ -724,7 +724,7 @@ Public Class MainWindow
 
     Private Sub tsbUpLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbUpLoad.Click
         If My.Forms.DeviceReal.IsThreadRun() Then
-            Dim result As DialogResult = MessageBox.Show(m_strStartReaded, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(m_strStartReaded, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
             Exit Sub
         End If
@@ -820,7 +820,7 @@ Public Class MainWindow
 
     Private Sub SysTurnEquip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmPollings.Click
         If My.Forms.DeviceReal.IsThreadRun() Then
-            Dim result As DialogResult = MessageBox.Show(m_strStartReaded, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(m_strStartReaded, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
             Exit Sub
         End If
@@ -972,11 +972,11 @@ Public Class MainWindow
     Private Sub tsbPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbPrint.Click
         ' Only the real-time, history and alarm views print. The device and web slots do nothing.
         Select Case CentralView1.VisibleFormID()
-            Case 0
+            Case IDRealForm
                 My.Forms.DeviceReal.Print_Form()
-            Case 1
+            Case IDHisForm
                 My.Forms.DeviceHistory.Print_Form()
-            Case 2
+            Case IDAlmForm
                 My.Forms.AlarmForm.Print_Form()
         End Select
     End Sub

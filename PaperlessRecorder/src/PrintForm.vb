@@ -86,8 +86,8 @@ Public Class PrintForm
         With Ti
             ' The file name is year, month, day, hour, minute and second, each padded to two
             ' digits, so names sort in time order.
-            sFile = CStr(.Year).ToString & CStr(.Month).ToString.PadLeft(2, "0") + CStr(.Day).ToString.PadLeft(2, "0") + _
-               CStr(.Hour).ToString.PadLeft(2, "0") + CStr(.Minute).ToString.PadLeft(2, "0") + CStr(.Second).ToString.PadLeft(2, "0") + ".bmp"
+            sFile = CStr(.Year) & CStr(.Month).PadLeft(2, "0") + CStr(.Day).PadLeft(2, "0") + _
+               CStr(.Hour).PadLeft(2, "0") + CStr(.Minute).PadLeft(2, "0") + CStr(.Second).PadLeft(2, "0") + ".bmp"
         End With
 
         SaveFileDialog1.FileName = sFile

@@ -751,20 +751,20 @@ Public Class RealForm
             Return
         End If
 
-        ' 8 here and in the paging methods is the same page size as PerPageChannels. m_TurnCounter
-        ' counts the pages still after the current one. Example: 20 channels give pages 0-7, 8-15
-        ' and 16-19, so the counter starts at 20 \ 8 = 2. 16 channels give 16 \ 8 - 1 = 1.
-        If ChanLen Mod 8 = 0 Then
-            m_TurnCounter = ChanLen \ 8 - 1
+        ' m_TurnCounter counts the pages still after the current one. Example: 20 channels give
+        ' pages 0-7, 8-15 and 16-19, so the counter starts at 20 \ 8 = 2. 16 channels give
+        ' 16 \ 8 - 1 = 1.
+        If ChanLen Mod PerPageChannels = 0 Then
+            m_TurnCounter = ChanLen \ PerPageChannels - 1
         Else
-            m_TurnCounter = ChanLen \ 8
+            m_TurnCounter = ChanLen \ PerPageChannels
         End If
         m_StartNum = 0
-        If ChanLen <= 8 Then
+        If ChanLen <= PerPageChannels Then
             m_EndNum = ChanLen - 1
         End If
-        If ChanLen > 8 Then
-            m_EndNum = 7
+        If ChanLen > PerPageChannels Then
+            m_EndNum = PerPageChannels - 1
         End If
 
     End Sub
@@ -923,7 +923,7 @@ Public Class RealForm
         ' Pages forward start at multiples of 8, so any page reached going back is a full page.
         ' Example: start 16 gives 8 to 15.
         m_EndNum = m_StartNum - 1
-        m_StartNum = m_EndNum - 8 + 1
+        m_StartNum = m_EndNum - PerPageChannels + 1
 
         RealCurve1.SelShowCurve(m_StartNum, m_EndNum)
 
@@ -987,13 +987,13 @@ Public Class RealForm
         ' On the last page the timer wraps to the first page and resets the counter as SetTurnPage
         ' does. Otherwise it advances one page every 10000 ms.
         If m_EndNum = m_Dev.ChannelLength - 1 Then
-            If m_Dev.ChannelLength Mod 8 = 0 Then
-                m_TurnCounter = m_Dev.ChannelLength \ 8 - 1
+            If m_Dev.ChannelLength Mod PerPageChannels = 0 Then
+                m_TurnCounter = m_Dev.ChannelLength \ PerPageChannels - 1
             Else
-                m_TurnCounter = m_Dev.ChannelLength \ 8
+                m_TurnCounter = m_Dev.ChannelLength \ PerPageChannels
             End If
             m_StartNum = 0
-            m_EndNum = Math.Min(7, m_Dev.ChannelLength - 1)
+            m_EndNum = Math.Min(PerPageChannels - 1, m_Dev.ChannelLength - 1)
 
             RealCurve1.SelShowCurve(m_StartNum, m_EndNum)
 
@@ -1047,9 +1047,9 @@ Public Class RealForm
                 ' their whole information block rewritten. Other boards keep what was set when the
                 ' cards were built.
                 If chan.Board = EnumBoard.LU960 Then
-                    CType(DataPanel.Controls(CH), NS_RealValue.RealValue).Set_MinAndSegValue(chan.Min, chan.Seg, chan.Out)
+                    dp.Set_MinAndSegValue(chan.Min, chan.Seg, chan.Out)
                 ElseIf chan.Board = EnumBoard.LU50 Then
-                    CType(DataPanel.Controls(CH), NS_RealValue.RealValue).SetInformation(chan.Board.ToString, chan.SN, chan.SetValue, chan.Unit, chan.ctrMode, chan.Tag, chan.Out, chan.Seg, chan.Min, chan.Temp, chan.Freq, chan.Press, chan.Density)
+                    dp.SetInformation(chan.Board.ToString, chan.SN, chan.SetValue, chan.Unit, chan.ctrMode, chan.Tag, chan.Out, chan.Seg, chan.Min, chan.Temp, chan.Freq, chan.Press, chan.Density)
                 End If
             End If
 

@@ -253,9 +253,7 @@ Public Class SysTimeForm
             Exit Sub
         End If
 
-        Dim m_Idx As Integer = 0
-        m_Idx = Me.cmbModel.SelectedIndex
-        Call ReadTime(App_Devs(m_Idx))
+        Call ReadTime(App_Devs(Me.cmbModel.SelectedIndex))
 
     End Sub
     Private Sub ReadTime(ByRef Dev As Device)

@@ -37,7 +37,7 @@ Public Class TcpThreadCls
                         tcp.Connection()
                     End If
                     ' Board state is read only for Model values of 7 or less.
-                    If (Sys.m_s2eDevs(s2eIndex).App_Devs(j).Model <= 7) Then
+                    If (Sys.m_s2eDevs(s2eIndex).App_Devs(j).Model <= DevLU.EnumDev.LU5000) Then
                         '读出通道状态
                         ReadState(dev, Sys.m_s2eDevs(s2eIndex).App_Devs(j))
                     End If
@@ -187,7 +187,7 @@ Public Class TcpThreadCls
             Devs.CommuErrTimes += 1 '设备通讯错误
             ' After 10 failed reads the channels are shown as NaN and the count restarts at 1, so
             ' they are marked again after 9 more failures.
-            If (Devs.CommuErrTimes >= 10) Then
+            If (Devs.CommuErrTimes >= Sys.ErrTimes) Then
                 For i = index To endIndex
                     Dim ch As Device.ChannelType = Devs.GetChannel(i)
                     ch.Data = Single.NaN
@@ -309,10 +309,7 @@ Public Class TcpThreadCls
 
 
         Dev.SubAddr = Devs.ID
-        Dim bb As Boolean = Dev.Read3200ChansAlarm((0), num, val)
-
-
-        If (bb) Then
+        If (Dev.Read3200ChansAlarm(0, num, val)) Then
             Dim i As Integer
             Dim astr As String
             For i = 0 To Devs.ChannelLength - 1
@@ -322,28 +319,28 @@ Public Class TcpThreadCls
                 ' num.
                 If (val(i) <> 0) Then
                     astr = ""
-                    If ((CByte(val(i) >> 0) And &H1) <> 0) Then astr = "A1"
-                    If ((CByte(val(i) >> 1) And &H1) <> 0) Then astr = astr & "A2"
-                    If ((CByte(val(i) >> 2) And &H1) <> 0) Then astr = astr & "A3"
-                    If ((CByte(val(i) >> 3) And &H1) <> 0) Then astr = astr & "A4"
+                    If (((val(i) >> 0) And &H1) <> 0) Then astr = "A1"
+                    If (((val(i) >> 1) And &H1) <> 0) Then astr = astr & "A2"
+                    If (((val(i) >> 2) And &H1) <> 0) Then astr = astr & "A3"
+                    If (((val(i) >> 3) And &H1) <> 0) Then astr = astr & "A4"
                     ch.Alarm = astr
                 Else
                     ch.Alarm = "No"
                 End If
 
 
-                Devs.SetChannel(CInt(i), ch)
+                Devs.SetChannel(i, ch)
             Next
             ' This error count is the same one ReadRTData uses, so a good alarm read also resets
             ' it.
             Devs.CommuErrTimes = 0
         Else
             Devs.CommuErrTimes += 1
-            If (Devs.CommuErrTimes >= 10) Then
+            If (Devs.CommuErrTimes >= Sys.ErrTimes) Then
                 For i As Integer = 0 To Devs.ChannelLength - 1
                     Dim ch As Device.ChannelType = Devs.GetChannel(i)
                     ch.Alarm = "OffLine"
-                    Devs.SetChannel(CInt(i), ch)
+                    Devs.SetChannel(i, ch)
                 Next
                 Devs.CommuErrTimes = 1
             End If
@@ -373,13 +370,12 @@ Public Class TcpThreadCls
                     ch.Out = val(0).ToString()
                 End If
             ElseIf (ch.Board = DevLU.EnumBoard.LU50 And ch.ch Mod 2 <> 0) Then
-                If (Dev.Read50TPFD(CInt(ch.ch), 1, chsta)) Then
+                If (Dev.Read50TPFD(ch.ch, 1, chsta)) Then
                     ch.Temp = chsta(0).ToString() & " ℃"
                     ch.Press = chsta(1).ToString() & " Kpa"
                     ch.Freq = chsta(2).ToString() & " Hz"
                     ' The fourth value is scaled by 0.001 before it is shown as density.
-                    Dim density As Double = CDbl(chsta(3) * 0.001)
-                    ch.Density = density.ToString() & " Kg/m3"
+                    ch.Density = (chsta(3) * 0.001).ToString() & " Kg/m3"
                 Else
                     ' On a failed read every field shows "-1".
                     ch.Temp = CStr(-1)
@@ -432,7 +428,7 @@ Public Class TcpThreadCls
                 serDev = Sys.m_serDevs(comIndex).App_Devs(j)
                 ' State is read only for Model 7 or less, and only on the first pass of each
                 ' 11-pass cycle.
-                If serDev.Model <= 7 Then
+                If serDev.Model <= DevLU.EnumDev.LU5000 Then
                     If (cnt = 1) Then
                         '读出通道状态
                         ReadState(Dev, Sys.m_serDevs(comIndex).App_Devs(j))

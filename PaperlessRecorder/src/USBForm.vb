@@ -511,7 +511,7 @@ Public Class USBForm
                         ' The block time is six BCD bytes, read from offset 7 down to 2, and Hex
                         ' turns 0x59 into "59". A byte with a nibble above 9 fails the Byte
                         ' conversion and ends the loop early.
-                        num = Hex(b(sf)(i * 512 + 7 - j)).ToString
+                        num = Hex(b(sf)(i * 512 + 7 - j))
                         numS = Format(num, "00")
                     Catch ex As Exception
                         Exit For
@@ -762,7 +762,7 @@ Public Class USBForm
             ' Ptr does not change the loop count.
             Ptr = bFile(n1)
             ' Byte 1 is the state code 0 to 4, written to the channel column.
-            numS = Hex(bFile(n1 + 1)).ToString
+            numS = Hex(bFile(n1 + 1))
             If numS = "0" Then
                 i1 = "'OffLine'"
             ElseIf numS = "1" Then
@@ -775,7 +775,7 @@ Public Class USBForm
                 i1 = "'L、D'"
             End If
             Try
-                value &= Format(Int32.Parse(Hex(bFile(n1 + 2)).ToString), "0-0")
+                value &= Format(Int32.Parse(Hex(bFile(n1 + 2))), "0-0")
             Catch ex As Exception
                 value &= ""
             End Try
@@ -787,7 +787,7 @@ Public Class USBForm
             For i = 0 To 5
                 Try
                     ' If the conversion fails, numS keeps the previous pair.
-                    num = Hex(bFile(i + n1)).ToString
+                    num = Hex(bFile(i + n1))
                     numS = Format(num, "00")
                 Catch ex As Exception
 
@@ -806,7 +806,7 @@ Public Class USBForm
             n1 += 7
             For i = 0 To 5
                 Try
-                    num = Hex(bFile(i + n1)).ToString
+                    num = Hex(bFile(i + n1))
                     numS = Format(num, "00")
                 Catch ex As Exception
 

@@ -474,11 +474,11 @@ Partial Public Class newChanPara
         If App_Devs(CmbDevs.SelectedIndex).Model = DevLU.EnumDev.LU5000 Then
             numUpDisp.DecimalPlaces = 0
             numUpDisp.Maximum = 200001
-            numUpDisp.Minimum = -9999
+            numUpDisp.Minimum = MinValue
 
             numLowDisp.DecimalPlaces = 0
             numLowDisp.Maximum = 200001
-            numLowDisp.Minimum = -9999
+            numLowDisp.Minimum = MinValue
         Else
             numUpDisp.DecimalPlaces = value
             numLowDisp.DecimalPlaces = value
