@@ -470,7 +470,7 @@ Public Class RealCurve
     End Sub
 #End Region
 
-#Region "—°‘Ò°¢≥ı ºª∞"
+#Region "Lists"
     Private Sub AddList(ByVal Index As Integer, ByVal obj As Object, ByRef List As ArrayList)
         List.Insert(Index, obj)
     End Sub
@@ -480,7 +480,7 @@ Public Class RealCurve
         Data_List.Insert(Index, NewTime)
     End Sub
 #End Region
-#Region "—°÷µ°¢ÕÀ≥ˆ°¢ø’œ–…Ë÷√°¢øÿº˛ΩÁ√Êº∞∆‰À˚œ‘ æ∂‘œÛ"
+#Region "Labels"
     Private Sub SetLblCoordinate(ByRef e As Graphics)
 
         Dim NewFont As New Font("Microsoft Sans Serif", 9, FontStyle.Regular, GraphicsUnit.Point)
@@ -534,7 +534,7 @@ Public Class RealCurve
         Return m_STime
     End Function
 #End Region
-#Region "«Â≥˝√ø∏ˆÕº–Œµƒ ˝æð"
+#Region "Clear"
     ''' <summary>
     ''' Redraws an empty grid and scale; sample data stays. m_PicBackColor True keeps curves off
     ''' later repaints until RefreshCurve, DrawCurve with NeedDraw, or SelShowCurve.
@@ -576,7 +576,7 @@ Public Class RealCurve
         Next
     End Sub
 #End Region
-#Region "ªÊ÷∆øÿº˛"
+#Region "Draw Controls"
     Private Sub DrawStaff(ByRef e As Graphics)
         Dim STBar, STBars As Single
         STBars = 0
@@ -683,7 +683,7 @@ Public Class RealCurve
         End If
     End Sub
 #End Region
-#Region "—°÷µÀ∆óÛ"
+#Region "Value Cursor"
     Private Sub Nonius(ByVal e As Graphics, ByVal Value As Single, ByVal str As String, ByVal ColorPen As Pen)
         Dim X, Y As Integer
         Y = PicStaff.Height
@@ -822,7 +822,7 @@ Public Class RealCurve
 
     End Sub
 #End Region
-#Region "ªÊœﬂ"
+#Region "Draw Lines"
     ''' <summary>
     ''' Rebuilds both bitmaps at the current sizes on every call. The grid and scale are always
     ''' drawn; curves and markers only when m_PicBackColor is False. The plot bitmap is TT_Wide by

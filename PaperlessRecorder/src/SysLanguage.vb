@@ -7,11 +7,11 @@
 ''' keeps the old string until it is rebuilt.
 ''' </summary>
 Module SysLanguage
-    '鎵€鏈夊叕璐规彁绀轰俊鎭紝杩欓噷鍙鐣岄潰瀛楃涓?
-    Public Const cNoData = "NoData" '鏃犳暟鎹?
-    Public Const cOverMostRecord = "OverRecord" '瓒呰繃鏈€澶ф暟鎹?
-    Public Const cExptSuccess = "ExptSuccess" '瀵煎嚭绀洪煶鎴愬姛
-    Public Const cExptFail = "ExptFail" '瀵煎嚭澶辫触
+    ' Message keys shared by the forms; only the interface strings are here
+    Public Const cNoData = "NoData" ' No data
+    Public Const cOverMostRecord = "OverRecord" ' More than the most records
+    Public Const cExptSuccess = "ExptSuccess" ' Export succeeded
+    Public Const cExptFail = "ExptFail" ' Export failed
 
     ''' <summary>
     ''' Short keys such as "Label1", "GroupBox1" and "Btn1" recur under several forms (AboutForm,
@@ -42,7 +42,7 @@ Module SysLanguage
 
 
     Public Const cAlarmForm = "AlarmForm"
-    Public Const AlarmForm_Msg = "MsgString" '鏄剧ず瓒呰繃澶氬皯绫婚敊璇俊鎭?
+    Public Const AlarmForm_Msg = "MsgString" ' Error message
     Public Const AlarmForm_BtnDataFile = "BtnDataFile"
     Public Const AlarmForm_Label1 = "Label1"
     Public Const AlarmForm_Label10 = "Label10"
@@ -155,7 +155,7 @@ Module SysLanguage
     Public Const ItemPALM1 = "PALM1"
     Public Const ItemPALM2 = "PALM2"
     Public Const ItemPALM3 = "PALM3"
-    Public Const ChannelForm_Msg1 = "ReadParaSuccess" '缁熶竴鍙橀噺鍚庣紑
+    Public Const ChannelForm_Msg1 = "ReadParaSuccess" ' Shared variable suffix
     Public Const ChannelForm_SegPro = "SegProg"
     Public Const ChannelForm_MinSet = "MinSet"
 
@@ -166,7 +166,7 @@ Module SysLanguage
     Public Const ChannelGroup = "Group"
     Public Const ChannelFirst = "First"
     Public Const ChannelSecond = "Second"
-    Public Const ChannelOther = "Other" '鏈畾涔?
+    Public Const ChannelOther = "Other" ' Undefined
 
     Public Const cPara3200Frm = "ChanPara3200Frm"
     ''' <summary>
