@@ -88,8 +88,6 @@ namespace NS_ProcResolver
 				nodeDoc.InnerText = "1.0.0";
 
 				strElement.AppendChild(nodeDoc);
-
-				strElement.AppendChild(nodeDoc);
 				nodeDoc = xmlDoc.CreateElement("Modify");
 				nodeDoc.InnerText = Conversions.ToString(DateAndTime.Now);
 				strElement.AppendChild(nodeDoc);

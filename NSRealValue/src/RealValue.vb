@@ -689,8 +689,6 @@ Public Class RealValue
         Temp.Visible = value
         LblFreq.Visible = value
         Freq.Visible = value
-        LblPress.Visible = value
-        Press.Visible = value
         LblPile.Visible = value
         PileValue.Visible = value
 

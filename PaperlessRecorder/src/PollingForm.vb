@@ -116,16 +116,16 @@ Public Class PollingForm
                     m_Dev = m_s2eDevs(i).App_Devs(ii)
                     Select Case m_Dev.Model
                         Case DevLU.EnumDev.LU1000
-                            m_totChannels = 4
+                            m_totChannels = TotChannels1000
                         Case DevLU.EnumDev.LU1300
-                            m_totChannels = 32
+                            m_totChannels = TotChannels1000 * 8
                         Case DevLU.EnumDev.LU2100, DevLU.EnumDev.LU3000, DevLU.EnumDev.LU3200, _
                                 DevLU.EnumDev.LU2200, DevLU.EnumDev.LU2100V2, DevLU.EnumDev.LU3000V2, DevLU.EnumDev.LU1200
-                            m_totChannels = 16
+                            m_totChannels = TotChannels3000
                         Case DevLU.EnumDev.LU5200, DevLU.EnumDev.LU5000V2
-                            m_totChannels = 64
+                            m_totChannels = TotChannels5200
                         Case DevLU.EnumDev.LU5000
-                            m_totChannels = 64
+                            m_totChannels = TotChannels5000
                             If m_Dev.m_Is64CH = False Then
                                 m_totChannels = 32
                             End If
@@ -191,16 +191,16 @@ Public Class PollingForm
                     m_Dev = m_serDevs(i).App_Devs(ii)
                     Select Case m_Dev.Model
                         Case DevLU.EnumDev.LU1000
-                            m_totChannels = 4
+                            m_totChannels = TotChannels1000
                         Case DevLU.EnumDev.LU1300
-                            m_totChannels = 32
+                            m_totChannels = TotChannels1000 * 8
                         Case DevLU.EnumDev.LU2100, DevLU.EnumDev.LU3000, DevLU.EnumDev.LU3200, _
                                 DevLU.EnumDev.LU2200, DevLU.EnumDev.LU2100V2, DevLU.EnumDev.LU3000V2, DevLU.EnumDev.LU1200
-                            m_totChannels = 16
+                            m_totChannels = TotChannels3000
                         Case DevLU.EnumDev.LU5200, DevLU.EnumDev.LU5000V2
-                            m_totChannels = 64
+                            m_totChannels = TotChannels5200
                         Case DevLU.EnumDev.LU5000
-                            m_totChannels = 64
+                            m_totChannels = TotChannels5000
                             If m_Dev.m_Is64CH = False Then
                                 m_totChannels = 32
                             End If

@@ -213,25 +213,25 @@ Public Class TcpThreadCls
         ' Channel count per model. Any model not listed returns without reading.
         Select Case Devs.Model
             Case DevLU.EnumDev.LU1000
-                num = 4
+                num = TotChannels1000
                 Exit Select
 
 
             Case DevLU.EnumDev.LU1300
-                num = 32
+                num = TotChannels1000 * 8
                 Exit Select
 
             Case DevLU.EnumDev.LU2100, DevLU.EnumDev.LU3000, DevLU.EnumDev.LU3200, DevLU.EnumDev.LU2200, DevLU.EnumDev.LU2100V2, DevLU.EnumDev.LU3000V2, myDevs.DevLU.EnumDev.LU1200
-                num = 16
+                num = TotChannels3000
                 Exit Select
 
             Case DevLU.EnumDev.LU5200, myDevs.DevLU.EnumDev.LU5000V2
-                num = 64
+                num = TotChannels5200
                 Exit Select
 
             Case DevLU.EnumDev.LU5000
                 If (Devs.m_Is64CH) Then
-                    num = 64
+                    num = TotChannels5000
                 Else
                     num = 32
                 End If
@@ -272,28 +272,28 @@ Public Class TcpThreadCls
         Select Case Devs.Model
             Case DevLU.EnumDev.LU1000
                 val = New Byte(3) {}
-                num = 4
+                num = TotChannels1000
                 Exit Select
 
 
             Case DevLU.EnumDev.LU1300
                 val = New Byte(31) {}
-                num = 32
+                num = TotChannels1000 * 8
                 Exit Select
 
             Case DevLU.EnumDev.LU2100, DevLU.EnumDev.LU3000, DevLU.EnumDev.LU3200, DevLU.EnumDev.LU2200, DevLU.EnumDev.LU2100V2, DevLU.EnumDev.LU3000V2, myDevs.DevLU.EnumDev.LU1200
                 val = New Byte(15) {}
-                num = 16
+                num = TotChannels3000
                 Exit Select
 
             Case DevLU.EnumDev.LU5200, myDevs.DevLU.EnumDev.LU5000V2
                 val = New Byte(63) {}
-                num = 64
+                num = TotChannels5200
                 Exit Select
 
             Case DevLU.EnumDev.LU5000
                 If (Devs.m_Is64CH) Then
-                    num = 64
+                    num = TotChannels5000
                 Else
                     num = 32
                 End If
