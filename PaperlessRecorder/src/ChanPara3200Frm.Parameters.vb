@@ -285,9 +285,9 @@ Partial Public Class ChanPara3200Frm
         ProgressForm.Show()
         ' Turns "CHAN5" into the zero-based index 4. CInt throws if anything other than digits is
         ' left after "CHAN" is removed.
-        Dim h As Integer = CInt(NameChannel.Text.Replace("CHAN", "")) - 1
-        Dim d As Integer = CInt(CmbDec.Text.Replace("CHAN", "")) - 1
-        If Not m_DevLU.Copy3200ChansParam(h, d) Then
+        Dim srcChan As Integer = CInt(NameChannel.Text.Replace("CHAN", "")) - 1
+        Dim destChan As Integer = CInt(CmbDec.Text.Replace("CHAN", "")) - 1
+        If Not m_DevLU.Copy3200ChansParam(srcChan, destChan) Then
             ProgressForm.Hide()
             MsgBox("error!")
         End If

@@ -193,7 +193,7 @@ Public Class DeviceReal
         threadMgr.ThreadClose()
     End Sub
     '窗体加载
-    Private Sub MainRealForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub DeviceReal_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Language()
         ' Forms are cleared before AddDevs, so indices start again from 0.
         MainContianer.Clear()

@@ -207,16 +207,6 @@ Public Class LoginForm
     End Sub
 
     Private Sub btnSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSet.Click
-        Dim aa As Byte()
-        Dim bb As String
-
-        ReDim aa(5)
-
-        aa(1) = 1
-        aa(2) = &H42S
-        aa(4) = &H43S
-
-        bb = System.Text.Encoding.Unicode.GetString(aa)
         btnSet.Enabled = False
         Me.Height = Me.Height + GroupBox1.Height + 5
     End Sub

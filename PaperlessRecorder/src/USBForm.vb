@@ -18,7 +18,7 @@ Public Class USBForm
     ''' Per-file table built by fillDatetime: the file index, the block count, and the offset and
     ''' time of each 512-byte block.
     ''' </summary>
-    Public Structure tt
+    Public Structure FileBlockTable
         Dim i As Integer
         Dim block As Integer
         Dim offset() As Integer
@@ -27,7 +27,7 @@ Public Class USBForm
     ''' <summary>
     ''' privDate and b hold up to 17 files. Callers pass 16 or 4.
     ''' </summary>
-    Private privDate(16) As tt
+    Private privDate(16) As FileBlockTable
     Private procDate As String
     Private b(16)() As Byte
     Private pvID() As Integer
@@ -490,7 +490,7 @@ Public Class USBForm
         Return newfileName
     End Function
     Private Sub fillDatetime(ByVal filecount As Integer)
-        Dim i As Integer, j As Integer, tt As String, blockCount As Integer = b(0).Length / 512
+        Dim i As Integer, j As Integer, blockTime As String, blockCount As Integer = b(0).Length / 512
         Dim tstr As String = "", errcount As Integer = 0
         ProgressBar1.Maximum = filecount
         procDate = ""
@@ -503,7 +503,7 @@ Public Class USBForm
             privDate(sf).i = sf
             privDate(sf).block = blockCount
             For i = 0 To blockCount - 1
-                tt = "20"
+                blockTime = "20"
                 For j = 0 To 5
                     Dim num As Byte
                     Dim numS As String
@@ -517,22 +517,22 @@ Public Class USBForm
                         Exit For
                     End Try
 
-                    tt &= numS
+                    blockTime &= numS
                     If j < 2 Then
-                        tt &= "-"
+                        blockTime &= "-"
                     ElseIf j = 2 Then
-                        tt &= " "
+                        blockTime &= " "
                     ElseIf j > 2 And j < 5 Then
-                        tt &= ":"
+                        blockTime &= ":"
                     End If
                 Next
                 ' Times that do not parse are stored as "" and counted in errcount.
-                If Not IsDate(tt) Then
-                    tstr = tt
+                If Not IsDate(blockTime) Then
+                    tstr = blockTime
                     errcount += 1
-                    tt = ""
+                    blockTime = ""
                 End If
-                privDate(sf).strDate(i) = tt
+                privDate(sf).strDate(i) = blockTime
                 privDate(sf).offset(i) = i * 512
             Next
             ProgressBar1.Value = sf + 1

@@ -185,8 +185,7 @@ Public Class UserForm
         Me.bind_data()
     End Sub
     Private Sub DataGrid_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles DataGrid.MouseClick
-        Dim i, OptionName As Integer
-        OptionName = Me.DataGrid.Rows.Count
+        Dim i As Integer
 
         For i = 0 To Me.DataGrid.Rows.Count - 1
             If Me.DataGrid.Rows(i).Selected = True Then

@@ -16,20 +16,6 @@ Public Class WelcomeForm
         InitPara()
         App_Res.Connction()
 
-        Dim b() As Byte
-        Dim c() As Byte
-        Dim p As Single
-        ReDim b(3)
-        ReDim c(3)
-        c(0) = 0
-        c(1) = 0
-        c(2) = &H41
-        c(3) = &HB4
-        b(1) = c(0)
-        b(0) = c(1)
-        b(3) = c(2)
-        b(2) = c(3)
-        p = System.BitConverter.ToSingle(b, 0)
         Dim strVal As String = ""
 
         With SysLanguage.App_LngRes
