@@ -54,7 +54,7 @@ Public Class HisCurve
     Dim m_STime As New Date(100, 1, 1), m_ETime As Date
     Dim m_Time() As Date
     '属性变量
-    Dim m_PicBackColor As Boolean = True
+    Dim m_BackgroundOnly As Boolean = True
     ''' <summary>
     ''' True maps every channel through the shared m_AbsUpRang..m_AbsLowRang range; False maps each
     ''' channel through its own range from SetCurve.
@@ -305,7 +305,7 @@ Public Class HisCurve
             m_edIndex = endIndex
         End If
 
-        m_PicBackColor = False
+        m_BackgroundOnly = False
         Call PaintCurve()
     End Sub
 
@@ -417,7 +417,7 @@ Public Class HisCurve
         DrawCoordinate(m_Graphics) '画背景坐标
         Pic.Image = m_BitMap '显示到控件
         PicStaff.BackgroundImage = m_CoordinateBitMap
-        m_PicBackColor = True
+        m_BackgroundOnly = True
     End Sub
 
     ''' <summary>
@@ -455,7 +455,7 @@ Public Class HisCurve
             InsertPoint(A, B, PrePoint)  '在每个通道的预处理组内插入数据
 
         Next A
-        m_PicBackColor = False
+        m_BackgroundOnly = False
         Call PaintCurve()
 
     End Sub
@@ -636,10 +636,10 @@ Public Class HisCurve
                                   System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point)
 
         If Single.IsNaN(Value) Then Exit Sub
-        ' Curve sets m_PicBackColor True before its channel loop, and this line sets it back to
+        ' Curve sets m_BackgroundOnly True before its channel loop, and this line sets it back to
         ' False for each marker drawn. Later repaints therefore keep drawing curves only if at
         ' least one marker was placed.
-        m_PicBackColor = False '本模块(Sub)不进行背景运算--20090313
+        m_BackgroundOnly = False '本模块(Sub)不进行背景运算--20090313
         ' Rounds to one decimal place via a string and back to Single.
         Value = Format(Value, "0.0") '只显示小数点后一位,以保证游标与时间游标重叠显示
         '计算多边形的五个点坐标
@@ -805,8 +805,8 @@ Public Class HisCurve
             m_TimeBitMap = New System.Drawing.Bitmap(Me.PicTime.Width, Me.PicTime.Height)
             m_TimeGraphic = System.Drawing.Graphics.FromImage(m_TimeBitMap) '创建画布
 
-            ' Curves are skipped while m_PicBackColor is True, for example after ClearCurves.
-            If Not m_PicBackColor Then Curve(m_Graphics)      '若需要则画曲线
+            ' Curves are skipped while m_BackgroundOnly is True, for example after ClearCurves.
+            If Not m_BackgroundOnly Then Curve(m_Graphics)      '若需要则画曲线
 
             Pic.Image = m_BitMap '原处不动-20090316
             SetLblCoordinate(m_TimeGraphic)
@@ -880,7 +880,7 @@ Public Class HisCurve
         Dim mX1, mY1, mX2, mY2 As Single    '数值游标Nonius坐标
         Dim PointArray() As Single        '临时数组
         Dim mNum As Integer = 0     '临时数组的下标
-        m_PicBackColor = True '表示背景有图形
+        m_BackgroundOnly = True '表示背景有图形
 
         mX1 = 0 : mY1 = 0 : mX2 = 0 : mY2 = 0 '数值游标的坐标初始化
         If m_Time Is Nothing Then Exit Sub '如果标尺数组为空则退出子程序

@@ -36,7 +36,7 @@ Public Class RealCurve
     ''' <summary>
     ''' True makes PaintCurve skip curves and markers.
     ''' </summary>
-    Private m_PicBackColor As Boolean = True
+    Private m_BackgroundOnly As Boolean = True
     ''' <summary>
     ''' Eleven labels each, indexes 0 to 10 for the ten grid divisions; the setters overwrite them.
     ''' </summary>
@@ -241,7 +241,7 @@ Public Class RealCurve
             m_stIndex = startIndex
             m_edIndex = endIndex
         End If
-        m_PicBackColor = False
+        m_BackgroundOnly = False
         PaintCurve()
     End Sub
 
@@ -389,7 +389,7 @@ Public Class RealCurve
 #End Region
 #Region "Curve"
     Public Sub RefreshCurve()
-        m_PicBackColor = False
+        m_BackgroundOnly = False
         Call PaintCurve()
     End Sub
 
@@ -406,7 +406,7 @@ Public Class RealCurve
 
         Call AddTime(Time)
         If NeedDraw Then
-            m_PicBackColor = False
+            m_BackgroundOnly = False
             PaintCurve()
         End If
     End Sub
@@ -536,7 +536,7 @@ Public Class RealCurve
 #End Region
 #Region "Clear"
     ''' <summary>
-    ''' Redraws an empty grid and scale; sample data stays. m_PicBackColor True keeps curves off
+    ''' Redraws an empty grid and scale; sample data stays. m_BackgroundOnly True keeps curves off
     ''' later repaints until RefreshCurve, DrawCurve with NeedDraw, or SelShowCurve.
     ''' </summary>
     Public Sub ClearCurves()
@@ -558,7 +558,7 @@ Public Class RealCurve
         Pic.Image = m_BitMap
 
         PicStaff.Image = m_CoordinateBitMap
-        m_PicBackColor = True
+        m_BackgroundOnly = True
     End Sub
     ''' <summary>
     ''' Empties each channel's list but keeps the lists, so positions still match StrNonius.
@@ -690,7 +690,7 @@ Public Class RealCurve
         X = PicStaff.Width
         Dim FP(4) As Point
         If Single.IsNaN(Value) Then Exit Sub
-        m_PicBackColor = False
+        m_BackgroundOnly = False
         ' Rounds to one decimal through text; the current culture both formats and parses it.
         Value = CSng(Format(Value, "0.0"))
 
@@ -825,7 +825,7 @@ Public Class RealCurve
 #Region "Draw Lines"
     ''' <summary>
     ''' Rebuilds both bitmaps at the current sizes on every call. The grid and scale are always
-    ''' drawn; curves and markers only when m_PicBackColor is False. The plot bitmap is TT_Wide by
+    ''' drawn; curves and markers only when m_BackgroundOnly is False. The plot bitmap is TT_Wide by
     ''' TT_Height, the sizes CountP_X and CountP_Y scale to.
     ''' </summary>
     Private Sub PaintCurve()
@@ -844,7 +844,7 @@ Public Class RealCurve
         DrawStaff(m_CoordinateGraphics)
         DrawCoordinate(m_Graphics)
 
-        If Not m_PicBackColor Then Curve(m_Graphics)
+        If Not m_BackgroundOnly Then Curve(m_Graphics)
 
         Pic.Image = m_BitMap
         PicStaff.Image = m_CoordinateBitMap
@@ -854,7 +854,7 @@ Public Class RealCurve
         ' Set before drawing, so later repaints show only the grid. Nonius sets it back to False
         ' whenever it places a marker, so after a paint that marked any channel, later repaints
         ' keep drawing the curves.
-        m_PicBackColor = True
+        m_BackgroundOnly = True
 
         Dim ChannelNumber As Long = 0
         Dim i As Integer
