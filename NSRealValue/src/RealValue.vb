@@ -174,8 +174,8 @@ Public Class RealValue
     End Sub
 
     ''' <summary>
-    ''' Keeps LblMin right-aligned with a RightMargin margin and Min directly to its left whenever the
-    ''' caption width changes.
+    ''' Keeps LblMin right-aligned, RightMargin pixels from the edge, and Min directly to its left
+    ''' whenever the caption width changes.
     ''' </summary>
     Private Sub LblMin_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles LblMin.Resize
         LblMin.Left = Panel2.Width - LblMin.Width - RightMargin

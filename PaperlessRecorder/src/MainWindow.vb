@@ -877,8 +877,8 @@ Public Class MainWindow
     End Function
 
     Private Sub tsmUndo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmUndo.Click
-        ' The Edit menu's items act on the focused text box itself, as its keys do (Mono's SendKeys does not
-        ' reach it).
+        ' The Edit menu's items act on the focused text box itself, as its keys do (Mono's SendKeys
+        ' does not reach it).
         Dim box As TextBoxBase = FocusedTextBox()
         If box IsNot Nothing Then box.Undo()
     End Sub

@@ -657,8 +657,8 @@ Public Class USBForm
                 ' Byte 0 of each 512-byte block is the sample count. 252 two-byte samples after
                 ' the 8-byte prefix fill the block exactly (8 + 252 × 2 = 512).
                 If ptr > 252 Then ptr = 252
-                ' Byte 1 is the spacing in seconds between consecutive samples. sampleTime advances by
-                ' it after each sample.
+                ' Byte 1 is the spacing in seconds between consecutive samples. sampleTime advances
+                ' by it after each sample.
                 ptrData = b(Fnum)(i * 512 + 1)
                 Dim sampleTime As DateTime
                 sampleTime = DateTime.Parse(Datename)

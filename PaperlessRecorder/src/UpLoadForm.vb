@@ -486,8 +486,8 @@ L:
             Timer1.Enabled = True
             Exit Sub
         End If
-        ' sampleSeconds is a Byte, so this catches 0 and 255, and the channel's record interval is used
-        ' as the seconds per sample instead.
+        ' sampleSeconds is a Byte, so this catches 0 and 255, and the channel's record interval is
+        ' used as the seconds per sample instead.
         If sampleSeconds = 255 Or sampleSeconds <= 0 Then
             sampleSeconds = Interval
         End If
