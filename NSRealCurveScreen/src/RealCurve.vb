@@ -343,6 +343,7 @@ Public Class RealCurve
                 i = Array.IndexOf(NewCH, CStr(StrNonius(cnt)))
                 If i = -1 Then
                     StrNonius.RemoveAt(cnt)
+                    m_Points.RemoveAt(cnt)
                     cnt = cnt - 1
                 End If
             Next
@@ -507,6 +508,8 @@ Public Class RealCurve
             e.DrawString(Lbl_X(10), NewFont, Brushes.Black, e.VisibleClipBounds.Width - e.MeasureString(Lbl_X(10), NewFont).Width, 0)
 
         End If
+        NewFont.Dispose()
+        RectBrush.Dispose()
     End Sub
 #End Region
 #Region "Get_ Funtion"
@@ -603,6 +606,7 @@ Public Class RealCurve
             For i = 0 To 10
                 e.DrawString(Lbl_Y(i), NewFont, Brushes.Black, STBars * i - 0, 0)
             Next
+            NewFont.Dispose()
 
         Else
             STBar = PicStaff.Height / 100
@@ -622,7 +626,10 @@ Public Class RealCurve
                 e.DrawString(Lbl_Y(i), NewFont, Brushes.Black, e.VisibleClipBounds.Width - e.MeasureString(Lbl_Y(i), NewFont).Width, STBar * (10 - i) - 15)
             Next
             e.DrawString(Lbl_Y(10), NewFont, Brushes.Black, e.VisibleClipBounds.Width - e.MeasureString(Lbl_Y(10), NewFont).Width, 0)
+            NewFont.Dispose()
         End If
+        myPen.Dispose()
+        RectBrush.Dispose()
 
 
     End Sub
@@ -634,7 +641,7 @@ Public Class RealCurve
         Dim i As Integer
 
         STBars = Pic.TT_Wide / 10
-        STBar = Pic.Height / 100
+        STBar = Pic.TT_Height / 100
         Dim myPens As New Pen(m_CordBrushColor, 0.2)
         Dim Rect As Rectangle = New Rectangle(0, 0, m_BitMap.Width, m_BitMap.Height)
         Dim RectBrush As SolidBrush = New SolidBrush(Pic.BackColor)
@@ -681,6 +688,9 @@ Public Class RealCurve
                 End If
             Next
         End If
+        myPen.Dispose()
+        myPens.Dispose()
+        RectBrush.Dispose()
     End Sub
 #End Region
 #Region "Value Cursor"
@@ -715,6 +725,7 @@ Public Class RealCurve
 
             e.FillPolygon(ColorPen.Brush, FP, Drawing2D.FillMode.Alternate)
             e.DrawString(str, NewFont, Brushes.White, FP(0).X, FP(0).Y + 5)
+            NewFont.Dispose()
 
         Else
             ' Marker is 16 px high around Value, with its tip at x 0 pointing left toward the
@@ -737,6 +748,7 @@ Public Class RealCurve
 
             e.FillPolygon(ColorPen.Brush, FP, Drawing2D.FillMode.Alternate)
             e.DrawString(str, NewFont, Brushes.White, FP(0).X + 0.2F, FP(0).Y - 0.1F)
+            NewFont.Dispose()
         End If
     End Sub
 #End Region
