@@ -51,14 +51,18 @@ Public Class CentralView : Inherits System.Windows.Forms.UserControl
                 Exit For
             End If
         Next
-        ' The shown ID and form are reset only when the last entry is removed.
-        If 0 = arFrames.Count Then
+        ' The shown ID and form are reset when the shown entry or the last entry is removed.
+        If 0 = arFrames.Count Or id = nNowID Then
             nNowID = -1
             fmNow = Nothing
         End If
     End Sub
     '清空
     Public Sub Clear()
+        Dim smf As stcFrame
+        For Each smf In arFrames
+            smf.pFrame.Close()
+        Next
         arFrames.Clear()
         nNowID = -1
         fmNow = Nothing
