@@ -368,6 +368,7 @@ Public Class HisCurve
             m_TimeGraphic = System.Drawing.Graphics.FromImage(m_TimeBitMap) '创建画布
 
             SetLblCoordinate(m_TimeGraphic)
+            PicTime.Image = m_TimeBitMap
 
         Catch E As Exception
             MsgBox(E.Message)
@@ -565,7 +566,9 @@ Public Class HisCurve
         Dim Pen As New System.Drawing.Pen(System.Drawing.Color.BlueViolet, 0.2) '设置画刻度的笔
         '数据初始化
         M = 0 : N = 0 : r = 0
-        e.FillRectangle(New SolidBrush(Pic.BackColor), New Rectangle(0, 0, m_CoordinateBitMap.Width, m_CoordinateBitMap.Height))
+        Using bgBrush As New SolidBrush(Pic.BackColor)
+            e.FillRectangle(bgBrush, New Rectangle(0, 0, m_CoordinateBitMap.Width, m_CoordinateBitMap.Height))
+        End Using
 
         If Me.m_Horizontal Then
             N = Pic.Width / 100
@@ -590,6 +593,7 @@ Public Class HisCurve
             For r = 0 To 10 '在横轴上画水平数值标尺
                 e.DrawString(Lbl_Y(r), fnt, Brushes.Black, N * r - 0, 0)
             Next
+            fnt.Dispose()
         Else
             M = PicStaff.Height / 100
             For r = 2 To 98 Step 2 '-20090316
@@ -615,7 +619,9 @@ Public Class HisCurve
             ' The top label is pinned at y = 0 rather than at its tenth minus 15, which would
             ' place it above the bitmap.
             e.DrawString(Lbl_Y(10), fnt, Brushes.Black, e.VisibleClipBounds.Width - e.MeasureString(Lbl_Y(10), fnt).Width, 0)
+            fnt.Dispose()
         End If
+        Pen.Dispose()
 
     End Sub
 
@@ -635,7 +641,7 @@ Public Class HisCurve
         Dim font As New System.Drawing.Font("Microsoft Sans Serif", 10, _
                                   System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point)
 
-        If Single.IsNaN(Value) Then Exit Sub
+        If Single.IsNaN(Value) Then font.Dispose() : Exit Sub
         ' Curve sets m_BackgroundOnly True before its channel loop, and this line sets it back to
         ' False for each marker drawn. Later repaints therefore keep drawing curves only if at
         ' least one marker was placed.
@@ -682,6 +688,7 @@ Public Class HisCurve
             e.FillPolygon(ColorPen.Brush, Point, FillMode.Alternate)
             e.DrawString(str, font, Brushes.White, Point(0).X + 0.2F, Point(0).Y - 0.1F)
         End If
+        font.Dispose()
 
     End Sub
 
@@ -697,10 +704,12 @@ Public Class HisCurve
         Dim Big As Single = 0, Small As Single = 0
         Dim i As Integer = 0
         Small = Pic.TT_Wide / 10
-        Big = Pic.Height / 100
+        Big = Pic.TT_Height / 100
         '画背景网格的笔，0.2---细，浅色; dashedCoord---坐标笔刷颜色 09.03.23
         Dim dashedCoord As New System.Drawing.Pen(m_CordBrushColor, 0.2)
-        e.FillRectangle(New SolidBrush(Pic.BackColor), New Rectangle(0, 0, m_BitMap.Width, m_BitMap.Height))
+        Using bgBrush As New SolidBrush(Pic.BackColor)
+            e.FillRectangle(bgBrush, New Rectangle(0, 0, m_BitMap.Width, m_BitMap.Height))
+        End Using
 
         dashedCoord.DashCap = DashCap.Round
         ' The pattern is dash 8, gap 3, a near-zero dash that the round cap renders as a dot, then
@@ -715,11 +724,11 @@ Public Class HisCurve
                 If i Mod 2 <> 0 Then '用自己画的点画线
                     '通告系统-----20090316
                     e.DrawLine(dashedCoord, 0, Big * i * 10, Pic.TT_Wide, Big * i * 10)   'Wide
-                    e.DrawLine(dashedCoord, Small * i, 0, Small * i, Pic.TT_Wide)    'Height
+                    e.DrawLine(dashedCoord, Small * i, 0, Small * i, Pic.TT_Height)    'Height
                 Else
                     '通告系统-----20090316
                     e.DrawLine(CoordLine, 0, Big * i * 10, Pic.TT_Wide, Big * i * 10)   'Wide
-                    e.DrawLine(CoordLine, Small * i, 0, Small * i, Pic.TT_Wide)    'Height
+                    e.DrawLine(CoordLine, Small * i, 0, Small * i, Pic.TT_Height)    'Height
                 End If
                 If i = 5 Then Small -= 0.5
             Next i
@@ -739,6 +748,8 @@ Public Class HisCurve
                 If i = 5 Then Small -= 0.5
             Next i
         End If
+        CoordLine.Dispose()
+        dashedCoord.Dispose()
 
     End Sub
 
@@ -754,7 +765,9 @@ Public Class HisCurve
         N = Pic.TT_Wide / 10
         r = 0
 
-        e.FillRectangle(New SolidBrush(Pic.BackColor), New Rectangle(0, 0, m_TimeBitMap.Width, m_TimeBitMap.Height))
+        Using bgBrush As New SolidBrush(Pic.BackColor)
+            e.FillRectangle(bgBrush, New Rectangle(0, 0, m_TimeBitMap.Width, m_TimeBitMap.Height))
+        End Using
         If Me.m_Horizontal Then
             '水平显示
             For r = 0 To 10 Step 2
@@ -771,6 +784,7 @@ Public Class HisCurve
             Next
             e.DrawString(Lbl_X(10), fnt, Brushes.Black, e.VisibleClipBounds.Width - e.MeasureString(Lbl_X(10), fnt).Width, 0)
         End If
+        fnt.Dispose()
 
     End Sub
 
@@ -913,7 +927,7 @@ Public Class HisCurve
                     End If
                     ' The marker follows the last segment drawn. If no segment is drawn, B stays
                     ' NaN and no marker appears.
-                    B = mX1
+                    B = mX2
                     e.DrawLine(fColorCHAN(A), mX1, mY1, mX2, mY2)       '通告系统20090304 
                 Else
                     If Me.m_IsAbsCoord Then
