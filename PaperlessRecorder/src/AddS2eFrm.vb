@@ -14,9 +14,11 @@ Public Class AddS2eFrm
 
     Private Sub AddS2eFrm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer = 0
-        For i = 1 To 255
-            CmbID.Items.Add(i.ToString)
-        Next i
+        If CmbID.Items.Count = 0 Then
+            For i = 1 To 255
+                CmbID.Items.Add(i.ToString)
+            Next i
+        End If
         Call Language()
     End Sub
 
