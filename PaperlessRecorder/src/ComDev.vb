@@ -49,6 +49,8 @@ Public Class ComDev
 
     Public Function Recv(ByRef len As Integer) As Byte()
         Dim buff As Byte() = New Byte() {}
+        len = 0
+        dataRecv = False
         If Me.IsOpen Then
             ' Takes whatever is buffered now without waiting. The result is an empty array if
             ' nothing has arrived or the port is closed.
@@ -59,7 +61,6 @@ Public Class ComDev
             End If
         End If
         Recv = buff
-        dataRecv = False
         writeLog("Recv: " + buff.Length.ToString(), buff, len)
         Return Recv
     End Function
@@ -68,6 +69,7 @@ Public Class ComDev
 
         Dim buff As Byte() = New Byte() {}
         Dim len As Integer
+        dataRecv = False
         If Me.IsOpen Then
             len = BytesToRead
             If len > 0 Then
@@ -76,7 +78,6 @@ Public Class ComDev
             End If
         End If
         Recv = buff
-        dataRecv = False
         writeLog("Recv: " + buff.Length.ToString, buff, len)
         Return Recv
     End Function
