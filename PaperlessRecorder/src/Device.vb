@@ -56,6 +56,8 @@ Public Class Device
     End Sub
     Sub New(ByRef com As ComDev)
         MyBase.New()
+        ReDim m_Channels(-1)
+        m_TotChannels = 0
         m_Com = com
     End Sub
     Sub SetCom(ByRef com As ComDev)
