@@ -76,6 +76,17 @@ Public Class RealTimeTests
             Next
         Next
 
+        ' Under a culture that writes a decimal comma, the readings are still stored.
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Dim before As Integer = RowCount("LU3000-1")
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Pump(7000)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        Assert.InRange(RowCount("LU3000-1"), before + 1, Integer.MaxValue)
+
         Real.BtnPause.PerformClick()
         Dim stored As Integer = RowCount("LU3000-1")
         Pump(4000)

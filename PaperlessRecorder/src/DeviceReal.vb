@@ -272,7 +272,7 @@ Public Class DeviceReal
                 If Single.IsNaN(dev.GetChannel(i).Data) Then
                     sqlValue = sqlValue & ",null"
                 Else
-                    sqlValue = sqlValue & "," & dev.GetChannel(i).Data.ToString
+                    sqlValue = sqlValue & "," & dev.GetChannel(i).Data.ToString(System.Globalization.CultureInfo.InvariantCulture)
                 End If
 
                 almStr = almStr & ","""

@@ -125,7 +125,7 @@ Public Class TcpThreadCls
                 If (strdata(j).data(i).ToString.Contains("99999")) Then
                     strValues = strValues & ",null"
                 Else
-                    strValues = strValues & "," & (strdata(j).data(i) / 10 ^ places(j)).ToString
+                    strValues = strValues & "," & (strdata(j).data(i) / 10 ^ places(j)).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 End If
             Next
             Sys.App_DB.SQL(strField & ") values(" & strValues & ")", bErr)

@@ -446,7 +446,7 @@ Public Class USBForm
             ' little-endian on x86 Windows.
             System.Buffer.BlockCopy(ByteToSingleOfByte, 0, ByteToSingleOfSingle, 0, BlockSize * 4)
             For n = 0 To BlockSize - 1
-                strPvValue &= "," & ByteToSingleOfSingle(n).ToString
+                strPvValue &= "," & ByteToSingleOfSingle(n).ToString(System.Globalization.CultureInfo.InvariantCulture)
             Next
             ' Channels past BlockSize are padded with -19999 so that each insert supplies 64
             ' values. SplitFiles5000Para treats -19999 in the first row as an absent channel.
@@ -680,9 +680,9 @@ Public Class USBForm
                     ' one. Example: raw 12345 with pvPoint 2 gives 123.45, or 1234.5 when the
                     ' board byte is 5; both are formatted "0.00".
                     If boardB(Fnum) = 5 Then
-                        sStr = Format(piat / 10 ^ (pvPoint(Fnum) - 1), pvFormat(Fnum))
+                        sStr = (piat / 10 ^ (pvPoint(Fnum) - 1)).ToString(pvFormat(Fnum), System.Globalization.CultureInfo.InvariantCulture)
                     Else
-                        sStr = Format(piat / 10 ^ (pvPoint(Fnum)), pvFormat(Fnum))
+                        sStr = (piat / 10 ^ (pvPoint(Fnum))).ToString(pvFormat(Fnum), System.Globalization.CultureInfo.InvariantCulture)
                     End If
                     strinsert = sStr
 

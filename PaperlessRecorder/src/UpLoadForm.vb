@@ -596,13 +596,13 @@ L:
             If b = False Then
                 str = "Insert into "
             Else
-                str = "Insert into [" & CmbDev.Text & "-" & CmbID.Text & "](RecordTime,PV" & NumberChannel.ToString.PadLeft(2, "0"c) & ") values(" & "'" & StartTime.ToString & "'," & (value(num) / (10 ^ PointPlace)).ToString & ")"
+                str = "Insert into [" & CmbDev.Text & "-" & CmbID.Text & "](RecordTime,PV" & NumberChannel.ToString.PadLeft(2, "0"c) & ") values(" & "'" & StartTime.ToString & "'," & (value(num) / (10 ^ PointPlace)).ToString(System.Globalization.CultureInfo.InvariantCulture) & ")"
 
                 If ds Is Nothing Then Exit Sub
                 If ds.Tables(0) Is Nothing Then GoTo L
                 If ds.Tables(0).Rows.Count = 0 Then
                 Else
-                    str = "Update [" & CmbDev.Text & "-" & CmbID.Text & "] set PV" & NumberChannel.ToString.PadLeft(2, "0"c) & "=" & (value(num) / (10 ^ PointPlace)).ToString
+                    str = "Update [" & CmbDev.Text & "-" & CmbID.Text & "] set PV" & NumberChannel.ToString.PadLeft(2, "0"c) & "=" & (value(num) / (10 ^ PointPlace)).ToString(System.Globalization.CultureInfo.InvariantCulture)
                     str &= " where RecordTime=#" & StartTime.ToString & "#"
                 End If
 L:              m_DB.SQL(str, b)
