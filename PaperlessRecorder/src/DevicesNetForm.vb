@@ -196,8 +196,10 @@ Public Class DevicesNetForm
         DataGrid.Rows.Clear()
         For i = 0 To m_comDevs.Length - 1
             Dim comm As ComDev
-            ' A point whose App_Devs is Nothing is skipped before commcount is increased. Column 4
-            ' then matches the cmbComm entry number only when no earlier point is skipped.
+            ' commcount is increased before a point whose App_Devs is Nothing is skipped, so
+            ' column 4 matches the cmbComm entry number.
+            ' commcount is 1-based, so DataGrid_MouseClick subtracts 1 to get the cmbComm index.
+            commcount = commcount + 1
             If m_comDevs(i).App_Devs Is Nothing Then Continue For
             comm = m_serDevs(i).appCom
             If comm.IsOpen Then
@@ -210,8 +212,6 @@ Public Class DevicesNetForm
                 tpara = m_strUnkwon
             End If
             comm = Nothing
-            ' commcount is 1-based, so DataGrid_MouseClick subtracts 1 to get the cmbComm index.
-            commcount = commcount + 1
             For j = 0 To m_comDevs(i).App_Devs.Length - 1
                 Dim rowDev As Device = m_comDevs(i).App_Devs(j)
                 DataGrid.Rows.Add()
@@ -227,8 +227,8 @@ Public Class DevicesNetForm
             Next
         Next
         For i = 0 To m_netDevs.Length - 1
-            If m_netDevs(i).App_Devs Is Nothing Then Continue For
             commcount = commcount + 1
+            If m_netDevs(i).App_Devs Is Nothing Then Continue For
             For j = 0 To m_netDevs(i).App_Devs.Length - 1
                 Dim rowDev As Device = m_netDevs(i).App_Devs(j)
                 DataGrid.Rows.Add()
@@ -542,13 +542,15 @@ Public Class DevicesNetForm
             End If
             If x < 2 Then
 
-                ' Grows App_Devs by one and fills the new last slot. App_Devs must not be Nothing,
-                ' or .Length throws.
+                ' Grows App_Devs by one and fills the new last slot. A Nothing App_Devs is first
+                ' made an empty array so .Length can be read.
+                If m_comDevs(x).App_Devs Is Nothing Then ReDim m_comDevs(x).App_Devs(-1)
                 ReDim Preserve m_comDevs(x).App_Devs(m_comDevs(x).App_Devs.Length)
                 m_comDevs(x).App_Devs(m_comDevs(x).App_Devs.Length - 1) = New Device
                 m_comDevs(x).App_Devs(m_comDevs(x).App_Devs.Length - 1).ID = ID
                 m_isChanged = True
             Else
+                If m_netDevs(x - 2).App_Devs Is Nothing Then ReDim m_netDevs(x - 2).App_Devs(-1)
                 ReDim Preserve m_netDevs(x - 2).App_Devs(m_netDevs(x - 2).App_Devs.Length)
                 m_netDevs(x - 2).App_Devs(m_netDevs(x - 2).App_Devs.Length - 1) = New Device
                 m_netDevs(x - 2).App_Devs(m_netDevs(x - 2).App_Devs.Length - 1).ID = ID
@@ -584,7 +586,6 @@ Public Class DevicesNetForm
                 End If
             End If
         End If
-        m_isChanged = True
         Dev2TreeView()
     End Sub
     'Btncancel 取消按钮
@@ -651,6 +652,7 @@ Public Class DevicesNetForm
         '串口
         For i = 0 To m_serDevs.Length - 1
             adev = New DevLU(m_serDevs(i).appCom, 1)
+            If m_comDevs(i).App_Devs Is Nothing Then Continue For
             For j = 0 To m_comDevs(i).App_Devs.Length - 1
                 adev.IsNetComm = False
                 adev.SubAddr = m_comDevs(i).App_Devs(j).ID
@@ -702,6 +704,7 @@ Public Class DevicesNetForm
             ' If the connection fails, the Unknown reset never runs for that point. Its devices
             ' keep their earlier models and are not removed.
             If App_netComm.Connection Then
+                If m_netDevs(i).App_Devs Is Nothing Then Continue For
                 For j = 0 To m_netDevs(i).App_Devs.Length - 1
                     adev.SubAddr = m_netDevs(i).App_Devs(j).ID
                     m_netDevs(i).App_Devs(j).Model = DevLU.EnumDev.Unknown
@@ -736,6 +739,7 @@ Public Class DevicesNetForm
         Dim i As Integer, j As Integer
         ' The For bound is evaluated once, so after a removal the loop cannot safely continue.
         For i = 0 To m_netDevs.Length - 1
+            If m_netDevs(i).App_Devs Is Nothing Then Continue For
             For j = 0 To m_netDevs(i).App_Devs.Length - 1
                 With m_netDevs(i)
                     If .App_Devs(j).Model = DevLU.EnumDev.Unknown Then
@@ -751,6 +755,7 @@ Public Class DevicesNetForm
             Next
         Next
         For i = 0 To m_comDevs.Length - 1
+            If m_comDevs(i).App_Devs Is Nothing Then Continue For
             For j = 0 To m_comDevs(i).App_Devs.Length - 1
                 With m_comDevs(i)
                     If .App_Devs(j).Model = DevLU.EnumDev.Unknown Then
