@@ -74,7 +74,7 @@ Public Class LoginForm
 
         Me.Height = Me.Height - GroupBox1.Height - 5
         If loginName = "" Then
-            ComboBox1.SelectedIndex = 0
+            If ComboBox1.Items.Count > 0 Then ComboBox1.SelectedIndex = 0
         Else
             ComboBox1.Text = loginName
         End If
@@ -223,13 +223,17 @@ Public Class LoginForm
 
         st = "select * from userinfo where name ='" & Replace(ComboBox1.Text, "'", "''") & "'"
         db = AppSysDB.SQL(st, mBoolean)
-        If db.Tables(0).Rows(0).Item("ps").ToString = oldPassword.Text Then
+        If db.Tables(0).Rows.Count > 0 AndAlso db.Tables(0).Rows(0).Item("ps").ToString = oldPassword.Text Then
 
             If modPassword1.Text = modPassword2.Text Then
                 st = " UPDATE userinfo SET ps ="
-                st = st & " '" & Replace(modPassword2.Text.Trim, "'", "''") & "'"
+                st = st & " '" & Replace(modPassword2.Text, "'", "''") & "'"
                 st = st & " where name='" & Replace(ComboBox1.Text, "'", "''") & "'"
                 AppSysDB.SQL(st, mBoolean)
+                If Not mBoolean Then
+                    MessageBox.Show(AppSysDB.GetLastError, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Sub
+                End If
                 PasswordTextBox.Text = modPassword2.Text
                 Call btnReturn_Click(sender, e)
                 MessageBox.Show(GroupBox1.Text, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
