@@ -15,6 +15,10 @@ Public Class NetSetFrm
             Exit Sub
         End If
 
+        If m_thdScan IsNot Nothing AndAlso m_thdScan.IsAlive Then
+            Exit Sub
+        End If
+
         '先断开旧链接
         If App_netComm.isConnected Then
             App_netComm.DisConnetcion()
@@ -102,6 +106,7 @@ Public Class NetSetFrm
     Dim m_nPort As Integer
     Dim m_strIP3Seg As String
     Dim m_netDevs() As StructS2eDev
+    Dim m_devLock As New Object
     Private Sub ScanS2eThread()
         Dim strErr As String = ""
         Dim bNewDevs As Boolean = False
@@ -117,26 +122,28 @@ Public Class NetSetFrm
             App_netComm.Port = m_nPort
             scanProgressDisplay(App_netComm.IPAddr, 1)
             If App_netComm.Connection(strErr) Then
-                Dim bFind As Boolean = False
-                ' An address that is already listed only has its port updated. Only unseen
-                ' addresses are appended and enable saving.
-                For k As Integer = 0 To m_netDevs.Length - 1
-                    If m_netDevs(k).IpAddr = App_netComm.IPAddr Then
-                        m_netDevs(k).Port = App_netComm.Port
-                        bFind = True
-                        Exit For
+                SyncLock m_devLock
+                    Dim bFind As Boolean = False
+                    ' An address that is already listed only has its port updated. Only unseen
+                    ' addresses are appended and enable saving.
+                    For k As Integer = 0 To m_netDevs.Length - 1
+                        If m_netDevs(k).IpAddr = App_netComm.IPAddr Then
+                            m_netDevs(k).Port = App_netComm.Port
+                            bFind = True
+                            Exit For
+                        End If
+                    Next
+                    If bFind = False Then
+                        ' Growing by one: with Length 3 the new upper bound is 3, giving four
+                        ' elements.
+                        ReDim Preserve m_netDevs(m_netDevs.Length)
+                        m_netDevs(m_netDevs.Length - 1).IpAddr = App_netComm.IPAddr
+                        m_netDevs(m_netDevs.Length - 1).Port = App_netComm.Port
+                        m_netDevs(m_netDevs.Length - 1).App_Devs = New Device() {}
+                        bNewDevs = True
+                        scanProgressDisplay(bNewDevs.ToString(), 4)
                     End If
-                Next
-                If bFind = False Then
-                    ' Growing by one: with Length 3 the new upper bound is 3, giving four
-                    ' elements.
-                    ReDim Preserve m_netDevs(m_netDevs.Length)
-                    m_netDevs(m_netDevs.Length - 1).IpAddr = App_netComm.IPAddr
-                    m_netDevs(m_netDevs.Length - 1).Port = App_netComm.Port
-                    m_netDevs(m_netDevs.Length - 1).App_Devs = New Device() {}
-                    bNewDevs = True
-                    scanProgressDisplay(bNewDevs.ToString(), 4)
-                End If
+                End SyncLock
                 scanProgressDisplay(strErr, 3)
             Else
                 scanProgressDisplay(strErr, 2)
@@ -424,10 +431,12 @@ Public Class NetSetFrm
                 Exit Sub
             End If
         Next
-        ReDim Preserve m_netDevs(m_netDevs.Length)
-        m_netDevs(m_netDevs.Length - 1).IpAddr = txtIP.Text
-        m_netDevs(m_netDevs.Length - 1).Port = txtPort.Text
-        m_netDevs(m_netDevs.Length - 1).App_Devs = New Device() {}
+        SyncLock m_devLock
+            ReDim Preserve m_netDevs(m_netDevs.Length)
+            m_netDevs(m_netDevs.Length - 1).IpAddr = txtIP.Text
+            m_netDevs(m_netDevs.Length - 1).Port = txtPort.Text
+            m_netDevs(m_netDevs.Length - 1).App_Devs = New Device() {}
+        End SyncLock
 
         btnSaveXml.Enabled = True
         btnFresh_Click(sender, e)
@@ -435,6 +444,7 @@ Public Class NetSetFrm
 
     Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click
         Dim i As Integer
+        Dim j As Integer
         Dim nSel As Integer
 
         i = DataGrid.Rows.Count
@@ -445,8 +455,16 @@ Public Class NetSetFrm
                 ' The ID column is one-based, so subtracting one gives the m_netDevs index of the
                 ' selected row.
                 nSel = Val(DataGrid.Rows(i).Cells(0).Value) - 1
-                m_netDevs(nSel).IpAddr = txtIP.Text
-                m_netDevs(nSel).Port = txtPort.Text
+                For j = 0 To DataGrid.Rows.Count - 1 Step 1
+                    If j <> i AndAlso DataGrid.Rows(j).Cells(1).Value = txtIP.Text Then
+                        MsgBox(m_ErrReName, MsgBoxStyle.Exclamation)
+                        Exit Sub
+                    End If
+                Next
+                SyncLock m_devLock
+                    m_netDevs(nSel).IpAddr = txtIP.Text
+                    m_netDevs(nSel).Port = txtPort.Text
+                End SyncLock
 
                 btnSaveXml.Enabled = True
                 btnFresh_Click(sender, e)
@@ -472,8 +490,10 @@ Public Class NetSetFrm
                     ' by one, so entries after a delete are no longer in their old order. Row IDs
                     ' are rebuilt by the refresh that follows. For example, deleting ID 2 of 4
                     ' puts the old ID 4 at ID 2.
-                    m_netDevs(nCurrRow) = m_netDevs(m_netDevs.Length - 1)
-                    ReDim Preserve m_netDevs(m_netDevs.Length - 2)
+                    SyncLock m_devLock
+                        m_netDevs(nCurrRow) = m_netDevs(m_netDevs.Length - 1)
+                        ReDim Preserve m_netDevs(m_netDevs.Length - 2)
+                    End SyncLock
                     btnSaveXml.Enabled = True
                     btnFresh_Click(sender, e)
                 End If
