@@ -93,7 +93,7 @@ Public Class PrintForm
         SaveFileDialog1.FileName = sFile
         If Me.SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
-            Me.memoryImage.Save(Me.SaveFileDialog1.FileName)
+            Me.memoryImage.Save(Me.SaveFileDialog1.FileName, ImageFormat.Bmp)
         End If
     End Sub
 
