@@ -436,19 +436,19 @@ Module Sys
         End If
 
         If bApp_Devs Then
-            Try
-                For i = 0 To comDevs.Length - 1
-                    ' An open port is closed first so Open applies the new settings. One exception
-                    ' ends the loop silently, leaving later ports closed.
+            For i = 0 To comDevs.Length - 1
+                Try
+                    ' An open port is closed first so Open applies the new settings. A port that
+                    ' fails to open is skipped, and the remaining ports are still opened.
                     If comDevs(i).appCom.IsOpen Then
                         comDevs(i).appCom.Close()
                     End If
 
                     comDevs(i).appCom.Open()
-                Next
-            Catch ex As Exception
+                Catch ex As Exception
 
-            End Try
+                End Try
+            Next
         End If
 
     End Sub
@@ -1506,12 +1506,15 @@ Module Sys
 
             Com.Connection.Open()
             Com.ExecuteNonQuery()
-            Com.Connection.Close()
-
-            AppSysDB.Connect("<db-password>")
 
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
+        Finally
+            Com.Connection.Close()
+            Com.Dispose()
+            Con.Dispose()
+
+            AppSysDB.Connect("<db-password>")
         End Try
 
         stream.Close()
@@ -1526,7 +1529,7 @@ Module Sys
 
         nStartTime = Environment.TickCount
 
-        While (Environment.TickCount < nStartTime + m_nSleepTime)
+        While (((CLng(Environment.TickCount) - nStartTime) And &HFFFFFFFFL) < m_nSleepTime)
 
             Threading.Thread.Sleep(1)
             Application.DoEvents()
