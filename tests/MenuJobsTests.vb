@@ -103,8 +103,11 @@ Public Class MenuJobsTests
             form.txtPwd2.Text = "op"
             form.btnAdd.PerformClick()
             Assert.Equal("op1|op|False|False|True", User("op1"))
-            Assert.Equal(1, CType(form.DataGrid.DataSource, DataTable).Rows.Count)
+            Assert.Equal({"op1|"}, CType(form.DataGrid.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("name") & "|" & r("ps")))
 
+            ' An update with the password boxes left blank keeps the password.
+            form.txtPwd.Text = ""
+            form.txtPwd2.Text = ""
             form.Opt2.Checked = True
             form.btnUpdate.PerformClick()
             Assert.Equal("op1|op|False|True|False", User("op1"))

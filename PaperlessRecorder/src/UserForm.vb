@@ -162,7 +162,7 @@ Public Class UserForm
 
         Dim sqlstr As New System.Text.StringBuilder
         Dim IsOpen As Boolean
-        sqlstr.Append("select * from userinfo where name<>""Admin""")
+        sqlstr.Append("select name, '' as ps, power0, power1, power2 from userinfo where name<>""Admin""")
 
         ds = Sys.AppSysDB.SQL(sqlstr.ToString, IsOpen)
 
@@ -258,8 +258,11 @@ Public Class UserForm
             MsgBox(Me.m_ErrPwd2)
             Exit Sub
         End If
-        sqlstr = "Update userinfo SET ps ='" + Me.txtPwd.Text.Replace("'", "''") + "', " _
-                 + "power0 =" + Me.Opt1.Checked.ToString
+        sqlstr = "Update userinfo SET "
+        If Me.txtPwd.Text <> "" Then
+            sqlstr = sqlstr + "ps ='" + Me.txtPwd.Text.Replace("'", "''") + "', "
+        End If
+        sqlstr = sqlstr + "power0 =" + Me.Opt1.Checked.ToString
         sqlstr = sqlstr + ", power1 =" + Me.Opt2.Checked.ToString
         sqlstr = sqlstr + ", power2 =" + Me.Opt3.Checked.ToString
         sqlstr = sqlstr + " where name= '" + Me.txtUserName.Text.Replace("'", "''") + "'"
