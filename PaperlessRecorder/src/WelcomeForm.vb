@@ -71,7 +71,9 @@ Public Class WelcomeForm
             AppSysDB.SetFileName("SysData.mdb")
             AppSysDB.SetPassword("<DB_PASSWORD>", "<DB_PASSWORD>")
             If AppSysDB.Connect("<DB_PASSWORD>") <> DBEngine.ErrType.ErrSuccess Then
-                MsgBox(Application.StartupPath + "SysData.mdb" + AppSysDB.GetLastError())
+                MsgBox(System.IO.Path.Combine(Application.StartupPath, "SysData.mdb") + vbCrLf + AppSysDB.GetLastError())
+                Me.Close()
+                Exit Sub
             End If
 
             Call sysGetNetDevs(m_s2eDevs, True)
