@@ -314,7 +314,7 @@ Partial Public Class newChanPara
         ds = Sys.App_DB.SQL(strSQL, IsOk)
         If IsOk Then
             ' td is assigned only when exactly one row comes back. Otherwise the caller's table is
-            ' left as it was.
+            ' left as it was and False is returned.
             If ds.Tables(0).Rows.Count = 1 Then
                 td = ds.Tables(0)
                 If td Is Nothing Then
@@ -324,6 +324,8 @@ Partial Public Class newChanPara
                 If td.Rows.Count <> 1 Then
                     IsOk = False
                 End If
+            Else
+                IsOk = False
             End If
         End If
         Return IsOk
