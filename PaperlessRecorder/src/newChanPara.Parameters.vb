@@ -314,10 +314,9 @@ Partial Public Class newChanPara
                 Case DevLU.EnumBoard.LU906
                     m_DevLU.Read960_906MV(ChanID, 1, PIDs)
                 Case DevLU.EnumBoard.LU50
-                    ' '/' is floating division, so odd channel IDs give .5. ChanID 5 gives 2.5,
-                    ' and any Integer conversion rounds that to 2 (half to even), while ChanID 3
-                    ' gives 1.5 and rounds to 2 as well.
-                    m_DevLU.Read50TPFD(ChanID / 2, 1, pF)
+                    ' '\' is integer division, so each pair of channel IDs shares one index.
+                    ' ChanID 4 and 5 both give 2, while ChanID 3 gives 1.
+                    m_DevLU.Read50TPFD(ChanID \ 2, 1, pF)
                 Case DevLU.EnumBoard.LU960
                     m_DevLU.Read960_906MV(ChanID, 1, PIDs)
                     m_DevLU.Read960RunTime(ChanID, 1, RunTimeBuffer)
