@@ -143,7 +143,9 @@ Partial Public Class newChanPara
                 End If
                 wr(3) = tmp And &HFF : wr(2) = (tmp >> 8) And &HFF
             Case 11
-                wr(1) = CmbPoint.SelectedIndex
+                If CmbPoint.SelectedIndex >= 0 Then
+                    wr(1) = CmbPoint.SelectedIndex
+                End If
                 wr(0) = numDFilter.Text
 
                 If CmbCtrModel.SelectedIndex >= 0 Then
