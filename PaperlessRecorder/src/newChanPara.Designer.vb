@@ -496,7 +496,7 @@ Partial Class newChanPara
         Me.numCtrlCyc.Location = New System.Drawing.Point(112, 19)
         Me.numCtrlCyc.Margin = New System.Windows.Forms.Padding(5)
         Me.numCtrlCyc.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
-        Me.numCtrlCyc.Minimum = New Decimal(New Integer() {9999, 0, 0, -2147483648})
+        Me.numCtrlCyc.Minimum = New Decimal(New Integer() {0, 0, 0, 0})
         Me.numCtrlCyc.Name = "numCtrlCyc"
         Me.numCtrlCyc.Size = New System.Drawing.Size(107, 21)
         Me.numCtrlCyc.TabIndex = 20
