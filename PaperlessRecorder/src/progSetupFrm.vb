@@ -133,6 +133,7 @@ Public Class progSetupFrm
         Dim nGroup As Integer
         Dim ret(39) As Short
         Dim tmpValue(1) As Short
+        Dim nRead As Integer = 20
 
         If m_selectChan < 0 Then Exit Sub
         If isNetComm Then
@@ -168,8 +169,9 @@ Public Class progSetupFrm
             Else
 
                 MsgBox("读取第" & (nGroup * 20 + i).ToString & "程序段时失败！", MsgBoxStyle.Exclamation, "出错了")
-                ' After a failed read, the later entries of ret stay 0 and are still copied into
+                ' After a failed read, the later entries of ret stay 0 and are not copied into
                 ' the controls below.
+                nRead = i
                 Exit For
             End If
             Sys.sysDoevennts(1000)
@@ -178,7 +180,7 @@ Public Class progSetupFrm
             '根据实际情况更新其数值
             If ret.Length = 40 Then
                 Dim n As Integer = 0
-                For i = 0 To 19
+                For i = 0 To nRead - 1
                     ' A value outside -999..9999 makes the NumericUpDown throw. The Catch then
                     ' reports it, and segments after that one keep their old values.
                     m_timeNum(i + nGroup * 20).Value = ret(n)
@@ -302,7 +304,7 @@ Public Class progSetupFrm
         ' A combo with no selection gives -1, and the index can be negative. The range check below
         ' guards the array access.
         nSeg = cmb960Seg.SelectedIndex + cmb960SegGroup.SelectedIndex * 20
-        If nSeg > -1 AndAlso nSeg < m_timeNum.Length Then
+        If cmb960Seg.SelectedIndex > -1 AndAlso nSeg > -1 AndAlso nSeg < m_timeNum.Length Then
             m_timeNum(nSeg).Focus()
             ' The original colour is kept so the red highlight can be undone.
             tempColor = m_timeNum(nSeg).BackColor
