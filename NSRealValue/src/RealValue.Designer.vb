@@ -438,7 +438,7 @@ Partial Class RealValue
         Me.LblCtrType.Name = "LblCtrType"
         Me.LblCtrType.Size = New System.Drawing.Size(69, 14)
         Me.LblCtrType.TabIndex = 8
-        Me.LblCtrType.Text = "Unit"
+        Me.LblCtrType.Text = "CtrType"
         Me.LblCtrType.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'Panel7
