@@ -512,7 +512,7 @@ Public Class RealCurve
         RectBrush.Dispose()
     End Sub
 #End Region
-#Region "Get_ Funtion"
+#Region "Get Functions"
     ''' <summary>
     ''' The returned bitmap is disposed and replaced on the next repaint or clear, so a caller that
     ''' keeps it must copy it.

@@ -10,7 +10,7 @@ Public Class DevicesNetForm
     Private m_strAddr As String
     Private m_strModel As String
     Private m_strSerName As String = "串口通讯"
-    Private m_strUnkwon As String = "未知参数"
+    Private m_strUnknown As String = "未知参数"
     Private m_strAddrReply As String = "子机地址冲突，请选择其他地址。"
     ''' <summary>
     ''' m_comDevs(i) and m_serDevs(i) describe the same serial port by index. Serial code reads port
@@ -28,7 +28,7 @@ Public Class DevicesNetForm
             m_isChanged = False
 
             ' 删除未知设备
-            DeleteUnkownDev()
+            DeleteUnknownDev()
             sysSetNetDevs(m_netDevs)
             sysSetComDevs(m_comDevs)
             ' Every open port is closed before sysGetComDevs reloads m_serDevs with True.
@@ -98,7 +98,7 @@ Public Class DevicesNetForm
                                   ", " & m_serDevs(i).appCom.Parity.ToString & ")")
                 Else
                     ' A closed port is still listed, so the indexes of later entries do not shift.
-                    cmbComm.Items.Add(m_strSerName & (i + 1).ToString & " (" & m_strUnkwon & ")")
+                    cmbComm.Items.Add(m_strSerName & (i + 1).ToString & " (" & m_strUnknown & ")")
                 End If
             Next
 
@@ -209,7 +209,7 @@ Public Class DevicesNetForm
                 tpara = tpara & "," & comm.DataBits.ToString
                 tpara = tpara & "," & comm.StopBits.ToString
             Else
-                tpara = m_strUnkwon
+                tpara = m_strUnknown
             End If
             comm = Nothing
             For j = 0 To m_comDevs(i).App_Devs.Length - 1
@@ -292,7 +292,7 @@ Public Class DevicesNetForm
                 .AppendNode("DevicesForm", "SerUnkown", str)
                 .Save()
             End If
-            m_strUnkwon = str
+            m_strUnknown = str
 
             '----------------------
             '"设备参数"
@@ -502,7 +502,7 @@ Public Class DevicesNetForm
         Btnaddress.Tag = BtnChang.Tag
     End Sub
     'id 是否重复
-    Private Function IsAddrReply(ByVal addr As Integer) As Boolean
+    Private Function IsAddrUsed(ByVal addr As Integer) As Boolean
         Dim i As Integer
         Dim j As Integer
         For i = 0 To m_comDevs.Length - 1
@@ -536,7 +536,7 @@ Public Class DevicesNetForm
         If ID = 0 Then Exit Sub
         If Btnaddress.Tag.ToString = "a" Then
             '添加子机
-            If IsAddrReply(ID) Then
+            If IsAddrUsed(ID) Then
                 MsgBox(m_strAddrReply)
                 Exit Sub
             End If
@@ -567,7 +567,7 @@ Public Class DevicesNetForm
                 ' count as a conflict with itself. Addresses start at 1, so 0 never matches. On
                 ' conflict the old address is put back.
                 m_comDevs(x).App_Devs(devIndex).ID = 0
-                If IsAddrReply(ID) Then
+                If IsAddrUsed(ID) Then
                     m_comDevs(x).App_Devs(devIndex).ID = oldID
                     MsgBox(m_strAddrReply)
                 Else
@@ -577,7 +577,7 @@ Public Class DevicesNetForm
             Else
                 oldID = m_netDevs(x - 2).App_Devs(devIndex).ID
                 m_netDevs(x - 2).App_Devs(devIndex).ID = 0
-                If IsAddrReply(ID) Then
+                If IsAddrUsed(ID) Then
                     m_netDevs(x - 2).App_Devs(devIndex).ID = oldID
                     MsgBox(m_strAddrReply)
                 Else
@@ -657,7 +657,7 @@ Public Class DevicesNetForm
                 adev.IsNetComm = False
                 adev.SubAddr = m_comDevs(i).App_Devs(j).ID
                 ' The model is reset first, so a device that answers neither handshake stays
-                ' Unknown and DeleteUnkownDev removes it.
+                ' Unknown and DeleteUnknownDev removes it.
                 m_comDevs(i).App_Devs(j).Model = DevLU.EnumDev.Unknown
                 tmp = m_serDevs(i).appCom.BaudRate
                 ' Slower baud rates get longer waits. For example, 1200 gets 2000 and 9600 gets
@@ -689,7 +689,7 @@ Public Class DevicesNetForm
                 If ProgressBar1.Value < ProgressBar1.Maximum Then
                     ProgressBar1.Value += 1
                 End If
-                sysDoevennts(10)
+                sysDoEvents(10)
             Next
         Next
 
@@ -721,21 +721,21 @@ Public Class DevicesNetForm
                     If ProgressBar1.Value < ProgressBar1.Maximum Then
                         ProgressBar1.Value += 1
                     End If
-                    sysDoevennts(10)
+                    sysDoEvents(10)
                 Next
             End If
         Next
 
         m_isChanged = True
         ' 删除未知设备
-        DeleteUnkownDev()
+        DeleteUnknownDev()
         Dev2TreeView()
         Me.Cursor = Cursors.Default
         BtnScan.Enabled = True
         ProgressBar1.Visible = False
     End Sub
     '删除未知设备
-    Private Sub DeleteUnkownDev()
+    Private Sub DeleteUnknownDev()
         Dim i As Integer, j As Integer
         ' The For bound is evaluated once, so after a removal the loop cannot safely continue.
         For i = 0 To m_netDevs.Length - 1

@@ -6,11 +6,11 @@ Public Class NetSetFrm
     Dim m_ErrReName As String = "IP地址不能重复"
 
     Private Sub btn_ConnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_ConnClose.Click
-        If Not IsCorrenctIP(txtIP.Text) Then
+        If Not IsCorrectIP(txtIP.Text) Then
             MsgBox(m_errIPmsg, MsgBoxStyle.Exclamation)
             Exit Sub
         End If
-        If Not IsCorrenctPort(txtPort.Text) Then
+        If Not IsCorrectPort(txtPort.Text) Then
             MsgBox(m_errPortmsg, MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -53,15 +53,15 @@ Public Class NetSetFrm
             Exit Sub
         End If
 
-        If Not IsCorrenctIP(txtStIP.Text) Then
+        If Not IsCorrectIP(txtStIP.Text) Then
             MsgBox(m_errIPmsg, MsgBoxStyle.Exclamation)
             Exit Sub
         End If
-        If Not IsCorrenctIP(txtEndIp.Text) Then
+        If Not IsCorrectIP(txtEndIp.Text) Then
             MsgBox(m_errIPmsg, MsgBoxStyle.Exclamation)
             Exit Sub
         End If
-        If Not IsCorrenctPort(txtSegPort.Text) Then
+        If Not IsCorrectPort(txtSegPort.Text) Then
             MsgBox(m_errPortmsg, MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -210,7 +210,7 @@ Public Class NetSetFrm
         End If
     End Sub
 
-    Private Function IsCorrenctIP(ByVal ip As String) As Boolean
+    Private Function IsCorrectIP(ByVal ip As String) As Boolean
         ' Returns True only for exactly four dot-separated parts, each parsing to 0 through 255.
         ' Non-numeric parts fall into the Catch and give False.
         Dim strs(4) As String
@@ -252,7 +252,7 @@ Public Class NetSetFrm
         Return nRet
     End Function
 
-    Private Function IsCorrenctPort(ByVal port As String) As Boolean
+    Private Function IsCorrectPort(ByVal port As String) As Boolean
         ' Only text parsing to an integer above zero passes. Zero, negatives and non-numeric text
         ' return False.
         Try

@@ -154,7 +154,7 @@ Public Class PollingForm
                         If ProgressBar1.Value < ProgressBar1.Maximum Then
                             ProgressBar1.Value += 1
                         End If
-                        sysDoevennts(500)
+                        sysDoEvents(500)
                     Next
                 Next
             Else
@@ -240,7 +240,7 @@ Public Class PollingForm
                         If ProgressBar1.Value < ProgressBar1.Maximum Then
                             ProgressBar1.Value += 1
                         End If
-                        sysDoevennts(500)
+                        sysDoEvents(500)
                     Next
                 Next
             End If
@@ -344,7 +344,7 @@ Public Class PollingForm
                     Exit Do
 
                 Else
-                    sysDoevennts(1000)
+                    sysDoEvents(1000)
                 End If
             Else
                 If m_DevLU.ReadChansParam(IndexChannel, NParam) Then
@@ -387,7 +387,7 @@ Public Class PollingForm
                     SaveParaToDbFile(m_Dev, NParam, mvOut(0), runTime(0), runTime(1), lu50Values(0), lu50Values(1), lu50Values(2), lu50Values(3), chanNames(0))
                     Exit Do
                 Else
-                    sysDoevennts(1000)
+                    sysDoEvents(1000)
                 End If
             End If
             RunNum = RunNum + 1

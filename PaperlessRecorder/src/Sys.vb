@@ -1524,7 +1524,7 @@ Module Sys
     ''' Waits about m_nSleepTime milliseconds while pumping window messages. Event handlers,
     ''' re-entrant ones included, can run during the wait.
     ''' </summary>
-    Public Sub sysDoevennts(ByVal m_nSleepTime As Integer)
+    Public Sub sysDoEvents(ByVal m_nSleepTime As Integer)
         Dim nStartTime As Integer
 
         nStartTime = Environment.TickCount

@@ -174,7 +174,7 @@ Public Class progSetupFrm
                 nRead = i
                 Exit For
             End If
-            Sys.sysDoevennts(1000)
+            Sys.sysDoEvents(1000)
         Next
         Try
             '根据实际情况更新其数值
@@ -310,7 +310,7 @@ Public Class progSetupFrm
             tempColor = m_timeNum(nSeg).BackColor
             m_timeNum(nSeg).BackColor = Color.Red
 
-            sysDoevennts(3000)
+            sysDoEvents(3000)
             m_timeNum(nSeg).BackColor = tempColor
         End If
     End Sub
