@@ -638,10 +638,10 @@ Public Class HisCurve
         Dim Point(4) As Point '声明计算用的点坐标数组
         Dim PicHeight As Integer = PicStaff.Height        '取得PicStaff控件的Height
         Dim PicWidth As Integer = PicStaff.Width          '取得PicStaff控件的Width
+
+        If Single.IsNaN(Value) Then Exit Sub
         Dim font As New System.Drawing.Font("Microsoft Sans Serif", 10, _
                                   System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point)
-
-        If Single.IsNaN(Value) Then font.Dispose() : Exit Sub
         ' Curve sets m_BackgroundOnly True before its channel loop, and this line sets it back to
         ' False for each marker drawn. Later repaints therefore keep drawing curves only if at
         ' least one marker was placed.
