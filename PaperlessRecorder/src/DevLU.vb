@@ -136,7 +136,7 @@ Public Class DevLU
     ''' </summary>
     Private Sub sys_Sleep()
         Dim a As Long = timeGetTime
-        While timeGetTime < (a + sleepTime)
+        While ((timeGetTime - a) And &HFFFFFFFFL) < sleepTime
             Application.DoEvents()
             System.Threading.Thread.Sleep(1)
         End While
