@@ -148,6 +148,29 @@ Public Class ChannelParamTests
     End Sub
 
     <Fact>
+    Public Sub OldModel_LU50Channel_ReadJoinsTheQuotaWords_AndCopySendsTheSourcesOwnRegisters()
+        Open("1:LU3000")
+        Dim dev As DeviceStandIn.Device = Server.Device(1)
+        Dim src As Integer = dev.OldRecord(2), dest As Integer = dev.OldRecord(3)
+        ' CHAN03 and CHAN04 on an LU50 board (the low byte of a record's first register); CHAN03's point register is 2.
+        dev.Regs(src) = CUShort(dev.Regs(src) And &HFF00 Or 5)
+        dev.Regs(dest) = CUShort(dev.Regs(dest) And &HFF00 Or 5)
+        dev.Regs(src + 22) = &H102US
+        ChooseOld(0, "CHAN04")
+        Form.Btn1.PerformClick()
+        CType(Form.chPanel.Controls("CHAN03"), RadioButton).Checked = True
+        Form.Btn1.PerformClick()
+        ' The quota is the alarm words joined, the first (100) its low half and the second (900) its high half.
+        Dim ok As Boolean
+        Assert.Equal(100 + 900 * 65536.0F, CSng(Sys.App_DB.SQL("select Quota from [Para-LU3000-1] where CHAN=""CHAN03""", ok).Tables(0).Rows(0)(0)))
+
+        Form.CmbDec.SelectedItem = "CHAN04"
+        Form.BtnCopyChannel.PerformClick()
+        Assert.Empty(Answers.Messages)
+        Assert.Equal(Regs(1, src + 1, 25), Regs(1, dest + 1, 25))
+    End Sub
+
+    <Fact>
     Public Sub Write_ByAUserWhoIsNotSuper_IsRefusedOnBothForms_AndSendsNothing()
         Open("1:LU3000", "2:LU3200")
         ChooseOld(0, "CHAN03")

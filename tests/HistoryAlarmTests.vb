@@ -11,7 +11,7 @@ Public Class HistoryAlarmTests
 
     ''' <summary>
     ''' A program folder whose now.mdb holds LU3000-1's tables (Sys.CreateDev*Table), two channels on an LU901 board
-    ''' (unit 0, ℃) saved as PollingForm saves them, and a row a minute from T0-5 to T0+15 (stored newest first):
+    ''' (unit 0, ℃; tags TagA0 and none) saved as PollingForm saves them, and a row a minute from T0-5 to T0+15 (stored newest first):
     ''' PV01 = 10*m, PV02 = 0 but null (a NaN reading) at m = 3, alarms "H" on PV01 from m = 8, "No" elsewhere.
     ''' Returns the data file's path.
     ''' </summary>
@@ -24,7 +24,7 @@ Public Class HistoryAlarmTests
         Dim dev As New Device With {.Model = DevLU.EnumDev.LU3000, .ID = 1}
         For ch As Integer = 0 To 1
             Dim para As New DevLU.StructParam With {.P0_CHANID = ch, .P1_ControlBoard = DevLU.EnumBoard.LU901, .P4_ProjUnit = "0", .Po_ShowUpRang = 200, .Pp_ShowDownRang = -100}
-            Sys.SaveParaToDbFile(dev, para, 0, 0, 0, 0, 0, 0, 0, "TagA" & ch.ToString)
+            Sys.SaveParaToDbFile(dev, para, 0, 0, 0, 0, 0, 0, 0, If(ch = 0, "TagA0", ""))
         Next
         For m As Integer = 15 To -5 Step -1
             Dim t As String = "'" & T0.AddMinutes(m).ToString & "'"
@@ -54,7 +54,8 @@ Public Class HistoryAlarmTests
             his.BtnQuery.PerformClick()
             Dim grid As DataTable = CType(his.DataGrid.DataSource, DataTable)
             Assert.Equal(Enumerable.Range(0, 11).ToArray(), Minutes(grid.Rows))
-            Assert.Equal({"RecordTime", "TagA0", "TagA1"}, grid.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).ToArray())
+            ' A channel without a tag is named by its key.
+            Assert.Equal({"RecordTime", "TagA0", "CH_02"}, grid.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).ToArray())
             Assert.Equal(70.0F, CSng(grid.Rows(7)(1)))
 
             ' The curve over the same 10 minutes from the same start.
@@ -70,6 +71,16 @@ Public Class HistoryAlarmTests
             ' A null reading is a gap (NaN) in the curve.
             Assert.True(Single.IsNaN(CType(points(1), Single())(3)))
             Assert.Empty(answer.Messages)
+
+            ' Choosing the program's own data file, then another, leaves the program's connection open.
+            Dim file As String = answer.FileName
+            answer.FileName = Sys.App_DB.GetPath & "\" & Sys.App_DB.GetFileName
+            his.BtnSelFile.PerformClick()
+            answer.FileName = file
+            his.BtnSelFile.PerformClick()
+            Dim ok As Boolean
+            Sys.App_DB.SQL("select count(*) from [LU3000-1]", ok)
+            Assert.True(ok, Sys.App_DB.GetLastError)
         End Using
     End Sub
 

@@ -101,8 +101,8 @@ Public Class LibraryTests
             Assert.False(second.Visible)
             Assert.Same(second, view.GetForm(1))
 
-            ' An id with no slot changes nothing.
-            view.Raise(7)
+            ' An id with no slot gives its caller the lookup's error.
+            Assert.Throws(Of ArgumentOutOfRangeException)(Sub() view.Raise(7))
             Assert.Same(first, view.VisibleForm())
         End Using
     End Sub

@@ -152,4 +152,44 @@ Public Class RealTimeTests
             form.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub DataView_ShowsEachCardInItsBoardsLayout_AlignedToItsWidth_AndNewParametersDisposeTheOldCards()
+        Dim dev As New Device With {.Model = DevLU.EnumDev.LU1000, .ID = 1}
+        dev.AddChannels(2)
+        dev.SetChannel(0, New Device.ChannelType With {.ch = 1, .Board = DevLU.EnumBoard.LU901, .UpRang = 100, .Unit = "", .Tag = "", .Alarm = "No", .Data = Single.NaN})
+        dev.SetChannel(1, New Device.ChannelType With {.ch = 2, .Board = DevLU.EnumBoard.LU50, .UpRang = 100, .Unit = "", .Tag = "", .Alarm = "No", .Data = Single.NaN})
+        Dim form As New RealForm
+        form.Create(dev)
+        form.Show()
+        Try
+            form.BtnData.PerformClick()
+            Dim cards() As Control = form.DataPanel.Controls.Cast(Of Control).Concat(form.PanelInfo.Controls.Cast(Of Control)).ToArray()
+            Dim part As Func(Of Integer, String, Control) = Function(card, name) cards(card).Controls.Find(name, True)(0)
+            ' The LU901 card has the bottom strip and no LU50 reading strip.
+            Assert.Equal({True, False}, {part(0, "Panel2").Visible, part(0, "Panel3").Visible})
+            ' The LU50 card's readings stay right-aligned in their strip when the card gets wider.
+            Assert.True(part(1, "Panel3").Visible)
+            cards(1).Width += 40
+            Assert.Equal(part(1, "Panel3").Width - 5, part(1, "Press").Right)
+
+            form.UpDatePara()
+            Assert.True(cards.All(Function(c) c.IsDisposed))
+        Finally
+            form.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Play_OnA64ChannelDevice_StoresItsChannelsOnBothSidesOfThe32ChannelBlocks()
+        SetUpDevices("1:LU5200")
+        ' Channels 1 to 3 and 33, the first channel of the second block.
+        Dim ok As Boolean
+        Sys.App_DB.SQL("delete * from [Para-LU5200-1] where CHAN not in (""CHAN01"",""CHAN02"",""CHAN03"",""CHAN33"")", ok)
+        Assert.True(ok)
+        Sys.GetPara()
+        Play()
+
+        NewestRow("LU5200-1", "PV01 is not null and PV33 is not null")
+    End Sub
 End Class

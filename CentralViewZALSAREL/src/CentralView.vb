@@ -75,8 +75,8 @@ Public Class CentralView : Inherits System.Windows.Forms.UserControl
         Dim smf As stcFrame
         Dim e As Exception
 
-        ' An unregistered ID makes Item throw, and the empty Catch below drops that exception
-        ' silently.
+        ' An unregistered ID makes Item throw, and the Catch below passes that exception on to the
+        ' caller.
         Try
             If (True = (-1 <> nNowID)) And (nNowID <> id) Then
                 smf = arFrames.Item(Indexof(nNowID))
@@ -89,6 +89,7 @@ Public Class CentralView : Inherits System.Windows.Forms.UserControl
                 fmNow = smf.pFrame
             End If
         Catch e
+            Throw
         End Try
     End Sub
     '返回一个索引

@@ -28,9 +28,10 @@ Public Class RealValue
 
         LblDensity.Left = 0
         Density.Left = LblDensity.Left + LblDensity.Width
-        Press.Left = Panel3.Width - Press.Width - RightMargin
+        ' Panel3 takes Panel2's size below, so Press and Freq are aligned to Panel2's new width.
+        Press.Left = Panel2.Width - Press.Width - RightMargin
         LblPress.Left = Press.Left - LblPress.Width
-        Freq.Left = Panel3.Width - Freq.Width - RightMargin
+        Freq.Left = Panel2.Width - Freq.Width - RightMargin
         LblFreq.Left = Freq.Left - LblFreq.Width
         LblTemp.Left = 0
         Temp.Left = LblTemp.Left + LblTemp.Width
@@ -488,6 +489,7 @@ Public Class RealValue
             Case "906"
                 Vis906(True)
             Case "901", "921", "926"
+                Vis901(True)
             Case "962"
                 Vis901(True)
             Case "50"

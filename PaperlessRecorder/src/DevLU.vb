@@ -1342,8 +1342,8 @@ Public Class DevLU
         param.P1_ControlBoard = CType(myByte(4), EnumBoard)
 
         If param.P1_ControlBoard = EnumBoard.LU50 Then
-            ' For an LU50 board this writes into the caller's array, and ChanCopyParam later sends
-            ' that array on. It also makes Pt_PositAndNeg 1 and the final scale 10.
+            ' For an LU50 board this writes into the caller's array (ChanCopyParam passes a copy). It
+            ' also makes Pt_PositAndNeg 1 and the final scale 10.
             myByte(48) = 1
         Else
             ' 10 ^ byte48 is stored in an Integer, so a byte of 10 or more overflows and the parse
@@ -1391,7 +1391,8 @@ Public Class DevLU
             param.Pg_LowAlarm = ReInt(myByte(29), myByte(30)) / (10 ^ val32)
             param.Ph_UpAlarm = ReInt(myByte(31), myByte(32)) / (10 ^ val32)
 
-            param.R2_RationFilling = ((myByte(29) * 256 + myByte(30) + ((myByte(31) * 256 + myByte(32)))) << 16) / (10 ^ val32)
+            ' The quota is 32 bits: the word in bytes 29-30 is its low half, bytes 31-32 its high half.
+            param.R2_RationFilling = ((myByte(29) * 256 + myByte(30)) + ((myByte(31) * 256 + myByte(32)) << 16)) / (10 ^ val32)
 
 
             param.Po_ShowUpRang = ReInt(myByte(39), myByte(40)) / bval
@@ -1493,9 +1494,9 @@ Public Class DevLU
 
         If ser = 57 Then
             If backCRC16(myPacket, 0, myPacket.Length) = False Then Exit Function
-            ' Runs before the copy. For an LU50 board it sets byte 48 to 1, and that 1 is what the
-            ' target receives.
-            ByteToParam(objectChan, myPacket, param)
+            ' Decodes a copy: for an LU50 board ByteToParam sets byte 48 to 1, and the target still
+            ' receives the source's own byte.
+            ByteToParam(objectChan, CType(myPacket.Clone, Byte()), param)
             ReDim myObjPacket(51)
             tempCount = 0
             For tempCount = 0 To 51

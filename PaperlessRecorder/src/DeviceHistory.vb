@@ -601,7 +601,8 @@ Public Class DeviceHistory
             ' On cancel the last chosen file is loaded again.
             m_File = m_PreFile
         End If
-        If Not m_DB Is Nothing Then m_DB.Disconnect()
+        ' The shared Sys.App_DB engine stays connected for the rest of the program.
+        If Not m_DB Is Nothing AndAlso m_DB IsNot Sys.App_DB Then m_DB.Disconnect()
         m_DB = Nothing
         ' The application's own database reuses the shared Sys.App_DB engine instead of opening a
         ' second engine on the same file.
@@ -1099,12 +1100,12 @@ Public Class DeviceHistory
         Dim m_strchan As String = ""
         For i = 0 To PanelDataInfo.Controls.Count - 1
             With DirectCast(PanelDataInfo.Controls(i), NS_DataInfo.DataInfo)
-                m_strchan = m_strchan & "," & .Name.Replace("CH_", "PV") & " as " & .Tag.ToString
+                m_strchan = m_strchan & "," & .Name.Replace("CH_", "PV") & " as " & If(.Tag.ToString = "", .Name, .Tag.ToString)
             End With
         Next
-        ' Data info keys such as "CH_3" become column "PV3", aliased with the channel tag. The
-        ' query returns at most 5000 rows. Dates are written as # literals in a fixed yyyy/MM/dd
-        ' HH:mm:ss format.
+        ' Data info keys such as "CH_3" become column "PV3", aliased with the channel tag, or with
+        ' the key when the tag is empty. The query returns at most 5000 rows. Dates are written as
+        ' # literals in a fixed yyyy/MM/dd HH:mm:ss format.
         strCmd = "select TOP 5000 RecordTime" & m_strchan & " from [" & CmbDev.Text & "-" & CmbID.Text & "] where RecordTime between #" & Format(STime, "yyyy/MM/dd HH:mm:ss") & "# and #" & Format(ETime, "yyyy/MM/dd HH:mm:ss") & "# order by RecordTime"
 
         Dim ok As Boolean
@@ -1443,7 +1444,7 @@ Public Class DeviceHistory
             CmdStr = CmdStr.Substring(0, CmdStr.Length - 3)
             CmdStr &= ") and "
         End If
-        CmdStr &= "RecordTime between #" & StartDT.Value & "# and #" & EndDT.Value & "# order by RecordTime"
+        CmdStr &= "RecordTime between #" & Format(StartDT.Value, "yyyy/MM/dd HH:mm:ss") & "# and #" & Format(EndDT.Value, "yyyy/MM/dd HH:mm:ss") & "# order by RecordTime"
 
         Dim Ok As Boolean
         Dim Tb As DataSet = m_DB.SQL(CmdStr, Ok)

@@ -688,6 +688,8 @@ Public Class MainWindow
             ' labels by name (CH01, CH02, ...). A device with eight or more fills all eight, so
             ' channels past the eighth are not shown.
             If .ChannelLength < Me.StautBar.Items.Count - 1 Then
+                ' Labels past the device's channels would keep the previous device's alarms.
+                ClearAlarmInfo()
                 For i = 0 To .ChannelLength - 1
                     ' Label text is "ch", the two-digit channel number and the alarm string. For
                     ' example, channel 3 with alarm "No" gives "ch03No".
@@ -781,11 +783,11 @@ Public Class MainWindow
                     CopyTable(decDB, dt, "[Para-" & .Model.ToString & "-" & .ID.ToString & "]")
                 End With
             Next
-            ' Any exception skips the remaining devices without a message. Tables already copied
-            ' stay in the file.
+            ' Any exception skips the remaining devices and is shown. Tables already copied stay in
+            ' the file.
             decDB.ReduceDBS("")
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
         decDB.Disconnect()
     End Sub

@@ -406,6 +406,9 @@ Public Class RealForm
     End Sub
 
     Private Sub ShowDev()
+        For Each card As Control In PanelInfo.Controls.Cast(Of Control).ToArray()
+            card.Dispose()
+        Next
         PanelInfo.Controls.Clear()
         RealCurve1.ClearCurves()
         ' SetTurnPage runs before the empty check, so an empty device leaves the page bounds at
@@ -510,6 +513,9 @@ Public Class RealForm
         ' page selected.
         m_StartNum = -1
         m_EndNum = -1
+        For Each card As Control In PanelInfo.Controls.Cast(Of Control).Concat(DataPanel.Controls.Cast(Of Control)).ToArray()
+            card.Dispose()
+        Next
         PanelInfo.Controls.Clear()
         DataPanel.Controls.Clear()
         If m_Dev Is Nothing Then
@@ -843,7 +849,9 @@ Public Class RealForm
                     ' While bound re-reads Controls.Count on each pass, and the loop ends once
                     ' only the page's cards remain. Example: 8 cards and a last page of 4 channels
                     ' keeps cards 0 to 3.
+                    Dim removed As Control = PanelInfo.Controls(i)
                     PanelInfo.Controls.RemoveAt(i)
+                    removed.Dispose()
                 End If
             End While
         ElseIf dValue < 0 Then

@@ -145,13 +145,13 @@ Public Class TcpThreadCls
             End If
         Next
         '确保通道编号没有错误
-        If (index + 1 < startChan) Then
+        If (Devs.GetChannel(index).ch - 1 < startChan) Then
             Return
         End If
 
         endIndex = Devs.ChannelLength - 1
         Dim ch1 As Device.ChannelType = Devs.GetChannel(endIndex)
-        If (ch1.ch - 1 > (startChan + count)) Then
+        If (ch1.ch - 1 >= (startChan + count)) Then
             For i = index To Devs.ChannelLength - 1
                 Dim ch2 As Device.ChannelType = Devs.GetChannel(i)
                 If (ch2.ch - 1 >= startChan + count) Then

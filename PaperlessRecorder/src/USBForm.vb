@@ -661,7 +661,8 @@ Public Class USBForm
                 ' by it after each sample.
                 ptrData = b(Fnum)(i * 512 + 1)
                 Dim sampleTime As DateTime
-                sampleTime = DateTime.Parse(Datename)
+                ' A block whose time did not parse (stored as "" by fillDatetime) imports no samples.
+                If Not DateTime.TryParse(Datename, sampleTime) Then ptr = 0
                 ptr1 = 8
                 For pt = 0 To ptr - 1
                     strinsert = ""

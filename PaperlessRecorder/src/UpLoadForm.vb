@@ -275,6 +275,7 @@ Public Class UpLoadForm
 
                     Application.DoEvents()
 
+                    b = False
                     For i = 0 To 2
                         If m_DevLU.ReadHisData(1, chan_array(j).chan - 1, HisTime, chan_array(j).data, time_long, RecordInterval) Then
                             b = True
@@ -288,6 +289,9 @@ Public Class UpLoadForm
                     End If
                 Next
 
+                ' As in ReadValue, an unset interval (0 or 255) is replaced by the channel's record
+                ' interval, or the window would never advance.
+                If RecordInterval = 255 Or RecordInterval <= 0 Then RecordInterval = App_Devs(index).GetChannel(0).RecordInterval
                 Call save5Kdata(chan_array, starttime, index, RecordInterval)
                 ' The window advance is the record interval times time_long, as left by the last
                 ' read. Example: 2 × 100 gives 200 seconds.
