@@ -11,8 +11,9 @@ Public Class HistoryAlarmTests
 
     ''' <summary>
     ''' A program folder whose now.mdb holds LU3000-1's tables (Sys.CreateDev*Table), two channels on an LU901 board
-    ''' (unit 0, ℃; tags TagA0 and none) saved as PollingForm saves them, and a row a minute from T0-5 to T0+15 (stored newest first):
-    ''' PV01 = 10*m, PV02 = 0 but null (a NaN reading) at m = 3, alarms "H" on PV01 from m = 8, "No" elsewhere.
+    ''' (unit 0, ℃; tags TagA0 and none) saved as PollingForm saves them, and a row a minute from T0-5 to T0+15 (stored
+    ''' newest first): PV01 = 10*m, PV02 = 0 but null (a NaN reading) at m = 3, alarms "H" on PV01 from m = 8, "No"
+    ''' elsewhere.
     ''' Returns the data file's path.
     ''' </summary>
     Private Function StoredDevice() As String
